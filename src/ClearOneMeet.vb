@@ -1,0 +1,62 @@
+Public Class ClearOneMeet
+    Public meetnumber As String
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        ' The result stays OK even when the user answers No.
+        DialogResult = System.Windows.Forms.DialogResult.OK
+        ' With no row clicked, OK closes the dialog without deleting.
+        If meetnumber <> "" Then
+            Dim answer As Microsoft.VisualBasic.MsgBoxResult
+            answer = MsgBox("Are You sure you want to delete this meet (" & meetnumber & ")?", MsgBoxStyle.YesNo, "Meet Deletion")
+            If answer = MsgBoxResult.Yes Then
+                'delete meet
+                sqlcallsadmin.deleteonemeetriders(DataGridView1.SelectedRows(0).Cells(1).Value)
+                sqlcallsadmin.deleteonemeetpoints(DataGridView1.SelectedRows(0).Cells(1).Value)
+                sqlcallsadmin.deleteonemeetschedule(DataGridView1.SelectedRows(0).Cells(1).Value)
+                ' The schedule is rebuilt as 11 empty slots (indexes 0 to 10) before reloading, so
+                ' the deleted meet is not left behind.
+                meetschedule = New schedule(10) {}
+                retrievemeetscheduling(meetschedule)
+                ' If the current meet is still scheduled, close without clearing it.
+                For scheduleindex As Integer = 0 To UBound(meetschedule, 1)
+                    If currentmeet.MeetNumber = meetschedule(scheduleindex).MeetNumber Then
+                        'meet still exists, continue
+                        Dispose()
+                        Close()
+                        Exit Sub
+                    End If
+                Next
+                ' Reached only when the current meet was the one deleted.
+                currentmeet.MeetNumber = ""
+            End If
+        End If
+        Dispose()
+        Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Dispose()
+        Close()
+    End Sub
+
+    Sub New()
+        InitializeComponent()
+        ' Add any initialization after the InitializeComponent() call.
+        Dim schedulecount As Integer = 0
+        DataGridView1.ClearSelection()
+        For schedulecount = 0 To UBound(meetschedule, 1) - 1
+            'check if it's a blank row, If not display, 
+            If meetschedule(schedulecount).MeetNumber <> "" Then
+                DataGridView1.Rows.Add(meetschedule(schedulecount).DistrictNumber, meetschedule(schedulecount).MeetNumber, meetschedule(schedulecount).MeetDate, meetschedule(schedulecount).DateChanged, meetschedule(schedulecount).DateScored, meetschedule(schedulecount).Currentmeet, meetschedule(schedulecount).TypeofMeet, meetschedule(schedulecount).NumberofRings, meetschedule(schedulecount).MaxpointsForFirst, meetschedule(schedulecount).StandardOrModified, meetschedule(schedulecount).DividedByDivisions)
+            End If
+        Next schedulecount
+    End Sub
+
+    Private Sub DataGridView1_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        If DataGridView1.SelectedRows.Count > 0 Then
+            ' Cells(1) is the Meet Number column. meetnumber stays empty until a row is clicked,
+            ' so OK cannot delete anything before then.
+            meetnumber = DataGridView1.SelectedRows(0).Cells(1).Value
+        End If
+    End Sub
+End Class
