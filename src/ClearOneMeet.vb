@@ -14,11 +14,11 @@ Public Class ClearOneMeet
                 sqlcallsadmin.deleteonemeetschedule(DataGridView1.SelectedRows(0).Cells(1).Value)
                 ' The schedule is rebuilt as 11 empty slots (indexes 0 to 10) before reloading, so
                 ' the deleted meet is not left behind.
-                meetschedule = New schedule(10) {}
-                retrievemeetscheduling(meetschedule)
+                DistrictTracker.meetschedule = New schedule(10) {}
+                retrievemeetscheduling(DistrictTracker.meetschedule)
                 ' If the current meet is still scheduled, close without clearing it.
-                For scheduleindex As Integer = 0 To UBound(meetschedule, 1)
-                    If currentmeet.MeetNumber = meetschedule(scheduleindex).MeetNumber Then
+                For scheduleindex As Integer = 0 To UBound(DistrictTracker.meetschedule, 1)
+                    If currentmeet.MeetNumber = DistrictTracker.meetschedule(scheduleindex).MeetNumber Then
                         'meet still exists, continue
                         Dispose()
                         Close()
@@ -44,10 +44,10 @@ Public Class ClearOneMeet
         ' Add any initialization after the InitializeComponent() call.
         Dim schedulecount As Integer = 0
         DataGridView1.ClearSelection()
-        For schedulecount = 0 To UBound(meetschedule, 1) - 1
+        For schedulecount = 0 To UBound(DistrictTracker.meetschedule, 1) - 1
             'check if it's a blank row, If not display, 
-            If meetschedule(schedulecount).MeetNumber <> "" Then
-                DataGridView1.Rows.Add(meetschedule(schedulecount).DistrictNumber, meetschedule(schedulecount).MeetNumber, meetschedule(schedulecount).MeetDate, meetschedule(schedulecount).DateChanged, meetschedule(schedulecount).DateScored, meetschedule(schedulecount).Currentmeet, meetschedule(schedulecount).TypeofMeet, meetschedule(schedulecount).NumberofRings, meetschedule(schedulecount).MaxpointsForFirst, meetschedule(schedulecount).StandardOrModified, meetschedule(schedulecount).DividedByDivisions)
+            If DistrictTracker.meetschedule(schedulecount).MeetNumber <> "" Then
+                DataGridView1.Rows.Add(DistrictTracker.meetschedule(schedulecount).DistrictNumber, DistrictTracker.meetschedule(schedulecount).MeetNumber, DistrictTracker.meetschedule(schedulecount).MeetDate, DistrictTracker.meetschedule(schedulecount).DateChanged, DistrictTracker.meetschedule(schedulecount).DateScored, DistrictTracker.meetschedule(schedulecount).Currentmeet, DistrictTracker.meetschedule(schedulecount).TypeofMeet, DistrictTracker.meetschedule(schedulecount).NumberofRings, DistrictTracker.meetschedule(schedulecount).MaxpointsForFirst, DistrictTracker.meetschedule(schedulecount).StandardOrModified, DistrictTracker.meetschedule(schedulecount).DividedByDivisions)
             End If
         Next schedulecount
     End Sub

@@ -1,8 +1,8 @@
 Partial Public Class JuniorMultiDivisionMultiRing
     Inherits System.Windows.Forms.Form
 
-    Public Shared teamavail() As teamavailable
-    Public Shared teamentryslots() As teamentrys
+    Public Shared teamavail() As jclassglobals.teamavailable
+    Public Shared teamentryslots() As jclassglobals.teamentrys
 
 #Region "LoadDataGrids"
     ''' <summary>

@@ -618,8 +618,8 @@ Partial Public Class SeniorMultiDivisionMultiRing
     ''' These are Shared, so every instance of the form sees the same arrays. They are resized and
     ''' refilled on each load.
     ''' </summary>
-    Public Shared teamavail() As teamavailable
-    Public Shared teamentryslots() As teamentrys
+    Public Shared teamavail() As sclassglobals.teamavailable
+    Public Shared teamentryslots() As sclassglobals.teamentrys
     ''' <summary>
     ''' Each ring's partner list is passed along with its own rider and team grids, so a selection
     ''' only affects that ring.

@@ -1,0 +1,2 @@
+Public Class Addmeetrider
+End Class

@@ -1,0 +1,2 @@
+Public Class AvailableForms
+End Class

@@ -1,0 +1,2 @@
+Public Class Dialog1
+End Class

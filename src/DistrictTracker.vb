@@ -1,0 +1,63 @@
+''' <summary>
+''' The start form. It holds the program's shared state, loads the current meet at start and opens
+''' the other screens.
+''' </summary>
+Public Class DistrictTracker
+    Public Shared meetschedule() As Districtglobals.schedule
+    Public Shared currentmeet As Districtglobals.schedule
+    Public Shared Meettext As String = ""
+    Public Shared DistrictNumber As String = ""
+    Public Shared MeetTeams(10) As Districtglobals.team
+    Public Shared AllTeams(10) As Districtglobals.team
+    Public Shared MeetRiders(10) As Districtglobals.meetrider
+    Public Shared riderorder() As Districtglobals.eventorder
+    Public Shared jclasses(25) As Districtglobals.juniorclass
+    Public Shared sclasses(25) As Districtglobals.seniorclass
+    Public Shared randomevents(25) As Districtglobals.randomevent
+    Public Shared singleteam(1) As String
+    Public Shared currentring As String
+    Public Shared dontrider As Boolean
+
+    Private Sub DistrictTracker_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        DistrictNumber = My.Settings.DistrictNumber
+        loadcurrentmeet()
+        TextBox1.Text = Meettext
+    End Sub
+
+    ''' <summary>
+    ''' Loads the meet schedule, the current meet and its banner text, the class lists in the
+    ''' meet's running order, and the meet's teams and riders.
+    ''' </summary>
+    Public Shared Sub loadcurrentmeet()
+        ReDim meetschedule(10)
+        retrievemeetscheduling(meetschedule)
+        currentmeet = Nothing
+        Meettext = " You need to set up a current Meet in Administration " & vbCrLf & "before continuing"
+        For Each meet In meetschedule
+            If Trim(meet.Currentmeet) = "YES" Then
+                currentmeet = meet
+                Meettext = "the current " & meet.TypeofMeet & " Meet Scheduled is Meet # " & meet.MeetNumber & " on " & meet.MeetDate
+            End If
+        Next
+        ReDim jclasses(25)
+        ReDim sclasses(25)
+        getjclasses(jclasses)
+        getsclasses(sclasses)
+        ReDim MeetTeams(10)
+        getallteams(MeetTeams)
+        ReDim MeetRiders(10)
+        For indx = 0 To UBound(MeetRiders)
+            ReDim MeetRiders(indx).classes(25)
+            ReDim MeetRiders(indx).classring(25)
+        Next
+        If currentmeet.MeetNumber <> "" Then getMeetRiders(currentmeet.MeetNumber, MeetRiders, currentmeet.TypeofMeet)
+    End Sub
+
+    Private Sub Reportsbtn_Click(sender As Object, e As EventArgs) Handles Reportsbtn.Click
+        Reports.ShowDialog()
+    End Sub
+
+    Private Sub Exitbtn_Click(sender As Object, e As EventArgs) Handles Exitbtn.Click
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,2 @@
+Public Class RiderAvailable
+End Class

@@ -1,0 +1,2 @@
+Public Class RiderNumberAssignment
+End Class

@@ -1,0 +1,3 @@
+Public Class RingAssignment
+    Public ringresult As DialogResult
+End Class

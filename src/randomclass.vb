@@ -1,0 +1,2 @@
+Public Class randomclass
+End Class
