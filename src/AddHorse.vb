@@ -107,8 +107,8 @@ Public Class AddHorse
         '   was the save (OK ) button pressed but where we editing a record ?
         If InStr(Administration.btntype, "Edit") Then
             '   if so update from form to record
-            testarray = Split(ListBox1.SelectedItem, "-")
-            ' Each list item is split on "-": field 0 is the rider number, field 2 the team name
+            testarray = Split(ListBox1.SelectedItem, " - ")
+            ' Each list item is split on " - ": field 0 is the rider number, field 2 the team name
             ' and field 3 the team code, so an item needs at least four fields; field 1 is not
             ' stored.
             onehorse.RiderNumber = testarray(0)
@@ -147,7 +147,7 @@ Public Class AddHorse
                     Me.TextBox1.Focus()
                 End If
             Else
-                testarray = Split(ListBox1.SelectedItem, "-")
+                testarray = Split(ListBox1.SelectedItem, " - ")
                 onehorse.RiderNumber = testarray(0)
                 onehorse.Teamcode = testarray(3)
                 onehorse.Teamname = testarray(2)

@@ -20,6 +20,7 @@ Partial Class DistrictTracker
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.Administrationbtn = New System.Windows.Forms.Button()
         Me.Reportsbtn = New System.Windows.Forms.Button()
         Me.Exitbtn = New System.Windows.Forms.Button()
         Me.SuspendLayout()
@@ -33,9 +34,18 @@ Partial Class DistrictTracker
         Me.TextBox1.Size = New System.Drawing.Size(460, 50)
         Me.TextBox1.TabIndex = 0
         '
+        'Administrationbtn
+        '
+        Me.Administrationbtn.Location = New System.Drawing.Point(12, 80)
+        Me.Administrationbtn.Name = "Administrationbtn"
+        Me.Administrationbtn.Size = New System.Drawing.Size(140, 40)
+        Me.Administrationbtn.TabIndex = 1
+        Me.Administrationbtn.Text = "Administration"
+        Me.Administrationbtn.UseVisualStyleBackColor = True
+        '
         'Reportsbtn
         '
-        Me.Reportsbtn.Location = New System.Drawing.Point(12, 80)
+        Me.Reportsbtn.Location = New System.Drawing.Point(12, 130)
         Me.Reportsbtn.Name = "Reportsbtn"
         Me.Reportsbtn.Size = New System.Drawing.Size(140, 40)
         Me.Reportsbtn.TabIndex = 1
@@ -57,6 +67,7 @@ Partial Class DistrictTracker
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(484, 181)
         Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.Administrationbtn)
         Me.Controls.Add(Me.Reportsbtn)
         Me.Controls.Add(Me.Exitbtn)
         Me.Name = "DistrictTracker"
@@ -66,6 +77,7 @@ Partial Class DistrictTracker
 
     End Sub
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Administrationbtn As System.Windows.Forms.Button
     Friend WithEvents Reportsbtn As System.Windows.Forms.Button
     Friend WithEvents Exitbtn As System.Windows.Forms.Button
 End Class

@@ -53,8 +53,21 @@ Public Class DistrictTracker
         If currentmeet.MeetNumber <> "" Then getMeetRiders(currentmeet.MeetNumber, MeetRiders, currentmeet.TypeofMeet)
     End Sub
 
+    ''' <summary>
+    ''' Opens a screen over the opener. Mono leaves the opener disabled when a screen disposes
+    ''' itself while it is shown, as several screens do when they close, so it is enabled again.
+    ''' </summary>
+    Public Shared Sub showscreen(ByVal screen As Form, ByVal opener As Form)
+        screen.ShowDialog()
+        opener.Enabled = True
+    End Sub
+
+    Private Sub Administrationbtn_Click(sender As Object, e As EventArgs) Handles Administrationbtn.Click
+        showscreen(Administration, Me)
+    End Sub
+
     Private Sub Reportsbtn_Click(sender As Object, e As EventArgs) Handles Reportsbtn.Click
-        Reports.ShowDialog()
+        showscreen(Reports, Me)
     End Sub
 
     Private Sub Exitbtn_Click(sender As Object, e As EventArgs) Handles Exitbtn.Click

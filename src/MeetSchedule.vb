@@ -59,7 +59,7 @@ Public Class MeetSchedule
                                            DistrictTracker.meetschedule(ii).DividedByDivisions)
                 If Trim(DistrictTracker.meetschedule(ii).Currentmeet) = "YES" Then
                     DistrictTracker.currentmeet.DistrictNumber = DistrictTracker.meetschedule(ii).DistrictNumber
-                    DistrictTracker.currentmeet.DateScheduled = DistrictTracker.meetschedule(ii).DistrictNumber
+                    DistrictTracker.currentmeet.DateScheduled = DistrictTracker.meetschedule(ii).DateScheduled
                     DistrictTracker.currentmeet.MeetDate = DistrictTracker.meetschedule(ii).MeetDate
                     DistrictTracker.currentmeet.MeetNumber = DistrictTracker.meetschedule(ii).MeetNumber
                     DistrictTracker.currentmeet.NumberofRings = DistrictTracker.meetschedule(ii).NumberofRings
@@ -200,7 +200,7 @@ Public Class MeetSchedule
             DistrictTracker.TextBox1.Text = DistrictTracker.Meettext
             Administration.TextBox2.Text = DistrictTracker.Meettext
             DistrictTracker.currentmeet.DistrictNumber = DistrictTracker.meetschedule(ii).DistrictNumber
-            DistrictTracker.currentmeet.DateScheduled = DistrictTracker.meetschedule(ii).DistrictNumber
+            DistrictTracker.currentmeet.DateScheduled = DistrictTracker.meetschedule(ii).DateScheduled
             DistrictTracker.currentmeet.MeetDate = DistrictTracker.meetschedule(ii).MeetDate
             DistrictTracker.currentmeet.MeetNumber = DistrictTracker.meetschedule(ii).MeetNumber
             DistrictTracker.currentmeet.NumberofRings = DistrictTracker.meetschedule(ii).NumberofRings
