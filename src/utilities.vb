@@ -206,16 +206,16 @@ redo:
         ' "/" would be read as a folder separator in the zip name.
         holdmeetdate = Replace(holdmeetdate, "/", "-")
         Folder = "forms"
-        ' Example: meet type J and number 3 give reportsArchive\J3-<date>.zip. Windows paths
-        ' ignore case, so this is the folder created above.
-        filename = "reportsArchive\" & holdmeettype & holdmeetnumber & "-" & holdmeetdate & ".zip"
+        ' Example: meet type J and number 3 give ReportsArchive\J3-<date>.zip, in the folder
+        ' created above.
+        filename = "ReportsArchive\" & holdmeettype & holdmeetnumber & "-" & holdmeetdate & ".zip"
         yes = File.Exists(filename)
         ' If the name is taken, -1, -2 and so on are tried until a free name is found. With the
         ' plain name and -1 taken, -2 is used.
         If yes = True Then
             n = 1
             While yes
-                filename = "reportsArchive\" & holdmeettype & holdmeetnumber & "-" & holdmeetdate & "-" & n & ".zip"
+                filename = "ReportsArchive\" & holdmeettype & holdmeetnumber & "-" & holdmeetdate & "-" & n & ".zip"
                 yes = File.Exists(filename)
                 n = n + 1
             End While

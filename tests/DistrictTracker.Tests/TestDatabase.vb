@@ -9,7 +9,11 @@ Public Module TestDatabase
         sqlite.StandardInput.Close()
         sqlite.WaitForExit()
         SqlConnectionSt = "Data Source=" & path
-        currentmeet = Nothing
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "district-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(IO.Path.Combine(folder, "forms"))
+        Directory.SetCurrentDirectory(folder)
+        DistrictTracker.loadcurrentmeet()
+        DistrictNumber = "4"
     End Sub
 
     ''' <summary>A meet rider with the class arrays the data routines index.</summary>
