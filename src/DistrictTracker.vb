@@ -43,6 +43,14 @@ Public Class DistrictTracker
         ReDim sclasses(25)
         getjclasses(jclasses)
         getsclasses(sclasses)
+        ' The class pictures the screens show: junior ones in labelfiles, senior ones in its
+        ' Senior folder, where JudgeAssignment also finds them.
+        For indx = 0 To UBound(jclasses)
+            jclasses(indx).screenname = IO.Path.Combine("labelfiles", jclasses(indx).picname & "")
+        Next
+        For indx = 0 To UBound(sclasses)
+            sclasses(indx).screenname = IO.Path.Combine("labelfiles", "Senior", sclasses(indx).picname & "")
+        Next
         ReDim MeetTeams(10)
         getallteams(MeetTeams)
         ReDim MeetRiders(10)

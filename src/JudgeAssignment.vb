@@ -1,5 +1,4 @@
 Public Class JudgeAssignment
-    Dim sclasses(25) As seniorclass
     Public Shared tabcontrolselected As TabPage
     Dim currentrow As Integer
     Dim holdindex As Integer
@@ -42,13 +41,15 @@ Public Class JudgeAssignment
                     End If
                 Next
                 For x = 0 To UBound(alljudges)
-                    If Trim(judgeteams(1, i)) = Trim(alljudges(x).JudgeId) Then
+                    If Trim(judgeteams(1, i)) = Trim(alljudges(x).JudgeId) And Trim(judgeteams(1, i)) <> "" Then
                         holdjudge = holdjudge & "/" & alljudges(x).FirstName & " " & alljudges(x).LastName
                     End If
                 Next
                 CheckedListBox1.Items.Add(judgeteams(2, i) & "-" & holdjudge)
             End If
         Next
+        ' No team is picked yet, so a class clicked now stays blank.
+        holdjudge = ""
 
         Try
 

@@ -11,6 +11,7 @@ Public Module TestDatabase
         SqlConnectionSt = "Data Source=" & path
         Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "district-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(IO.Path.Combine(folder, "forms"))
+        Directory.CreateDirectory(IO.Path.Combine(folder, "labelfiles", "Senior"))
         Directory.SetCurrentDirectory(folder)
         DistrictTracker.loadcurrentmeet()
         DistrictNumber = "4"
