@@ -12,7 +12,8 @@ Public Class ImportingTeams
         exportxml.importxmldirectory(importfilename)
         If importfilename = "" Then
             MsgBox("no file was chosen for import", , "No file picked")
-            Me.Dispose()
+            Me.Close()
+            Exit Sub
         Else
             ImportFiletxtbx.Text = importfilename
         End If

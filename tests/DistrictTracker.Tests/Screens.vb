@@ -24,13 +24,21 @@ Public Module Screens
     Public Sub Answer(ByVal button As String, Optional ByVal messages As List(Of String) = Nothing)
         OnNextForm("MessageBoxForm", Sub(box)
                                          messages?.Add(AllText(box))
-                                         For Each control As Control In box.Controls
-                                             If TypeOf control Is Button AndAlso control.Text.Replace("&", "") = button Then
-                                                 CType(control, Button).PerformClick()
-                                             End If
-                                         Next
+                                         Press(box, button)
                                      End Sub)
     End Sub
+
+    ''' <summary>Clicks the button of that text anywhere on a form.</summary>
+    Public Function Press(ByVal parent As Control, ByVal button As String) As Boolean
+        For Each control As Control In parent.Controls
+            If TypeOf control Is Button AndAlso control.Text.Replace("&", "") = button Then
+                CType(control, Button).PerformClick()
+                Return True
+            End If
+            If Press(control, button) Then Return True
+        Next
+        Return False
+    End Function
 
     Private Function AllText(ByVal box As Control) As String
         Dim text = box.Text
