@@ -25,6 +25,7 @@ Partial Class Reports
         Me.CreateClassbtn = New System.Windows.Forms.Button()
         Me.DoneBtn = New System.Windows.Forms.Button()
         Me.DisplayFormbtn = New System.Windows.Forms.Button()
+        Me.Randomizebtn = New System.Windows.Forms.Button()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
         Me.Cancelbtn = New System.Windows.Forms.Button()
         Me.CreateSlotbtn = New System.Windows.Forms.Button()
@@ -86,6 +87,15 @@ Partial Class Reports
         Me.DisplayFormbtn.TabIndex = 19
         Me.DisplayFormbtn.Text = "Display Forms ready for Viewing"
         Me.DisplayFormbtn.UseVisualStyleBackColor = True
+        '
+        'Randomizebtn
+        '
+        Me.Randomizebtn.Location = New System.Drawing.Point(344, 515)
+        Me.Randomizebtn.Name = "Randomizebtn"
+        Me.Randomizebtn.Size = New System.Drawing.Size(129, 40)
+        Me.Randomizebtn.TabIndex = 20
+        Me.Randomizebtn.Text = "Classes in Random Order"
+        Me.Randomizebtn.UseVisualStyleBackColor = True
         '
         'TextBox1
         '
@@ -393,6 +403,7 @@ Partial Class Reports
         Me.Controls.Add(Me.Cancelbtn)
         Me.Controls.Add(Me.TextBox1)
         Me.Controls.Add(Me.DisplayFormbtn)
+        Me.Controls.Add(Me.Randomizebtn)
         Me.Controls.Add(Me.DoneBtn)
         Me.Name = "Reports"
         Me.Text = "Reports"
@@ -406,6 +417,7 @@ Partial Class Reports
     Friend WithEvents CreateClassbtn As System.Windows.Forms.Button
     Friend WithEvents DoneBtn As System.Windows.Forms.Button
     Friend WithEvents DisplayFormbtn As System.Windows.Forms.Button
+    Friend WithEvents Randomizebtn As System.Windows.Forms.Button
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents Cancelbtn As System.Windows.Forms.Button
     Friend WithEvents CreateSlotbtn As System.Windows.Forms.Button

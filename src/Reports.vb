@@ -233,9 +233,9 @@ Public Class Reports
         TextBox2.Text = "Senior End of Season Results have been created"
 
         Try
-            ' Same open-if-present step, with senior pages under forms\Srrpts.
-            If File.Exists(dir + "\forms\Srrpts\EndofSeasonrpts.htm") Then
-                Process.Start(dir + "\forms\Srrpts\EndofSeasonrpts.htm")
+            ' Same open-if-present step, with senior pages under forms\srrpts.
+            If File.Exists(dir + "\forms\srrpts\EndofSeasonrpts.htm") Then
+                Process.Start(dir + "\forms\srrpts\EndofSeasonrpts.htm")
             Else
                 Exit Sub
             End If
@@ -255,8 +255,8 @@ Public Class Reports
 
         Try
             ' Windows accepts both \ and / as separators, so the mixed path still resolves.
-            If File.Exists(dir + "\forms/misc/TeamOverallStandings.htm") Then
-                Process.Start(dir + "\forms/misc/TeamOverallStandings.htm")
+            If File.Exists(dir + "\forms/Misc/TeamOverallStandings.htm") Then
+                Process.Start(dir + "\forms/Misc/TeamOverallStandings.htm")
             Else
                 Exit Sub
             End If
@@ -306,7 +306,7 @@ Public Class Reports
         Dim classnumber As String = ""
         Dim classallriders(100) As Integer
         Dim ringnumbers() As String = {"1", "2", "3", "4"}
-        Dim ridernumbers(10) As String
+        Dim ridernumbers(10) As Double
         Dim makeform As Boolean = False
         Dim orderedlist(10) As eventorder
         Dim orderedlist2(10) As eventorder
@@ -317,12 +317,11 @@ Public Class Reports
             If System.IO.Directory.Exists("forms/jrclass") Then
                 For Each foundFile As String In My.Computer.FileSystem.GetFiles("forms/jrclass",
                     FileIO.SearchOption.SearchTopLevelOnly, "*.*")
-                    My.Computer.FileSystem.DeleteFile(foundFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                    ' Through FileIO.FileSystem itself: under Mono, My.Computer.FileSystem takes the file for a folder.
+                    FileIO.FileSystem.DeleteFile(foundFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                 Next
             End If
-            ' The capital F differs from the check above. Windows file names ignore case, so both
-            ' name the same folder.
-            System.IO.Directory.CreateDirectory("Forms/jrclass")
+            System.IO.Directory.CreateDirectory("forms/jrclass")
             makeform = False
             For q = 0 To 3
                 ReDim orderedlist(10)
@@ -357,27 +356,29 @@ Public Class Reports
                         ' randomevents is indexed by the class number itself, while jclasses and
                         ' sclasses use x - 1.
                         If UCase(randomevents(x).randomyes) = "X" Then
-                            ReDim classallriders(UBound(orderedlist))
-                            utilities.GetRandom(1, UBound(orderedlist), classallriders)
+                            ' Only the z riders found are shuffled: GetRandom puts 1 to z in random
+                            ' order, and entry n of that order is rider n - 1.
+                            ReDim classallriders(z)
+                            utilities.GetRandom(1, z, classallriders)
                             ReDim orderedlist2(UBound(orderedlist))
-                            For r = 0 To UBound(classallriders)
-                                orderedlist2(r).eventclass = orderedlist(classallriders(r)).eventclass
-                                orderedlist2(classallriders(r)).ring = orderedlist(classallriders(r)).ring
-                                orderedlist2(r).ridernumber = orderedlist(classallriders(r)).ridernumber
-                                orderedlist2(r).teamname = orderedlist(classallriders(r)).teamname
-                                orderedlist2(r).teamdivision = orderedlist(classallriders(r)).teamdivision
-                                orderedlist2(r).partner = orderedlist(classallriders(r)).partner
-                                orderedlist2(r).ghost = orderedlist(classallriders(r)).ghost
+                            For r = 0 To z - 1
+                                orderedlist2(r).eventclass = orderedlist(classallriders(r) - 1).eventclass
+                                orderedlist2(r).ring = orderedlist(classallriders(r) - 1).ring
+                                orderedlist2(r).ridernumber = orderedlist(classallriders(r) - 1).ridernumber
+                                orderedlist2(r).teamname = orderedlist(classallriders(r) - 1).teamname
+                                orderedlist2(r).teamdivision = orderedlist(classallriders(r) - 1).teamdivision
+                                orderedlist2(r).partner = orderedlist(classallriders(r) - 1).partner
+                                orderedlist2(r).ghost = orderedlist(classallriders(r) - 1).ghost
 
                             Next
 
                         Else
                             ' ridernumbers is one entry shorter than orderedlist, so Array.Sort
                             ' reorders all but the last slot, which is never written here. The
-                            ' keys are strings, so "12" sorts before "9".
+                            ' keys are numbers, so 9 sorts before 12, and blank slots go last.
                             ReDim ridernumbers(UBound(orderedlist) - 1)
                             For y = 0 To (UBound(ridernumbers))
-                                ridernumbers(y) = orderedlist(y).ridernumber
+                                ridernumbers(y) = If(orderedlist(y).ridernumber <> "", Val(orderedlist(y).ridernumber), Double.MaxValue)
                             Next
                             Array.Sort(ridernumbers, orderedlist)
                             ReDim orderedlist2(UBound(orderedlist))
@@ -394,15 +395,16 @@ Public Class Reports
                             Next
 
                         End If
-                        If z > 0 Then
+                        ' As in the senior branch, a sheet is written only when a rider of this
+                        ' class was found, and the lists are reset for every named class.
+                        If (z > 0) And (makeform = True) Then
                             JrMiscForms.createjrclassform(classname, classnumber, currentmeet.TypeofMeet, orderedlist2, (ringnumbers(q)))
-                            ' Reset only after a sheet is written; orderedlist starts again at 11
-                            ' slots for the next class.
-                            ReDim orderedlist(10)
-
-                            z = 0
-                            classname = ""
+                            makeform = False
                         End If
+                        ReDim orderedlist(10)
+
+                        z = 0
+                        classname = ""
                     End If
                 Next
             Next
@@ -416,10 +418,11 @@ Public Class Reports
             If System.IO.Directory.Exists("forms/srclass") Then
                 For Each foundFile As String In My.Computer.FileSystem.GetFiles("forms/srclass",
                         FileIO.SearchOption.SearchTopLevelOnly, "*.*")
-                    My.Computer.FileSystem.DeleteFile(foundFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                    ' Through FileIO.FileSystem itself: under Mono, My.Computer.FileSystem takes the file for a folder.
+                    FileIO.FileSystem.DeleteFile(foundFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                 Next
             End If
-            System.IO.Directory.CreateDirectory("Forms/srclass")
+            System.IO.Directory.CreateDirectory("forms/srclass")
             For q = 0 To 3
                 ReDim orderedlist(10)
                 z = 0
@@ -448,27 +451,29 @@ Public Class Reports
 
                         Next
                         If UCase(randomevents(x).randomyes) = "X" Then
-                            ReDim classallriders(UBound(orderedlist))
-                            utilities.GetRandom(1, UBound(orderedlist), classallriders)
+                            ' Only the z riders found are shuffled: GetRandom puts 1 to z in random
+                            ' order, and entry n of that order is rider n - 1.
+                            ReDim classallriders(z)
+                            utilities.GetRandom(1, z, classallriders)
                             ReDim orderedlist2(UBound(orderedlist))
-                            For r = 0 To UBound(classallriders)
-                                orderedlist2(r).eventclass = orderedlist(classallriders(r)).eventclass
-                                orderedlist2(classallriders(r)).ring = orderedlist(classallriders(r)).ring
-                                orderedlist2(r).ridernumber = orderedlist(classallriders(r)).ridernumber
-                                orderedlist2(r).teamname = orderedlist(classallriders(r)).teamname
-                                orderedlist2(r).teamdivision = orderedlist(classallriders(r)).teamdivision
-                                orderedlist2(r).partner = orderedlist(classallriders(r)).partner
-                                orderedlist2(r).ghost = orderedlist(classallriders(r)).ghost
+                            For r = 0 To z - 1
+                                orderedlist2(r).eventclass = orderedlist(classallriders(r) - 1).eventclass
+                                orderedlist2(r).ring = orderedlist(classallriders(r) - 1).ring
+                                orderedlist2(r).ridernumber = orderedlist(classallriders(r) - 1).ridernumber
+                                orderedlist2(r).teamname = orderedlist(classallriders(r) - 1).teamname
+                                orderedlist2(r).teamdivision = orderedlist(classallriders(r) - 1).teamdivision
+                                orderedlist2(r).partner = orderedlist(classallriders(r) - 1).partner
+                                orderedlist2(r).ghost = orderedlist(classallriders(r) - 1).ghost
 
                             Next
 
                         Else
                             ' ridernumbers is one entry shorter than orderedlist, so the sort
-                            ' leaves the unused last slot in place. The keys are strings, so "12"
-                            ' sorts before "9".
+                            ' leaves the unused last slot in place. The keys are numbers, so 9
+                            ' sorts before 12, and blank slots go last.
                             ReDim ridernumbers(UBound(orderedlist) - 1)
                             For y = 0 To (UBound(ridernumbers))
-                                ridernumbers(y) = orderedlist(y).ridernumber
+                                ridernumbers(y) = If(orderedlist(y).ridernumber <> "", Val(orderedlist(y).ridernumber), Double.MaxValue)
                             Next
 
                             Array.Sort(ridernumbers, orderedlist)
@@ -510,8 +515,13 @@ Public Class Reports
         End If
     End Sub
 
-    Public Sub Randomizebtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub Randomizebtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Randomizebtn.Click
         randomclass.ShowDialog()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        commonreport.createmeetteampresent()
+        TextBox2.Text = "Teams Present form have been created"
     End Sub
     Private Sub RiderNumbersAvailbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RiderNumbersAvailbtn.Click
         Dim dir As String
@@ -520,7 +530,7 @@ Public Class Reports
         dir = Directory.GetCurrentDirectory
         commonreport.createallridersnumbers(currentmeet.TypeofMeet)
         TextBox2.Text = "Riders Number Available form have been created"
-        myFile = dir + "\Forms\Misc\RidersNumberAvailable.htm"
+        myFile = dir + "\forms\Misc\RidersNumberAvailable.htm"
     End Sub
     Private Sub RiderTeamsAvailbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RiderTeamsAvailbtn.Click
         Dim dir As String
@@ -528,7 +538,7 @@ Public Class Reports
         dir = Directory.GetCurrentDirectory
         commonreport.createallridersteam(currentmeet.TypeofMeet)
         TextBox2.Text = "Riders Teams Available form have been created"
-        myFile = dir + "\Forms\Misc\RidersTeamsAvailable.htm"
+        myFile = dir + "\forms\Misc\RidersTeamsAvailable.htm"
 
     End Sub
 

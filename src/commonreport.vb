@@ -36,8 +36,8 @@ Module commonreport
         Dim sfilename As String = ""
         Dim teamcount As Integer
         Dim actualteamcount As Integer
-        System.IO.Directory.CreateDirectory("Forms/Misc")
-        sfilename = "Forms/Misc/RidersNumberAvailable.htm"
+        System.IO.Directory.CreateDirectory("forms/Misc")
+        sfilename = "forms/Misc/RidersNumberAvailable.htm"
         ' A missing file does not make File.Delete throw. Any other failure is ignored here, and a
         ' file that is still locked then makes the StreamWriter below throw instead.
         Try
@@ -122,8 +122,8 @@ Module commonreport
         Dim sfilename As String = ""
         Dim actualteamcount As Integer
         Dim teamcount As Integer
-        System.IO.Directory.CreateDirectory("Forms/Misc")
-        sfilename = "Forms/Misc/RidersTeamsAvailable.htm"
+        System.IO.Directory.CreateDirectory("forms/Misc")
+        sfilename = "forms/Misc/RidersTeamsAvailable.htm"
         Try
             System.IO.File.Delete(sfilename)
         Catch
@@ -219,8 +219,8 @@ Module commonreport
         Dim teamcount As Integer
         Dim bestteamstanding() As coach = New coach(10) {}
         Dim sfilename As String = ""
-        System.IO.Directory.CreateDirectory("Forms/Misc")
-        sfilename = "Forms/Misc/AllCoaches.htm"
+        System.IO.Directory.CreateDirectory("forms/Misc")
+        sfilename = "forms/Misc/AllCoaches.htm"
         Try
             System.IO.File.Delete(sfilename)
         Catch
@@ -288,8 +288,8 @@ Module commonreport
         Dim allteams(10) As team
         Dim sfilename As String = ""
         Dim ttlstudent As Integer
-        System.IO.Directory.CreateDirectory("Forms/Misc")
-        sfilename = "Forms/Misc/AllTeamsAvailable.htm"
+        System.IO.Directory.CreateDirectory("forms/Misc")
+        sfilename = "forms/Misc/AllTeamsAvailable.htm"
         Try
             System.IO.File.Delete(sfilename)
         Catch
@@ -387,16 +387,16 @@ Module commonreport
     ''' </summary>
     Public Sub createmeetteampresent()
         ' Indexed by meet, then team code. Both come from rider fields and are used as array
-        ' indices, so the team code must convert to a whole number from 0 to 750 and the meet to
-        ' one from 0 to 10, or the assignment throws.
+        ' indices, so the team code must convert to a whole number from 0 to 750, and the meet
+        ' number's digit after the dash ("Junior-3" gives 3) is the meet index.
         Dim teampresent(10, 750) As String
         Dim actual As Integer
         Dim actualteam As Integer
         Dim actualteamcount As Integer
         Dim backnumbers(10) As String
         Dim sfilename As String = ""
-        System.IO.Directory.CreateDirectory("Forms/Misc")
-        sfilename = "Forms/Misc/MeetTeamsPresent.htm"
+        System.IO.Directory.CreateDirectory("forms/Misc")
+        sfilename = "forms/Misc/MeetTeamsPresent.htm"
         Try
             System.IO.File.Delete(sfilename)
         Catch
@@ -408,7 +408,7 @@ Module commonreport
         ' meet columns are complete when its row goes out.
         For actual = 0 To UBound(ridernames, 1)
             If ridernames(actual).teamcode <> "" Then
-                teampresent(ridernames(actual).meet, ridernames(actual).teamcode) = "X"
+                teampresent(Split(ridernames(actual).meet, "-")(1), ridernames(actual).teamcode) = "X"
             End If
         Next
         Dim sw As New System.IO.StreamWriter(sfilename)
@@ -479,7 +479,7 @@ Module commonreport
                     End If
                     ridercount = ridercount + 1
                 ElseIf ridernames(actualteamcount).teamcode <> ridernames(actualteamcount - 1).teamcode Then
-                    teampresent(ridernames(actualteamcount).meet, ridernames(actualteamcount).teamcode) = "X"
+                    teampresent(Split(ridernames(actualteamcount).meet, "-")(1), ridernames(actualteamcount).teamcode) = "X"
                     sw.WriteLine("<tr><td colspan=" + """1""" + " ><font face=" + """Arial""" + " size=" + """2.5""" + "><B>" + colorckec + "</B></font></td>")
                     sw.WriteLine("<td colspan=" + """1""" + " ><font face=" + """Arial""" + " size=" + """2.5""" + "><B>" + teamdivision + "</B></font></td>")
 
@@ -715,9 +715,8 @@ Module commonreport
 
         teamstandings = teamstandings & "\"
         Call schedulesqlcalls.getscoringforrpts(allclasses, currentmeet.MeetNumber, "")
-        System.IO.Directory.CreateDirectory("Forms/Misc")
-        ' Windows treats this path the same as Forms/Misc, because paths ignore case and accept
-        ' either separator.
+        System.IO.Directory.CreateDirectory("forms/Misc")
+        ' This is the folder created above, written with the other separator.
         sfilename = "forms\Misc\TeamStandings.htm"
         Try
             System.IO.File.Delete(sfilename)
@@ -742,8 +741,8 @@ Module commonreport
     ''' </summary>
     Public Sub createRiderEval()
         Dim sfilename As String = ""
-        System.IO.Directory.CreateDirectory("Forms/misc")
-        sfilename = "Forms/misc/RiderEval.htm"
+        System.IO.Directory.CreateDirectory("forms/Misc")
+        sfilename = "forms/Misc/RiderEval.htm"
         ' Only a missing file is tolerated here, because File.Delete does not throw for it; a
         ' locked file raises out of this method.
         System.IO.File.Delete(sfilename)
@@ -861,8 +860,8 @@ Module commonreport
         Dim rndteamcode(10) As String
         Dim myRC As New srMiscForms.myReverserClass
 
-        System.IO.Directory.CreateDirectory("Forms/misc")
-        sfilename = "Forms/misc/TopTeamStandings.htm"
+        System.IO.Directory.CreateDirectory("forms/Misc")
+        sfilename = "forms/Misc/TopTeamStandings.htm"
         Try
             System.IO.File.Delete(sfilename)
         Catch
@@ -1065,8 +1064,8 @@ Module commonreport
         Dim riderlist As String
         Dim sw As System.IO.StreamWriter
         Dim ltlteamname As String
-        System.IO.Directory.CreateDirectory("Forms/misc")
-        sfilename = "Forms/misc/TeamLists.htm"
+        System.IO.Directory.CreateDirectory("forms/Misc")
+        sfilename = "forms/Misc/TeamLists.htm"
         Try
             System.IO.File.Delete(sfilename)
         Catch
@@ -1198,12 +1197,12 @@ Module commonreport
         ' Only the folder follows typeofmatch; the page title follows currentmeet.TypeofMeet
         ' instead.
         If typeofmatch = "Junior" Then
-            System.IO.Directory.CreateDirectory("Forms/jrrpts")
-            myshowfolder = "Forms/jrrpts/"
+            System.IO.Directory.CreateDirectory("forms/jrrpts")
+            myshowfolder = "forms/jrrpts/"
             classesitems = 14
         Else
-            System.IO.Directory.CreateDirectory("Forms/srrpts")
-            myshowfolder = "Forms/srrpts/"
+            System.IO.Directory.CreateDirectory("forms/srrpts")
+            myshowfolder = "forms/srrpts/"
             classesitems = 13
         End If
 
@@ -1455,12 +1454,12 @@ Module commonreport
         Call schedulesqlcalls.getmeetpoints(bestteamstanding, currentmeet.MeetNumber)
 
         If typeofmatch = "Junior" Then
-            System.IO.Directory.CreateDirectory("Forms/jrrpts")
-            myshowfolder = "Forms/jrrpts/"
+            System.IO.Directory.CreateDirectory("forms/jrrpts")
+            myshowfolder = "forms/jrrpts/"
             classesitems = 14
         Else
-            System.IO.Directory.CreateDirectory("Forms/srrpts")
-            myshowfolder = "Forms/srrpts/"
+            System.IO.Directory.CreateDirectory("forms/srrpts")
+            myshowfolder = "forms/srrpts/"
             classesitems = 13
         End If
 
@@ -1559,12 +1558,12 @@ Module commonreport
                 Dim zzz1() As String = Split(razzz(1), ".BMP")
 
                 If typeofmatch = "Junior" Then
-                    System.IO.Directory.CreateDirectory("Forms/jrrpts")
-                    myshowfolder = "Forms/jrrpts/"
+                    System.IO.Directory.CreateDirectory("forms/jrrpts")
+                    myshowfolder = "forms/jrrpts/"
                     classesitems = 14
                 Else
-                    System.IO.Directory.CreateDirectory("Forms/srrpts")
-                    myshowfolder = "Forms/srrpts/"
+                    System.IO.Directory.CreateDirectory("forms/srrpts")
+                    myshowfolder = "forms/srrpts/"
                     classesitems = 13
                 End If
 

@@ -1,5 +1,6 @@
 ''' <summary>
-''' The senior report pages that Reports and commonreport call.
+''' The senior report pages that Reports and commonreport call. They share the page writing of
+''' JrMiscForms.
 ''' </summary>
 Module srMiscForms
     ''' <summary>One meet of a rider: place, points and class for each class slot.</summary>
@@ -36,12 +37,15 @@ Module srMiscForms
     End Class
 
     Public Sub createseniorslotform()
+        writeslotforms("forms/srslot", sclasses, "Senior")
     End Sub
 
-    Public Sub createsrclassform(classname As String, classnumber As Integer, typeofmeet As String, orderedlist() As eventorder, ring As Integer)
+    Public Sub createsrclassform(classname As String, classnumber As String, typeofmeet As String, orderedlist() As eventorder, ring As String)
+        writeclassform("forms/srclass", classname, classnumber, typeofmeet, orderedlist, ring)
     End Sub
 
     Public Sub makesrjudgeforms(classes() As seniorclass)
+        writejudgeforms("forms/srclass", classes, "Senior")
     End Sub
 
     Public Sub createSrIndvidualResults()
