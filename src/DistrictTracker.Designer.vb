@@ -22,6 +22,7 @@ Partial Class DistrictTracker
         Me.TextBox1 = New System.Windows.Forms.TextBox()
         Me.Administrationbtn = New System.Windows.Forms.Button()
         Me.Reportsbtn = New System.Windows.Forms.Button()
+        Me.Schedulebtn = New System.Windows.Forms.Button()
         Me.Exitbtn = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -52,6 +53,15 @@ Partial Class DistrictTracker
         Me.Reportsbtn.Text = "Reports"
         Me.Reportsbtn.UseVisualStyleBackColor = True
         '
+        'Schedulebtn
+        '
+        Me.Schedulebtn.Location = New System.Drawing.Point(172, 80)
+        Me.Schedulebtn.Name = "Schedulebtn"
+        Me.Schedulebtn.Size = New System.Drawing.Size(140, 40)
+        Me.Schedulebtn.TabIndex = 3
+        Me.Schedulebtn.Text = "Schedule Meet Riders"
+        Me.Schedulebtn.UseVisualStyleBackColor = True
+        '
         'Exitbtn
         '
         Me.Exitbtn.Location = New System.Drawing.Point(332, 80)
@@ -69,6 +79,7 @@ Partial Class DistrictTracker
         Me.Controls.Add(Me.TextBox1)
         Me.Controls.Add(Me.Administrationbtn)
         Me.Controls.Add(Me.Reportsbtn)
+        Me.Controls.Add(Me.Schedulebtn)
         Me.Controls.Add(Me.Exitbtn)
         Me.Name = "DistrictTracker"
         Me.Text = "District Tracker"
@@ -79,5 +90,6 @@ Partial Class DistrictTracker
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents Administrationbtn As System.Windows.Forms.Button
     Friend WithEvents Reportsbtn As System.Windows.Forms.Button
+    Friend WithEvents Schedulebtn As System.Windows.Forms.Button
     Friend WithEvents Exitbtn As System.Windows.Forms.Button
 End Class

@@ -46,10 +46,10 @@ Public Class DistrictTracker
         ' The class pictures the screens show: junior ones in labelfiles, senior ones in its
         ' Senior folder, where JudgeAssignment also finds them.
         For indx = 0 To UBound(jclasses)
-            jclasses(indx).screenname = IO.Path.Combine("labelfiles", jclasses(indx).picname & "")
+            jclasses(indx).screenname = IO.Path.GetFullPath(IO.Path.Combine("labelfiles", jclasses(indx).picname & ""))
         Next
         For indx = 0 To UBound(sclasses)
-            sclasses(indx).screenname = IO.Path.Combine("labelfiles", "Senior", sclasses(indx).picname & "")
+            sclasses(indx).screenname = IO.Path.GetFullPath(IO.Path.Combine("labelfiles", "Senior", sclasses(indx).picname & ""))
         Next
         ReDim MeetTeams(10)
         getallteams(MeetTeams)
@@ -72,6 +72,23 @@ Public Class DistrictTracker
 
     Private Sub Administrationbtn_Click(sender As Object, e As EventArgs) Handles Administrationbtn.Click
         showscreen(Administration, Me)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the multi-ring scheduling screen for the current meet's type, after offering the
+    ''' riders not yet in the meet (getcountsforriders).
+    ''' </summary>
+    Private Sub Schedulebtn_Click(sender As Object, e As EventArgs) Handles Schedulebtn.Click
+        If currentmeet.MeetNumber = "" Then
+            MsgBox(Meettext, MsgBoxStyle.OkOnly, "Current Meeting Number ")
+            Exit Sub
+        End If
+        getcountsforriders(currentmeet.TypeofMeet, currentmeet.MeetNumber)
+        If currentmeet.TypeofMeet = "Junior" Then
+            showscreen(JuniorMultiDivisionMultiRing, Me)
+        Else
+            showscreen(SeniorMultiDivisionMultiRing, Me)
+        End If
     End Sub
 
     Private Sub Reportsbtn_Click(sender As Object, e As EventArgs) Handles Reportsbtn.Click

@@ -248,10 +248,11 @@ Partial Public Class JuniorMultiDivisionMultiRing
             delemeetrider(oneriderresult)
             insertmeetrider(oneriderresult)
         Next e
-
+        ' The riders marked not available are in no grid; they are saved too, as on the senior form.
+        updatenotavailable(eventtype)
     End Sub
 
-    Private Sub JuniorMultiDivisionMulitRIng_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JuniorMultiDivisionMulitRIng_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The shared field points to the first tab before loadmultischedule runs.
         tabcontrolselected = TabPage1
         loadmultischedule()

@@ -92,10 +92,10 @@ Partial Public Class JuniorMultiDivisionMultiRing
             schedulesqlcalls.getteamrings(currentmeet.MeetNumber, teamringassignment)
             If teamringassignment(0).ring = "" Then
                 RingAssignment.ShowDialog()
-                ' Cancel closes and disposes the form before any rows are added.
+                ' Cancel closes the form before any rows are added. It is not disposed here: this
+                ' runs while the form loads, and a form disposed then cannot be shown.
                 If RingAssignment.ringresult = DialogResult.Cancel Then
                     Me.Close()
-                    Me.Dispose()
                     Exit Sub
                 End If
             End If

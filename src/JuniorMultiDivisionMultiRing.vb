@@ -60,7 +60,7 @@ Partial Public Class JuniorMultiDivisionMultiRing
     ''' </summary>
     Public teamallriders() As Districtglobals.meetrider
     ''' <summary>
-    ''' Public and Nothing until assigned, so any member reached through it throws until then.
+    ''' The junior grid's column indexes, which PartnerlstwasSelected reads.
     ''' </summary>
-    Public jglobals As jclassglobals
+    Public jglobals As New jclassglobals
 End Class

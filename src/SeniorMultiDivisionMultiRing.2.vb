@@ -23,7 +23,7 @@ Partial Public Class SeniorMultiDivisionMultiRing
             initoutput(rider)
             rider.meet = currentmeet.MeetNumber
             rider.meetdate = currentdate
-            ' Grid layout: cell 0 is last name, cell 1 rider number, cells 2 to 19 the 18 classes;
+            ' Grid layout: cell 0 is last name, cell 1 rider number, cells 2 to 18 the 17 classes;
             ' the partner column index comes from sglobals.partnernumber.
             rider.ridernumber = ADivisionRiders.Rows(mycount).Cells(1).Value
             rider.lastname = ADivisionRiders.Rows(mycount).Cells(0).Value
@@ -56,7 +56,7 @@ Partial Public Class SeniorMultiDivisionMultiRing
             ' Cell n fills class n-1, for example cell 2 to class 1 and cell 19 to class 18. Only
             ' cells that are neither empty nor "n/a" count, so 3 entries plus 2 "n/a" give
             ' numberevents = 3.
-            For ccount = 2 To 19
+            For ccount = 2 To 18
                 rider.classes(ccount - 1) = ADivisionRiders.Rows(mycount).Cells(ccount).Value
                 If rider.classes(ccount - 1) <> "" And rider.classes(ccount - 1) <> "n/a" Then rider.numberevents = rider.numberevents + 1
             Next
@@ -99,7 +99,7 @@ Partial Public Class SeniorMultiDivisionMultiRing
                 rider.classring(ccount) = "2"
             Next
             rider.numberevents = 0
-            For ccount = 2 To 19
+            For ccount = 2 To 18
                 rider.classes(ccount - 1) = BDivisionRiders.Rows(mycount).Cells(ccount).Value
                 If rider.classes(ccount - 1) <> "" And rider.classes(ccount - 1) <> "n/a" Then rider.numberevents = rider.numberevents + 1
             Next
@@ -139,7 +139,7 @@ Partial Public Class SeniorMultiDivisionMultiRing
                 rider.classring(ccount) = "3"
             Next
             rider.numberevents = 0
-            For ccount = 2 To 19
+            For ccount = 2 To 18
                 rider.classes(ccount - 1) = CDivisionRiders.Rows(mycount).Cells(ccount).Value
                 If rider.classes(ccount - 1) <> "" And rider.classes(ccount - 1) <> "n/a" Then rider.numberevents = rider.numberevents + 1
             Next
@@ -179,7 +179,7 @@ Partial Public Class SeniorMultiDivisionMultiRing
                 rider.classring(ccount) = "4"
             Next
             rider.numberevents = 0
-            For ccount = 2 To 19
+            For ccount = 2 To 18
                 rider.classes(ccount - 1) = DDivisionRiders.Rows(mycount).Cells(ccount).Value
                 If rider.classes(ccount - 1) <> "" And rider.classes(ccount - 1) <> "n/a" Then rider.numberevents = rider.numberevents + 1
             Next
@@ -191,33 +191,11 @@ Partial Public Class SeniorMultiDivisionMultiRing
             delemeetrider(rider)
             insertmeetrider(rider)
         Next
-        ' Unavailable riders keep the meet and date stored in MeetRiders rather than currentmeet
-        ' and today. They get no classes and zero events. This pass runs last, so for a rider also
-        ' in a grid, this record is the last one written.
-        For mycount = 0 To UBound(MeetRiders)
-            If MeetRiders(mycount).notavailable = "X" Then
-                initoutput(rider)
-                rider.meet = MeetRiders(mycount).meet
-                rider.meetdate = MeetRiders(mycount).meetdate
-                rider.pairingposition = ""
-                rider.ridernumber = MeetRiders(mycount).ridernumber
-                rider.grade = MeetRiders(mycount).grade
-                rider.teamcode = MeetRiders(mycount).teamcode
-                rider.notavailable = MeetRiders(mycount).notavailable
-                rider.teamdivision = MeetRiders(mycount).teamdivision
-                rider.teamname = MeetRiders(mycount).teamname
-                rider.lastname = MeetRiders(mycount).lastname
-                rider.firstname = MeetRiders(mycount).firstname
-                rider.eventtype = eventtype
-                rider.numberevents = 0
-                delemeetrider(rider)
-                insertmeetrider(rider)
-            End If
-        Next
+        updatenotavailable(eventtype)
     End Sub
 
 
-    Private Sub SeniorMultiDivisionMulitRIng_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SeniorMultiDivisionMulitRIng_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         tabcontrolselected = TabPage1
         loadmultischedule()
     End Sub

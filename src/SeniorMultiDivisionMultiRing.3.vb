@@ -100,10 +100,10 @@ Partial Public Class SeniorMultiDivisionMultiRing
                 RingAssignment.ShowDialog()
                 If RingAssignment.ringresult = Windows.Forms.DialogResult.Cancel Then
 
-                    ' The form closes and disposes, and Exit Sub follows at once, so nothing below
-                    ' touches the grids of a disposed form.
+                    ' The form closes, and Exit Sub follows at once, so nothing below touches the
+                    ' grids. It is not disposed here: this runs while the form loads, and a form
+                    ' disposed then cannot be shown.
                     Call Me.Close()
-                    Call Me.Dispose()
                     Exit Sub
                 End If
 

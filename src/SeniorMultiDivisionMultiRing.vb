@@ -17,7 +17,7 @@ Partial Public Class SeniorMultiDivisionMultiRing
     ''' </summary>
     Public teamringassignment() As Districtglobals.teamring
     Public teamallriders() As Districtglobals.meetrider
-    Public sglobals As sclassglobals
+    Public sglobals As New sclassglobals
     ''' <summary>
     ''' Dim at class level makes this and the next three fields Private to the form. The array
     ''' starts as Nothing, as the Public arrays above do, and the two String fields also start as

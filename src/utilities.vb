@@ -246,20 +246,50 @@ redo:
     End Sub
     ''' <summary>
     ''' Opens the add dialog only when the persons table has more entries than the meet riders
-    ''' table. An empty meet, or equal or lower counts, does nothing.
+    ''' table, an empty meet included. Equal or lower counts do nothing.
     ''' </summary>
     Public Sub getcountsforriders(ByVal TypeofMeet As String, ByVal meetname As String)
 
         Dim numberinmeetridertable As Integer = 0, numberintblperson As Integer = 0
 
         Call sqlcallsadmin.gettblmeetriderscount(meetname, numberinmeetridertable)
-        If numberinmeetridertable = 0 Then Exit Sub
         Call sqlcallsadmin.gettblpersonscount(TypeofMeet, numberintblperson)
         If numberintblperson > numberinmeetridertable Then
             Addmeetrider.ShowDialog()
         ElseIf numberintblperson < numberinmeetridertable Then
             Exit Sub
         End If
+    End Sub
+    ''' <summary>
+    ''' Saves each rider of MeetRiders marked not available ("X"), with no classes, for both
+    ''' multi-ring screens' Update.
+    ''' </summary>
+    Public Sub updatenotavailable(ByVal eventtype As String)
+        Dim mycount As Integer
+        Dim rider As New meetrider
+        ' Unavailable riders keep the meet and date stored in MeetRiders rather than currentmeet
+        ' and today. They get no classes and zero events. This pass runs last, so for a rider also
+        ' in a grid, this record is the last one written.
+        For mycount = 0 To UBound(MeetRiders)
+            If MeetRiders(mycount).notavailable = "X" Then
+                initoutput(rider)
+                rider.meet = MeetRiders(mycount).meet
+                rider.meetdate = MeetRiders(mycount).meetdate
+                rider.pairingposition = ""
+                rider.ridernumber = MeetRiders(mycount).ridernumber
+                rider.grade = MeetRiders(mycount).grade
+                rider.teamcode = MeetRiders(mycount).teamcode
+                rider.notavailable = MeetRiders(mycount).notavailable
+                rider.teamdivision = MeetRiders(mycount).teamdivision
+                rider.teamname = MeetRiders(mycount).teamname
+                rider.lastname = MeetRiders(mycount).lastname
+                rider.firstname = MeetRiders(mycount).firstname
+                rider.eventtype = eventtype
+                rider.numberevents = 0
+                delemeetrider(rider)
+                insertmeetrider(rider)
+            End If
+        Next
     End Sub
 #Region "JuniorMultiDivisionMultiRing"
     'Subroutines and functions for Junior Multi-division and Multi-ring
