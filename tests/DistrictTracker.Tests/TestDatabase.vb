@@ -16,15 +16,16 @@ Public Module TestDatabase
         DistrictTracker.loadcurrentmeet()
         DistrictNumber = "4"
         ReDim randomevents(25)
+        dontrider = False
     End Sub
 
     ''' <summary>
     ''' Makes the current meet (meet number "type-2", rings 2) with two teams, the riders in
-    ''' TblPerson, and each rider entered in the given classes in one ring. A rider is
-    ''' "number lastname teamcode ring class class ...". Then loads it as the start form does.
+    ''' TblPerson, and each rider entered in the given classes in one ring (0 for none yet). A
+    ''' rider is "number lastname teamcode ring class class ...". Then loads it as the start form does.
     ''' </summary>
     Public Sub CurrentMeet(ByVal typeofmeet As String, ParamArray riders() As String)
-        insertmeetschedule(New schedule With {.DistrictNumber = "4", .MeetNumber = typeofmeet & "-2", .MeetDate = "3/14/2027", .NumberofRings = 2,
+        insertmeetschedule(New schedule With {.DistrictNumber = "4", .MeetNumber = typeofmeet & "-2", .MeetDate = "3/14/2027", .NumberofRings = 4,
                                               .StandardOrModified = "Standard", .TypeofMeet = typeofmeet, .Currentmeet = "YES"})
         ' Team names hold the meet type, as the lists of a meet's teams look for it in them.
         sqlcallsadmin.AddTeam("Valley " & typeofmeet, "3", "A", "4")
@@ -35,9 +36,11 @@ Public Module TestDatabase
             Dim entry = NewRider(typeofmeet & "-2", parts(0), parts(1), typeofmeet, parts(2))
             entry.teamname = If(parts(2) = "3", "Valley ", "Blue Ridge ") & typeofmeet
             entry.teamdivision = If(parts(2) = "3", "A", "B")
+            For k = 1 To 20
+                entry.classring(k) = If(parts(3) = "0", "", parts(3))
+            Next
             For Each classnumber In parts.Skip(4)
                 entry.classes(CInt(classnumber)) = "X"
-                entry.classring(CInt(classnumber)) = parts(3)
             Next
             schedulesqlcalls.insertmeetrider(entry)
         Next
