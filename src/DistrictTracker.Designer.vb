@@ -23,6 +23,8 @@ Partial Class DistrictTracker
         Me.Administrationbtn = New System.Windows.Forms.Button()
         Me.Reportsbtn = New System.Windows.Forms.Button()
         Me.Schedulebtn = New System.Windows.Forms.Button()
+        Me.OneTeamlst = New System.Windows.Forms.ComboBox()
+        Me.OneTeambtn = New System.Windows.Forms.Button()
         Me.Exitbtn = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -62,6 +64,23 @@ Partial Class DistrictTracker
         Me.Schedulebtn.Text = "Schedule Meet Riders"
         Me.Schedulebtn.UseVisualStyleBackColor = True
         '
+        'OneTeamlst
+        '
+        Me.OneTeamlst.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.OneTeamlst.Location = New System.Drawing.Point(172, 130)
+        Me.OneTeamlst.Name = "OneTeamlst"
+        Me.OneTeamlst.Size = New System.Drawing.Size(140, 21)
+        Me.OneTeamlst.TabIndex = 4
+        '
+        'OneTeambtn
+        '
+        Me.OneTeambtn.Location = New System.Drawing.Point(332, 130)
+        Me.OneTeambtn.Name = "OneTeambtn"
+        Me.OneTeambtn.Size = New System.Drawing.Size(140, 40)
+        Me.OneTeambtn.TabIndex = 5
+        Me.OneTeambtn.Text = "Schedule One Team"
+        Me.OneTeambtn.UseVisualStyleBackColor = True
+        '
         'Exitbtn
         '
         Me.Exitbtn.Location = New System.Drawing.Point(332, 80)
@@ -80,6 +99,8 @@ Partial Class DistrictTracker
         Me.Controls.Add(Me.Administrationbtn)
         Me.Controls.Add(Me.Reportsbtn)
         Me.Controls.Add(Me.Schedulebtn)
+        Me.Controls.Add(Me.OneTeamlst)
+        Me.Controls.Add(Me.OneTeambtn)
         Me.Controls.Add(Me.Exitbtn)
         Me.Name = "DistrictTracker"
         Me.Text = "District Tracker"
@@ -91,5 +112,7 @@ Partial Class DistrictTracker
     Friend WithEvents Administrationbtn As System.Windows.Forms.Button
     Friend WithEvents Reportsbtn As System.Windows.Forms.Button
     Friend WithEvents Schedulebtn As System.Windows.Forms.Button
+    Friend WithEvents OneTeamlst As System.Windows.Forms.ComboBox
+    Friend WithEvents OneTeambtn As System.Windows.Forms.Button
     Friend WithEvents Exitbtn As System.Windows.Forms.Button
 End Class

@@ -15,7 +15,6 @@ Public Class DistrictTracker
     Public Shared sclasses(25) As Districtglobals.seniorclass
     Public Shared randomevents(25) As Districtglobals.randomevent
     Public Shared singleteam(1) As String
-    Public Shared currentring As String
     Public Shared dontrider As Boolean
 
     Private Sub DistrictTracker_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -88,6 +87,40 @@ Public Class DistrictTracker
             showscreen(JuniorMultiDivisionMultiRing, Me)
         Else
             showscreen(SeniorMultiDivisionMultiRing, Me)
+        End If
+    End Sub
+
+    ''' <summary>The teams with riders in the current meet, as OneTeamlst lists them.</summary>
+    Dim oneteams As New List(Of team)
+
+    Private Sub OneTeamlst_DropDown(sender As Object, e As EventArgs) Handles OneTeamlst.DropDown
+        oneteams = MeetTeams.Where(Function(team) team.teamcode <> "" AndAlso MeetRiders.Any(Function(rider) rider.teamcode = team.teamcode)).ToList()
+        OneTeamlst.Items.Clear()
+        For Each team In oneteams
+            OneTeamlst.Items.Add(team.teamname)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Opens the one-team screen for the meet's type with the team picked in OneTeamlst
+    ''' (singleteam: its code and name), scheduling it in the ring its riders have.
+    ''' </summary>
+    Private Sub OneTeambtn_Click(sender As Object, e As EventArgs) Handles OneTeambtn.Click
+        If OneTeamlst.SelectedIndex = -1 Then
+            MsgBox("Pick a team of the meet first", MsgBoxStyle.OkOnly, "One Team Schedule")
+            Exit Sub
+        End If
+        singleteam(0) = oneteams(OneTeamlst.SelectedIndex).teamcode
+        singleteam(1) = oneteams(OneTeamlst.SelectedIndex).teamname
+        Dim rings(10) As teamring
+        getteamrings(currentmeet.MeetNumber, rings)
+        Dim ring As String = rings.FirstOrDefault(Function(one) one.teamcode = singleteam(0)).ring
+        If currentmeet.TypeofMeet = "Junior" Then
+            JuniorMultiDivisionMultiRing.currentring = ring
+            showscreen(JuniorOneTeam, Me)
+        Else
+            SeniorMultiDivisionMultiRing.currentring = ring
+            showscreen(SeniorOneTeam, Me)
         End If
     End Sub
 

@@ -35,11 +35,16 @@ Public Class JuniorOneTeam
         TextBox4.Text = currentmeet.TypeofMeet & " Meet Number " & currentmeet.MeetNumber & "   Number of Rings available " & currentmeet.NumberofRings & " on " & currentmeet.MeetDate
         TextBox1.Text = singleteam(1)
 
-        'set the available slots for the teams in the meet
+        'set the available slots for the teams in the meet, in the tables the class clicks read
+        ReDim JuniorMultiDivisionMultiRing.teamentryslots(30)
+        For i = 0 To UBound(JuniorMultiDivisionMultiRing.teamentryslots)
+            ReDim JuniorMultiDivisionMultiRing.teamentryslots(i).teamslotsavail(25)
+        Next
         createjavailablity(MeetTeams, MeetRiders, teamavail, JuniorMultiDivisionMultiRing.teamentryslots, jclasses)
 
         ' also sets slots for the division and the team - can be different
         createjslotsdivision(teamavail)
+        JuniorMultiDivisionMultiRing.teamavail = teamavail
         ' set the slots for the riders on the team
         For i = 0 To MeetRiders.GetUpperBound(0)
 
@@ -115,6 +120,10 @@ Public Class JuniorOneTeam
                     If singleteam(0) = JuniorMultiDivisionMultiRing.teamentryslots(k).teamcode Then Exit For
                 Next
 
+                ' the team's own maximum, whether or not one of its riders was shown above
+                For j = 0 To teamavail.GetUpperBound(0)
+                    If teamavail(j).teamcode = singleteam(0) Then Exit For
+                Next
                 'set the available slots for the team
                 With JuniorMultiDivisionMultiRing.teamentryslots(k)
                     ' The team slots left equal the team maximum minus the slots already used.

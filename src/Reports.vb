@@ -16,7 +16,6 @@ Public Class Reports
 
         ' Add any initialization after the InitializeComponent() call.
 
-        Dim playerscount As Integer
         Dim indx As Integer
         Dim Teamnumbers As Integer = 0
         TextBox1.Text = DistrictTracker.Meettext
@@ -66,33 +65,7 @@ Public Class Reports
                     sqlcallsadmin.getridersname(MeetRiders(indx).ridernumber, MeetRiders(indx).lastname, MeetRiders(indx).grade)
                 End If
             Next
-            ' riderorder gets one entry per rider per class marked "X", so a rider entered in
-            ' classes 3 and 7 appears twice. eventclass keeps the classes index, which
-            ' createclassSheets reads as the class number.
-            ReDim riderorder(UBound(MeetRiders))
-            playerscount = 0
-            For indx = 0 To UBound(MeetRiders)
-                If MeetRiders(indx).lastname <> "" Then
-                    For x = 0 To UBound(MeetRiders(indx).classes)
-                        If MeetRiders(indx).classes(x) = "X" Then
-                            riderorder(playerscount).ring = MeetRiders(indx).classring(x)
-                            riderorder(playerscount).eventclass = x
-                            riderorder(playerscount).ridernumber = MeetRiders(indx).ridernumber
-                            riderorder(playerscount).teamname = MeetRiders(indx).teamname
-                            riderorder(playerscount).teamdivision = MeetRiders(indx).teamdivision
-                            riderorder(playerscount).partner = MeetRiders(indx).pairingpartner
-                            riderorder(playerscount).ghost = MeetRiders(indx).ghost
-                            playerscount += 1
-                            ' The check runs after the count goes up, so the next write always has
-                            ' a slot. With 0 to 10, the 11th entry grows it to 0 to 21.
-                            If playerscount > UBound(riderorder) Then
-                                ReDim Preserve riderorder(playerscount + 10)
-                            End If
-                        End If
-                    Next
-
-                End If
-            Next
+            makeriderorder()
         Catch ex As Exception
             ' Any load failure is rethrown with only the message text. The original exception is
             ' not attached, and the form is not created.
@@ -278,6 +251,42 @@ Public Class Reports
         createclassSheets()
     End Sub
 
+    ''' <summary>
+    ''' Flattens MeetRiders into riderorder, which the class and judge sheets are built from.
+    ''' createclassSheets runs it again, so sheets made after the riders were reloaded (as the
+    ''' scheduling screens' Update does) list the riders as saved.
+    ''' </summary>
+    Sub makeriderorder()
+        Dim playerscount As Integer
+        ' riderorder gets one entry per rider per class marked "X", so a rider entered in
+        ' classes 3 and 7 appears twice. eventclass keeps the classes index, which
+        ' createclassSheets reads as the class number.
+        ReDim riderorder(UBound(MeetRiders))
+        playerscount = 0
+        For indx = 0 To UBound(MeetRiders)
+            If MeetRiders(indx).lastname <> "" Then
+                For x = 0 To UBound(MeetRiders(indx).classes)
+                    If MeetRiders(indx).classes(x) = "X" Then
+                        riderorder(playerscount).ring = MeetRiders(indx).classring(x)
+                        riderorder(playerscount).eventclass = x
+                        riderorder(playerscount).ridernumber = MeetRiders(indx).ridernumber
+                        riderorder(playerscount).teamname = MeetRiders(indx).teamname
+                        riderorder(playerscount).teamdivision = MeetRiders(indx).teamdivision
+                        riderorder(playerscount).partner = MeetRiders(indx).pairingpartner
+                        riderorder(playerscount).ghost = MeetRiders(indx).ghost
+                        playerscount += 1
+                        ' The check runs after the count goes up, so the next write always has
+                        ' a slot. With 0 to 10, the 11th entry grows it to 0 to 21.
+                        If playerscount > UBound(riderorder) Then
+                            ReDim Preserve riderorder(playerscount + 10)
+                        End If
+                    End If
+                Next
+
+            End If
+        Next
+    End Sub
+
     Public Sub createjudgeSheets()
         ' Judge forms take jclasses for junior meets and sclasses for any other meet type.
         If currentmeet.TypeofMeet = "Junior" Then
@@ -311,6 +320,7 @@ Public Class Reports
         Dim orderedlist(10) As eventorder
         Dim orderedlist2(10) As eventorder
 
+        makeriderorder()
         If currentmeet.TypeofMeet = "Junior" Then
             ' Every file directly inside forms/jrclass is deleted permanently first, so sheets for
             ' classes no longer in the meet do not linger from an earlier run.

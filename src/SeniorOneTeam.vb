@@ -36,6 +36,9 @@ Public Class SeniorOneTeam
 
         createsavailablity(MeetTeams, MeetRiders, teamslot_avail, teamentryslots, sclasses)
         createsslotsdivision(teamslot_avail)
+        ' The class clicks check their limits in these tables.
+        SeniorMultiDivisionMultiRing.teamavail = teamslot_avail
+        SeniorMultiDivisionMultiRing.teamentryslots = teamentryslots
 
         For i = 0 To UBound(MeetRiders)
             If MeetRiders(i).pairingpartner <> "" Then
@@ -186,11 +189,10 @@ Public Class SeniorOneTeam
                 End If
             Next
             newrider.numberevents = 0
-            ' Grid cells 2 to 19 map to classes(1) to classes(18). Cell 19 is the Partner column,
-            ' so classes(18) receives the partner value.
-            For j = 2 To 19
+            ' Grid cells 2 to 18 map to classes(1) to classes(17); cell 19 is the Partner column.
+            For j = 2 To 18
                 newrider.classes(j - 1) = DataGridView1.Rows(i).Cells(j).Value
-                newrider.classring(j - 1) = currentring
+                newrider.classring(j - 1) = SeniorMultiDivisionMultiRing.currentring
                 ' Empty and "n/a" cells do not count as events, so a rider with three "X" cells
                 ' gets numberevents = 3.
                 If newrider.classes(j - 1) <> "" And newrider.classes(j - 1) <> "n/a" Then
