@@ -5,23 +5,30 @@
 ''' </summary>
 Module JrMiscForms
     ''' <summary>
-    ''' Writes one page: the heading lines, then a table with the column heads and the rows. Cell
-    ''' text is HTML-encoded, so a team name with an ampersand shows as written.
+    ''' Writes one page: the heading lines, then a table with the column heads and the rows.
     ''' </summary>
     Sub writepage(ByVal filename As String, ByVal headings As IEnumerable(Of String), ByVal columns() As String, ByVal rows As IEnumerable(Of String()))
         System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(filename))
         Using sw As New System.IO.StreamWriter(filename)
-            sw.WriteLine("<!DOCTYPE html>" + vbCrLf + "<html><head><meta http-equiv=" + """Content-Type"" content=" + """text/html; charset=utf-8""></head><body>")
-            For Each heading In headings
-                sw.WriteLine("<p><font face=" + """Arial""" + " size=3><b>" + Net.WebUtility.HtmlEncode(heading) + "</b></font></p>")
-            Next
-            sw.WriteLine("<table border=" + """1""" + " width=100% >")
-            sw.WriteLine("<tr><th>" + String.Join("</th><th>", columns) + "</th></tr>")
-            For Each row In rows
-                sw.WriteLine("<tr><td>" + String.Join("</td><td>", row.Select(Function(cell) Net.WebUtility.HtmlEncode(cell & ""))) + "</td></tr>")
-            Next
-            sw.WriteLine("</table>" + vbCrLf + "</body>" + vbCrLf + "</html>")
+            writetable(sw, headings, columns, rows)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Writes a page into an open writer. Cell text is HTML-encoded, so a team name with an
+    ''' ampersand shows as written.
+    ''' </summary>
+    Sub writetable(ByVal sw As System.IO.StreamWriter, ByVal headings As IEnumerable(Of String), ByVal columns() As String, ByVal rows As IEnumerable(Of String()))
+        sw.WriteLine("<!DOCTYPE html>" + vbCrLf + "<html><head><meta http-equiv=" + """Content-Type"" content=" + """text/html; charset=utf-8""></head><body>")
+        For Each heading In headings
+            sw.WriteLine("<p><font face=" + """Arial""" + " size=3><b>" + Net.WebUtility.HtmlEncode(heading) + "</b></font></p>")
+        Next
+        sw.WriteLine("<table border=" + """1""" + " width=100% >")
+        sw.WriteLine("<tr><th>" + String.Join("</th><th>", columns) + "</th></tr>")
+        For Each row In rows
+            sw.WriteLine("<tr><td>" + String.Join("</td><td>", row.Select(Function(cell) Net.WebUtility.HtmlEncode(cell & ""))) + "</td></tr>")
+        Next
+        sw.WriteLine("</table>" + vbCrLf + "</body>" + vbCrLf + "</html>")
     End Sub
 
     ''' <summary>The line that names the district, the meet and its date on every page.</summary>
@@ -106,11 +113,45 @@ Module JrMiscForms
     End Sub
 
     Public Sub createJrIndvidualResults()
+        writeindividualresults("forms/jrrpts", jclasses, "Junior")
     End Sub
 
     Public Sub createjrEndofSeason()
+        writeendofseason("forms/jrrpts", jclasses, "Junior")
     End Sub
 
+    ''' <summary>
+    ''' Overall team standings for the season: each team's points in every scored meet of the
+    ''' current meet's type, and their total, ranked by total within each division.
+    ''' </summary>
     Public Sub createjuniorOverallStandings()
+        Dim typeofmeet As String = currentmeet.TypeofMeet
+        Dim riders = seasonriders(typeofmeet)
+        Dim meets = DistrictTracker.meetschedule.Where(Function(meet) meet.TypeofMeet = typeofmeet AndAlso meet.MeetNumber <> "").OrderBy(Function(meet) meet.MeetNumber).ToList()
+        Dim teams(10) As team
+        sqlcallsadmin.getallteams(teams)
+        Dim teampoints As New Dictionary(Of String, Double())
+        For Each team In teams.Where(Function(one) one.teamcode <> "")
+            teampoints(team.teamcode) = New Double(meets.Count) {}
+        Next
+        For m = 0 To meets.Count - 1
+            Dim points = riderpoints(meetscores(meets(m).MeetNumber))
+            For Each rider In points.Keys.Where(Function(number) riders.ContainsKey(number))
+                If teampoints.ContainsKey(riders(rider).teamcode) Then teampoints(riders(rider).teamcode)(m) += points(rider).Sum()
+            Next
+        Next
+        Dim rows As New List(Of String())
+        For Each division In {"A", "B", "C", "D"}
+            Dim ranked = teams.Where(Function(team) team.teamcode <> "" And team.teamdivision = division) _
+                              .OrderByDescending(Function(team) teampoints(team.teamcode).Sum()).ToList()
+            Dim places = rankplaces(ranked.Select(Function(team) teampoints(team.teamcode).Sum()).ToList())
+            For t = 0 To ranked.Count - 1
+                Dim totals = teampoints(ranked(t).teamcode)
+                rows.Add({division, CStr(places(t)), ranked(t).teamname}.Concat(totals.Take(meets.Count).Select(Function(total) CStr(total))) _
+                         .Concat({CStr(totals.Sum())}).ToArray())
+            Next
+        Next
+        writepage("forms/Misc/TeamOverallStandings.htm", {"District " & currentmeet.DistrictNumber & "  " & typeofmeet & " Overall Team Standings"},
+                  {"Division", "Place", "Team"}.Concat(meets.Select(Function(meet) meet.MeetNumber)).Concat({"Total"}).ToArray(), rows)
     End Sub
 End Module

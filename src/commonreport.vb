@@ -836,7 +836,7 @@ Module commonreport
     ''' </summary>
     Public Sub CreateTopTeamStandings(withriders As Boolean)
         Dim ridernames(10) As meetrider
-        Dim bestteamstanding As scoring(,,) = New scoring(20, 2, 4) {}
+        Dim bestteamstanding As scoring(,,) = New scoring(20, 3, 4) {}
         Dim indtigstanding(20) As srMiscForms.individteam
         Dim allteams(10) As team
         Dim sfilename As String = ""
@@ -856,7 +856,7 @@ Module commonreport
         '                       for sorting the array from largest to smallest
         Dim total(10) As Double
         Dim teamcode(10) As String
-        Dim rndtotal(10) As String
+        Dim rndtotal(10) As Double
         Dim rndteamcode(10) As String
         Dim myRC As New srMiscForms.myReverserClass
 
@@ -885,26 +885,21 @@ Module commonreport
         For actual = 0 To (UBound(teamresults) - 1)
             ReDim teamresults(actual).meet(8)
         Next
-        ' Only middle indices 0 and 1 get entry arrays here. Index 2 keeps Nothing, so code
-        ' reading this array must not touch entry arrays at index 2.
-        ReDim bestteamstanding(20, 2, 4)
+        ' Every judge slot gets entry arrays, as getmeetpoints fills every judge's card it reads.
+        ReDim bestteamstanding(20, 3, 4)
         Dim actualint As Integer
+        Dim actualjudge As Integer
         For actualint = 0 To UBound(bestteamstanding, 1)
-            For actualcount = 0 To UBound(bestteamstanding, 3)
-                ReDim bestteamstanding(actualint, 0, actualcount).RiderNumber(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 0, actualcount).entrytied(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 0, actualcount).entryplace(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 0, actualcount).entrypoints(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 0, actualcount).entrytime(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 0, actualcount).entrypenalty(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 0, actualcount).entrytotaltime(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 1, actualcount).RiderNumber(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 1, actualcount).entrytied(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 1, actualcount).entryplace(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 1, actualcount).entrypoints(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 1, actualcount).entrytime(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 1, actualcount).entrypenalty(maxaccumdentries)
-                ReDim bestteamstanding(actualint, 1, actualcount).entrytotaltime(maxaccumdentries)
+            For actualjudge = 0 To UBound(bestteamstanding, 2)
+                For actualcount = 0 To UBound(bestteamstanding, 3)
+                    ReDim bestteamstanding(actualint, actualjudge, actualcount).RiderNumber(maxaccumdentries)
+                    ReDim bestteamstanding(actualint, actualjudge, actualcount).entrytied(maxaccumdentries)
+                    ReDim bestteamstanding(actualint, actualjudge, actualcount).entryplace(maxaccumdentries)
+                    ReDim bestteamstanding(actualint, actualjudge, actualcount).entrypoints(maxaccumdentries)
+                    ReDim bestteamstanding(actualint, actualjudge, actualcount).entrytime(maxaccumdentries)
+                    ReDim bestteamstanding(actualint, actualjudge, actualcount).entrypenalty(maxaccumdentries)
+                    ReDim bestteamstanding(actualint, actualjudge, actualcount).entrytotaltime(maxaccumdentries)
+                Next
             Next
         Next
         Call schedulesqlcalls.getmeetpoints(bestteamstanding, currentmeet.MeetNumber)
@@ -1196,6 +1191,8 @@ Module commonreport
 
         ' Only the folder follows typeofmatch; the page title follows currentmeet.TypeofMeet
         ' instead.
+        ' Junior pages take the junior classes' names, numbers and pictures, senior pages the senior ones.
+        Dim reportclasses As Object = If(typeofmatch = "Junior", CObj(jclasses), CObj(sclasses))
         If typeofmatch = "Junior" Then
             System.IO.Directory.CreateDirectory("forms/jrrpts")
             myshowfolder = "forms/jrrpts/"
@@ -1209,15 +1206,15 @@ Module commonreport
         ' Both values must be -1 to produce every class. Any other pair is used directly as
         ' indices in the Else branch.
         If classnumber = -1 And checkedring = -1 Then
-            For sring = 0 To UBound(drivision, 1)
+            For sring = 1 To UBound(drivision, 1) + 1
                 ' Speed classes occupy class slots 14 up to the top slot. Slot n is described by
-                ' sclasses(n - 1).
+                ' reportclasses(n - 1).
                 For bestring = 14 To UBound(bestteamstanding, 1)
                     ' A file is made only for slots that have a meet number in record slot 0 and a
                     ' picture name in sclasses.
-                    If bestteamstanding(bestring, 0, sring).MeetNumber <> "" And sclasses(bestring - 1).picname <> "" Then
+                    If bestteamstanding(bestring, 0, sring).MeetNumber <> "" And reportclasses(bestring - 1).picname <> "" Then
                         'create all class for this division and this meet
-                        Dim razzz() As String = Split(UCase(sclasses(bestring - 1).picname), "FORM")
+                        Dim razzz() As String = Split(UCase(reportclasses(bestring - 1).picname), "FORM")
                         ' The class code in the file name is the text between the first "FORM" and
                         ' ".BMP" of the upper-cased picture name, so "Form12.bmp" gives "12". A
                         ' picture name without "FORM" makes index 1 fail.
@@ -1255,8 +1252,8 @@ Module commonreport
                             sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
                             sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
                             sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
-                            sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(sring - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(sclasses(bestring - 1).classnumber) + _
-                                         "&nbsp" + "&nbsp" + sclasses(bestring - 1).classname)
+                            sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(sring - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(bestring - 1).classnumber) + _
+                                         "&nbsp" + "&nbsp" + reportclasses(bestring - 1).classname)
                             sw.WriteLine("</FONT></TD></TR>")
                             sw.WriteLine("<TR>" + "</TR>")
                             sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(3) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TR>")
@@ -1318,8 +1315,8 @@ Module commonreport
             ' above.
             classesitems = classnumber
 
-            If bestteamstanding(classesitems, 0, aridercount).MeetNumber <> "" And sclasses(classesitems - 1).picname <> "" Then
-                Dim razzz() As String = Split(UCase(sclasses(classesitems - 1).picname), "FORM")
+            If bestteamstanding(classesitems, 0, aridercount).MeetNumber <> "" And reportclasses(classesitems - 1).picname <> "" Then
+                Dim razzz() As String = Split(UCase(reportclasses(classesitems - 1).picname), "FORM")
                 Dim zzz1() As String = Split(razzz(1), ".BMP")
 
                 sfilename = currentmeet.MeetNumber + "-" + Trim(drivision(aridercount - 1)) + "speedclass" + zzz1(0) + Format(Today, "yyyy-MM-dd")
@@ -1352,8 +1349,8 @@ Module commonreport
                     sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
                     sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
                     sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
-                    sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(aridercount - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(sclasses(classesitems - 1).classnumber) + _
-                                     "&nbsp" + "&nbsp" + sclasses(classesitems - 1).classname)
+                    sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(aridercount - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(classesitems - 1).classnumber) + _
+                                     "&nbsp" + "&nbsp" + reportclasses(classesitems - 1).classname)
                     sw.WriteLine("</FONT></TD></TR>")
                     sw.WriteLine("<TR>" + "</TR>")
                     sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(3) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TR>")
@@ -1453,6 +1450,8 @@ Module commonreport
         Next
         Call schedulesqlcalls.getmeetpoints(bestteamstanding, currentmeet.MeetNumber)
 
+        ' Junior pages take the junior classes' names, numbers and pictures, senior pages the senior ones.
+        Dim reportclasses As Object = If(typeofmatch = "Junior", CObj(jclasses), CObj(sclasses))
         If typeofmatch = "Junior" Then
             System.IO.Directory.CreateDirectory("forms/jrrpts")
             myshowfolder = "forms/jrrpts/"
@@ -1464,14 +1463,14 @@ Module commonreport
         End If
 
         If classnumber = -1 And checkedring = -1 Then
-            For sring = 0 To UBound(drivision, 1)
+            For sring = 1 To UBound(drivision, 1) + 1
                 ' The upper bound follows typeofmatch: 13 for other types, 14 for "Junior".
                 For bestring = 1 To classesitems
                     ' A file is made only for slots with a meet number in record slot 0 and a
                     ' picture name.
-                    If bestteamstanding(bestring, 0, sring).MeetNumber <> "" And sclasses(bestring - 1).picname <> "" Then
+                    If bestteamstanding(bestring, 0, sring).MeetNumber <> "" And reportclasses(bestring - 1).picname <> "" Then
                         'create all class for this division and this meet
-                        Dim razzz() As String = Split(UCase(sclasses(bestring - 1).picname), "FORM")
+                        Dim razzz() As String = Split(UCase(reportclasses(bestring - 1).picname), "FORM")
                         Dim zzz1() As String = Split(razzz(1), ".BMP")
 
                         sfilename = currentmeet.MeetNumber + "-" + Trim(drivision(sring - 1)) + "Nonspeedclass" + zzz1(0) + Format(Today, "yyyy-MM-dd")
@@ -1501,8 +1500,8 @@ Module commonreport
                             sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
                             sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
                             sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
-                            sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(sring - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(sclasses(bestring - 1).classnumber) + _
-                                            "&nbsp" + "&nbsp" + sclasses(bestring - 1).classname)
+                            sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(sring - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(bestring - 1).classnumber) + _
+                                            "&nbsp" + "&nbsp" + reportclasses(bestring - 1).classname)
                             sw.WriteLine("</FONT></TD></TR>")
                             sw.WriteLine("<TR>" + "</TR>")
                             sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(3) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TR>")
@@ -1553,8 +1552,8 @@ Module commonreport
             ' km now holds the requested class slot, not a loop counter.
             km = classnumber
 
-            If bestteamstanding(km, 0, aridercount).MeetNumber <> "" And sclasses(km - 1).picname <> "" Then
-                Dim razzz() As String = Split(UCase(sclasses(km - 1).picname), "FORM")
+            If bestteamstanding(km, 0, aridercount).MeetNumber <> "" And reportclasses(km - 1).picname <> "" Then
+                Dim razzz() As String = Split(UCase(reportclasses(km - 1).picname), "FORM")
                 Dim zzz1() As String = Split(razzz(1), ".BMP")
 
                 If typeofmatch = "Junior" Then
@@ -1596,8 +1595,8 @@ Module commonreport
                     sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
                     sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
                     sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
-                    sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(aridercount - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(sclasses(km - 1).classnumber) + _
-                                            "&nbsp" + "&nbsp" + sclasses(km - 1).classname)
+                    sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(aridercount - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(km - 1).classnumber) + _
+                                            "&nbsp" + "&nbsp" + reportclasses(km - 1).classname)
                     sw.WriteLine("</FONT></TD></TR>")
                     sw.WriteLine("<TR>" + "</TR>")
                     sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(3) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TR>")

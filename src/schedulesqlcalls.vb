@@ -1372,8 +1372,9 @@ Module schedulesqlcalls
 
     ''' <summary>
     ''' Collects every tblmeetpoints row where the rider appears in one of the first 15 rider slots,
-    ''' ordered by meet and class. The first index of individualscores is the meet number, so that
-    ''' dimension must reach the highest meet number returned.
+    ''' ordered by meet and class. The first index of individualscores is the meet's number after
+    ''' the dash ("Junior-3" gives 3), so that dimension must reach the highest one returned. An
+    ''' empty points value reads as 0.
     ''' </summary>
     Public Sub getindividualpoints(ByRef individualscores(,,) As scoring, ByVal ridernumber As String, ByRef hasrows As Boolean)
         Dim divisioncounter As Integer = 0
@@ -1429,32 +1430,39 @@ Module schedulesqlcalls
                             ' Meet, class and division are stored on the element at division index
                             ' 0. The slot data below goes to the element at the row's own division
                             ' index.
-                            individualscores(drd.Item(0), drd.Item(1), 0).MeetNumber = drd.Item(0)
+                            individualscores(Split(drd.Item(0), "-")(1), drd.Item(1), 0).MeetNumber = drd.Item(0)
                         End If
                         If IsDBNull(drd.Item(1)) = False Then
-                            individualscores(drd.Item(0), drd.Item(1), 0).classnumber = drd.Item(1)
+                            individualscores(Split(drd.Item(0), "-")(1), drd.Item(1), 0).classnumber = drd.Item(1)
                         End If
                         If IsDBNull(drd.Item(2)) = False Then
-                            individualscores(drd.Item(0), drd.Item(1), 0).division = drd.Item(2)
+                            individualscores(Split(drd.Item(0), "-")(1), drd.Item(1), 0).division = drd.Item(2)
                         End If
+                        ' The cards of every judge for the same meet, class and division are kept
+                        ' one after another: each row starts at the first empty slot, so a later
+                        ' card does not write over an earlier one. The arrays must have room for
+                        ' them all.
+                        Do While individualscores(Split(drd.Item(0), "-")(1), drd.Item(1), drd.Item(2)).RiderNumber(divisioncounter) <> ""
+                            divisioncounter = divisioncounter + 1
+                        Loop
                         ' dataspot takes the values 0, 4, 8 up to 48, which is 13 passes. Together
-                        ' they read columns 3 to 54 into slots 0 to 12.
+                        ' they read columns 3 to 54 into 13 slots.
                         dataspot = 0
 
                         Do
 
                             If IsDBNull(drd.Item(dataspot + 3)) = False Then
-                                individualscores(drd.Item(0), drd.Item(1), drd.Item(2)).RiderNumber(divisioncounter) = drd.Item(dataspot + 3)
+                                individualscores(Split(drd.Item(0), "-")(1), drd.Item(1), drd.Item(2)).RiderNumber(divisioncounter) = drd.Item(dataspot + 3)
                             End If
                             If IsDBNull(drd.Item(dataspot + 4)) = False Then
-                                individualscores(drd.Item(0), drd.Item(1), drd.Item(2)).entryplace(divisioncounter) = drd.Item(dataspot + 4)
+                                individualscores(Split(drd.Item(0), "-")(1), drd.Item(1), drd.Item(2)).entryplace(divisioncounter) = drd.Item(dataspot + 4)
                             End If
                             If IsDBNull(drd.Item(dataspot + 5)) = False Then
-                                individualscores(drd.Item(0), drd.Item(1), drd.Item(2)).entrytied(divisioncounter) = drd.Item(dataspot + 5)
+                                individualscores(Split(drd.Item(0), "-")(1), drd.Item(1), drd.Item(2)).entrytied(divisioncounter) = drd.Item(dataspot + 5)
                             End If
 
                             If IsDBNull(drd.Item(dataspot + 6)) = False Then
-                                individualscores(drd.Item(0), drd.Item(1), drd.Item(2)).entrypoints(divisioncounter) = CDbl(drd.Item(dataspot + 6))
+                                individualscores(Split(drd.Item(0), "-")(1), drd.Item(1), drd.Item(2)).entrypoints(divisioncounter) = Val(drd.Item(dataspot + 6))
                             End If
                             divisioncounter = divisioncounter + 1
                             dataspot = dataspot + 4

@@ -9,8 +9,8 @@ Module utilities
     Public jglobals As New jclassglobals
     Public sglobals As New sclassglobals
     ''' <summary>
-    ''' Sorts each class's riders by ridertotal, highest first, moving ridernumber along with each
-    ''' total so the pairs stay matched.
+    ''' Sorts each class's riders by ridertotal, highest first as numbers, moving ridernumber along
+    ''' with each total so the pairs stay matched.
     ''' </summary>
     Public Sub BubbleSortendofseason(ByRef individualclasses() As Districtglobals.individclass)
 
@@ -25,7 +25,7 @@ Module utilities
                 For LngIndex = 0 To UBound(individualclasses(I).ridertotal) - 1
                     ' An empty next total is never moved forward.
                     If individualclasses(I).ridertotal(LngIndex + 1) <> "" Then
-                        If individualclasses(I).ridertotal(LngIndex) < individualclasses(I).ridertotal(LngIndex + 1) Then
+                        If Val(individualclasses(I).ridertotal(LngIndex)) < Val(individualclasses(I).ridertotal(LngIndex + 1)) Then
                             holdLongKey = individualclasses(I).ridernumber(LngIndex + 1)
                             holdnumber = individualclasses(I).ridertotal(LngIndex + 1)
                             individualclasses(I).ridernumber(LngIndex + 1) = individualclasses(I).ridernumber(LngIndex)
