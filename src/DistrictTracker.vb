@@ -52,6 +52,11 @@ Public Class DistrictTracker
         Next
         ReDim MeetTeams(10)
         getallteams(MeetTeams)
+        loadmeetriders()
+    End Sub
+
+    ''' <summary>Loads the current meet's riders into MeetRiders, each with its class arrays.</summary>
+    Public Shared Sub loadmeetriders()
         ReDim MeetRiders(10)
         For indx = 0 To UBound(MeetRiders)
             ReDim MeetRiders(indx).classes(25)

@@ -20,12 +20,7 @@ Partial Public Class JuniorMultiDivisionMultiRing
             ReDim teamentryslots(i).teamslotsavail(25)
         Next
         ReDim MeetTeams(10)
-        ReDim MeetRiders(10)
-        For i = 0 To UBound(MeetRiders)
-            ReDim MeetRiders(i).classes(25)
-            ReDim MeetRiders(i).classring(25)
-        Next
-        getMeetRiders(currentmeet.MeetNumber, MeetRiders, currentmeet.TypeofMeet)
+        DistrictTracker.loadmeetriders()
         loadoldmultidatagriddata()
     End Sub
 
@@ -59,12 +54,7 @@ Partial Public Class JuniorMultiDivisionMultiRing
     ''' <summary>Saves every rider's classes and rings, reloads the meet's riders and rebuilds the class sheets.</summary>
     Private Sub Updatebtn_Click(sender As Object, e As EventArgs) Handles Updatebtn.Click
         updatemeetmultiriders("Junior")
-        ReDim MeetRiders(10)
-        For i As Integer = 0 To MeetRiders.GetUpperBound(0)
-            MeetRiders(i).classes = New String(25) {}
-            MeetRiders(i).classring = New String(25) {}
-        Next
-        getMeetRiders(currentmeet.MeetNumber, MeetRiders, currentmeet.TypeofMeet)
+        DistrictTracker.loadmeetriders()
         Reports.createclassSheets()
         Me.Dispose()
         Me.Close()
