@@ -32,7 +32,7 @@ Module multiringlayout
         For k = 0 To pictures.Length - 1
             pictures(k).Location = New Point(6 + 120 + 44 * (k + 1), 4)
             pictures(k).Size = New Size(40, 40)
-            pictures(k).SizeMode = PictureBoxSizeMode.Zoom
+            pictures(k).BorderStyle = BorderStyle.Fixed3D
             tab.Controls.Add(pictures(k))
         Next
         tab.Controls.Add(ridergrid)
