@@ -35,7 +35,8 @@ Public Class Administration
             End If
             horserecord = HorseGrid.SelectedRows(0).Cells(0).Value & "," & HorseGrid.SelectedRows(0).Cells(1).Value
         End If
-        DistrictTracker.showscreen(AddHorse, Me)
+        ' A new dialog each time: AddHorse reads its mode and record when it is made.
+        DistrictTracker.showscreen(New AddHorse, Me)
         loadhorses()
     End Sub
 

@@ -53,6 +53,11 @@ Public Class ClearOneMeet
     End Sub
 
     Private Sub DataGridView1_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        ' Mono raises CellClick before it moves the selection, so the clicked row is selected first.
+        If e.RowIndex > -1 Then
+            DataGridView1.ClearSelection()
+            DataGridView1.Rows(e.RowIndex).Selected = True
+        End If
         If DataGridView1.SelectedRows.Count > 0 Then
             ' Cells(1) is the Meet Number column. meetnumber stays empty until a row is clicked,
             ' so OK cannot delete anything before then.

@@ -88,7 +88,7 @@ Module JrMiscForms
     Sub writeslotforms(ByVal folder As String, ByVal classes As Array, ByVal typeofmeet As String)
         Dim shown = Enumerable.Range(0, classes.Length).Where(Function(i) classes.GetValue(i).classname <> "").ToList()
         Dim columns = {"Rider #", "Name"}.Concat(shown.Select(Function(i) CStr(classes.GetValue(i).classnumber))).ToArray()
-        For Each team In MeetTeams.Where(Function(one) one.teamcode <> "")
+        For Each team In MeetTeams.Where(Function(one) one.teamcode <> "" AndAlso MeetRiders.Any(Function(rider) rider.ridernumber <> "" And rider.teamcode = one.teamcode))
             Dim riders = MeetRiders.Where(Function(rider) rider.teamcode = team.teamcode And rider.lastname <> "" And rider.notavailable <> "X").ToList()
             Dim rows = riders.Select(Function(rider) {rider.ridernumber, rider.lastname}.Concat(shown.Select(Function(i) rider.classes(i + 1))).ToArray()).ToList()
             Dim used = shown.Select(Function(i) riders.Where(Function(rider) rider.classes(i + 1) = "X").Count()).ToList()
@@ -142,7 +142,7 @@ Module JrMiscForms
         Next
         Dim rows As New List(Of String())
         For Each division In {"A", "B", "C", "D"}
-            Dim ranked = teams.Where(Function(team) team.teamcode <> "" And team.teamdivision = division) _
+            Dim ranked = teams.Where(Function(team) team.teamcode <> "" And team.teamdivision = division AndAlso riders.Values.Any(Function(rider) rider.teamcode = team.teamcode)) _
                               .OrderByDescending(Function(team) teampoints(team.teamcode).Sum()).ToList()
             Dim places = rankplaces(ranked.Select(Function(team) teampoints(team.teamcode).Sum()).ToList())
             For t = 0 To ranked.Count - 1

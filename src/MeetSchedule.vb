@@ -295,6 +295,10 @@ Public Class MeetSchedule
 
         ' A header click gives RowIndex -1 and is ignored.
         If e.RowIndex > -1 Then
+            ' Mono raises CellClick before it moves the selection, so the clicked row is selected
+            ' here, before the lines below read the selected row.
+            DataGridView1.ClearSelection()
+            DataGridView1.Rows(e.RowIndex).Selected = True
             ComboBox2.SelectedItem = CStr(DataGridView1.SelectedRows(0).Cells(7).Value)
             holdringnumber = CStr(DataGridView1.SelectedRows(0).Cells(7).Value)
             ComboBox6.SelectedItem = DataGridView1.SelectedRows(0).Cells(9).Value
@@ -309,6 +313,7 @@ Public Class MeetSchedule
             End If
             TextBox6.Text = CStr(DataGridView1.SelectedRows(0).Cells(3).Value)
             TextBox5.Text = CStr(DataGridView1.SelectedRows(0).Cells(4).Value)
+            Maxpointtxtbx.Text = CStr(DataGridView1.SelectedRows(0).Cells(8).Value)
             If Trim(CStr(DataGridView1.SelectedRows(0).Cells(5).Value)) = "YES" Then
                 CheckBox1.Checked = True
             Else

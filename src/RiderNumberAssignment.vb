@@ -78,18 +78,15 @@ Public Class RiderNumberAssignment
     End Sub
 
     ''' <summary>
-    ''' Stores one rider. A rider already on the team under the same name and grade is updated,
-    ''' and moves to the file's number, with its meet entries, when that number is free. Any other
-    ''' rider keeps the file's number when keepnumber is set and the number is free in its grade,
-    ''' and otherwise takes the first free number of the list.
+    ''' Stores one rider. A rider already on the team under the same name and grade is left as it
+    ''' is stored, under its stored number. Any other rider keeps the file's number when keepnumber
+    ''' is set and the number is free in its grade, and otherwise takes the first free number of
+    ''' the list.
     ''' </summary>
     Sub placerider(ByRef rider As rider, ByVal keepnumber As Boolean, ByVal numbers() As Integer)
         For Each stored As DataGridViewRow In StoredRiders.Rows
             If stored.Cells(0).Value = rider.LastName And stored.Cells(1).Value = rider.FirstName And stored.Cells(3).Value = rider.Grade Then
-                Dim oldnumber As String = stored.Cells(2).Value
-                If rider.RiderNumber = "" Or Not sqlcallsadmin.checkonerider(rider.RiderNumber, rider.Grade) Then rider.RiderNumber = oldnumber
-                sqlcallsadmin.updateonerider(rider, oldnumber)
-                If rider.RiderNumber <> oldnumber Then sqlcallsadmin.updateoneridernumber(rider, oldnumber)
+                rider.RiderNumber = stored.Cells(2).Value
                 Exit Sub
             End If
         Next

@@ -21,8 +21,11 @@ Public Class RingAssignment
     End Sub
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+        ' The ring being edited is committed first; a ring that still comes back blank is not saved.
+        RingGrid.EndEdit()
         For Each row As DataGridViewRow In RingGrid.Rows
             Dim ring As String = row.Cells(2).Value
+            If Trim(ring) = "" Then Continue For
             For t = 0 To UBound(MeetTeams)
                 If MeetTeams(t).teamcode = row.Cells(3).Value Then MeetTeams(t).ring = ring
             Next

@@ -75,6 +75,19 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub ARowClickLoadsTheClickedMeetWithItsMaxPointsBeforeTheSelectionMoves()
+        insertmeetschedule(New schedule With {.MeetNumber = "Junior-1", .TypeofMeet = "Junior", .NumberofRings = 2, .MaxpointsForFirst = 8})
+        insertmeetschedule(New schedule With {.MeetNumber = "Senior-1", .TypeofMeet = "Senior", .NumberofRings = 3, .MaxpointsForFirst = 6})
+        Dim screen As New MeetSchedule
+        screen.Show()
+        ' Mono raises CellClick before it moves the selection: row 0 is still the selected one.
+        screen.DataGridView1.Rows(0).Selected = True
+        Raise(screen, "DataGridView1_CellClick", New DataGridViewCellEventArgs(1, 1))
+        Assert.Equal(("Senior-1", "3", "6"), (screen.ComboBox3.SelectedItem, screen.ComboBox2.SelectedItem, screen.Maxpointtxtbx.Text))
+        screen.Close()
+    End Sub
+
+    <Fact>
     Public Sub DistrictNumberChangedInDialog1IsKeptAndTakenByNewMeets()
         Dim screen As New MeetSchedule
         screen.Show()
@@ -154,10 +167,17 @@ Public Class AdministrationTests
         OnNextForm("AddHorse", Sub(dialog)
                                    Dim horse = CType(dialog, AddHorse)
                                    shown = horse.TextBox1.Text & "|" & horse.TextBox2.Text & "|" & horse.ListBox1.SelectedItem
-                                   horse.Cancel_Button.PerformClick()
+                                   horse.OK_Button.PerformClick()
                                End Sub)
         admin.LookupHorsebtn.PerformClick()
         Assert.Equal("Comet|C-101|13 - Avery - Smith-Jones Farm - 3", shown)
+        ' Add after a Lookup opens an empty Add dialog, not the one looked at.
+        OnNextForm("AddHorse", Sub(dialog)
+                                   shown = dialog.Text & "|" & CType(dialog, AddHorse).TextBox1.Text
+                                   CType(dialog, AddHorse).Cancel_Button.PerformClick()
+                               End Sub)
+        admin.AddHorsebtn.PerformClick()
+        Assert.Equal(" Add a Horse|", shown)
         admin.Close()
     End Sub
 End Class

@@ -64,22 +64,16 @@ Public Class ImportTests
     End Sub
 
     <Fact>
-    Public Sub AnExistingTeamTakesTheRidersAndATakenNumberIsReplaced()
+    Public Sub AnExistingTeamTakesTheNewRidersAndLeavesEveryStoredRiderAsItIs()
         sqlcallsadmin.AddTeam("Blue Ridge", "12", "B", "5")
-        sqlcallsadmin.addarider(New rider With {.FirstName = "Jo", .LastName = "Smith", .RiderNumber = "5", .Grade = "Junior", .TeamCode = "12"})
+        sqlcallsadmin.addarider(New rider With {.FirstName = "Jo", .LastName = "Smith", .RiderNumber = "1", .Grade = "Junior", .TeamCode = "12"})
+        sqlcallsadmin.addarider(New rider With {.FirstName = "Pat", .LastName = "Moss", .RiderNumber = "1", .Grade = "Senior", .TeamCode = "4"})
         sqlcallsadmin.addarider(New rider With {.FirstName = "Pat", .LastName = "Other", .RiderNumber = "8", .Grade = "Junior", .TeamCode = "4"})
-        Dim meetrider = NewRider("Junior-1", "5", "Smith", "Junior", "12")
-        schedulesqlcalls.insertmeetrider(meetrider)
 
         Import("Blue Ridge", "2", "X", "No", "N/A", "N/A", "N/A", "3")
-        ' Jo Smith moves to the file's free number 7 with her meet entry; Kim Lee's 8 is taken.
-        Assert.Equal("Jo Smith 7 Junior,Kim Lee 1 Junior", Riders("12"))
-        Dim moved(10) As meetrider
-        For i = 0 To 10
-            moved(i) = NewRider(Nothing, Nothing, Nothing, Nothing, Nothing)
-        Next
-        schedulesqlcalls.getMeetRiders("Junior-1", moved, "Junior")
-        Assert.Equal("7", moved(0).ridernumber)
+        ' Jo Smith keeps her stored number 1, not the file's 7; Kim Lee's 8 is taken, so she gets 2.
+        Assert.Equal("Jo Smith 1 Junior,Kim Lee 2 Junior", Riders("12"))
+        Assert.Equal("Pat Moss 1 Senior,Pat Other 8 Junior", Riders("4"))
         Dim coaches(10) As coach
         sqlcallsadmin.getallcoachs(coaches)
         Assert.Equal("12", coaches(0).TeamCode)

@@ -99,6 +99,26 @@ Public Class MultiRingTests
     End Sub
 
     <Fact>
+    Public Sub RingAssignmentSavesTheRingBeingEdited()
+        TestDatabase.CurrentMeet("Senior", "12 Avery 3 0 1")
+        dontrider = True
+        OnNextForm("RingAssignment", Sub(dialog)
+                                         Dim assign = CType(dialog, RingAssignment)
+                                         assign.RingGrid.CurrentCell = assign.RingGrid.Rows(0).Cells(2)
+                                         assign.RingGrid.BeginEdit(True)
+                                         CType(assign.RingGrid.EditingControl, ComboBox).SelectedItem = "3"
+                                         assign.OK_Button.PerformClick()
+                                     End Sub)
+        Dim screen As New SeniorMultiDivisionMultiRing
+        screen.Show()
+        Dim found(10) As teamring
+        schedulesqlcalls.getteamrings("Senior-2", found)
+        Assert.Equal("3", found(0).ring)
+        Assert.Equal({"12"}, Numbers(screen.CDivisionRiders))
+        screen.Close()
+    End Sub
+
+    <Fact>
     Public Sub CancellingRingAssignmentClosesTheScreen()
         TestDatabase.CurrentMeet("Senior", "12 Avery 3 0 1")
         dontrider = True

@@ -107,6 +107,9 @@ Public Class ScoringReportsTests
 
     <Fact>
     Public Sub OverallStandingsAddEachTeamsPointsAcrossTheSeasonsMeets()
+        ' A senior team is not ranked on the junior page.
+        sqlcallsadmin.AddTeam("Hill Senior", "9", "A", "4")
+        sqlcallsadmin.addarider(New rider With {.FirstName = "S", .LastName = "Stone", .RiderNumber = "40", .TeamCode = "9", .Grade = "Senior"})
         Dim screen = OpenReports()
         Screens.Answer("OK")
         screen.CreateJrOverallStandingsBtn.PerformClick()
