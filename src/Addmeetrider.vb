@@ -3,7 +3,7 @@
 ''' not yet hold for the meet. All are checked to start with; Add puts the checked ones in.
 ''' </summary>
 Public Class Addmeetrider
-    Dim missing As New List(Of meetrider)
+    Dim missing(10) As meetrider
 
     Private Sub Addmeetrider_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim registered(10) As meetrider
@@ -14,18 +14,25 @@ Public Class Addmeetrider
         Next
         sqlcallsadmin.getallriders(registered, currentmeet.TypeofMeet)
         getMeetRiders(currentmeet.MeetNumber, entered, currentmeet.TypeofMeet)
+        Dim inmeet As Boolean
         CheckedListBox1.Items.Clear()
-        missing.Clear()
-        For Each rider In registered
-            If rider.ridernumber <> "" AndAlso Not entered.Any(Function(one) one.ridernumber = rider.ridernumber) Then
-                missing.Add(rider)
-                CheckedListBox1.Items.Add(rider.ridernumber & "  " & rider.lastname & "," & rider.firstname, True)
+        ReDim missing(UBound(registered))
+        For r = 0 To UBound(registered)
+            inmeet = False
+            For i = 0 To UBound(entered)
+                If entered(i).ridernumber = registered(r).ridernumber Then
+                    inmeet = True
+                End If
+            Next
+            If registered(r).ridernumber <> "" And Not inmeet Then
+                missing(CheckedListBox1.Items.Count) = registered(r)
+                CheckedListBox1.Items.Add(registered(r).ridernumber & "  " & registered(r).lastname & "," & registered(r).firstname, True)
             End If
         Next
     End Sub
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
-        For i = 0 To missing.Count - 1
+        For i = 0 To CheckedListBox1.Items.Count - 1
             If CheckedListBox1.GetItemChecked(i) Then
                 Dim rider As meetrider = missing(i)
                 rider.meet = currentmeet.MeetNumber

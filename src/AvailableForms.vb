@@ -6,8 +6,10 @@ Public Class AvailableForms
     Private Sub AvailableForms_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ListBox1.Items.Clear()
         If IO.Directory.Exists("forms") Then
-            For Each page In IO.Directory.GetFiles("forms", "*.htm", IO.SearchOption.AllDirectories).OrderBy(Function(name) name)
-                ListBox1.Items.Add(page)
+            Dim pages() As String = IO.Directory.GetFiles("forms", "*.htm", IO.SearchOption.AllDirectories)
+            Array.Sort(pages)
+            For x = 0 To UBound(pages)
+                ListBox1.Items.Add(pages(x))
             Next
         End If
     End Sub

@@ -96,13 +96,18 @@ Public Class DistrictTracker
     End Sub
 
     ''' <summary>The teams with riders in the current meet, as OneTeamlst lists them.</summary>
-    Dim oneteams As New List(Of team)
+    Dim oneteams(10) As team
 
     Private Sub OneTeamlst_DropDown(sender As Object, e As EventArgs) Handles OneTeamlst.DropDown
-        oneteams = MeetTeams.Where(Function(team) team.teamcode <> "" AndAlso MeetRiders.Any(Function(rider) rider.teamcode = team.teamcode)).ToList()
+        Dim count As Integer = 0
+        ReDim oneteams(UBound(MeetTeams))
         OneTeamlst.Items.Clear()
-        For Each team In oneteams
-            OneTeamlst.Items.Add(team.teamname)
+        For t = 0 To UBound(MeetTeams)
+            If teamhasriders(MeetRiders, MeetTeams(t).teamcode) Then
+                oneteams(count) = MeetTeams(t)
+                OneTeamlst.Items.Add(MeetTeams(t).teamname)
+                count = count + 1
+            End If
         Next
     End Sub
 
@@ -119,7 +124,13 @@ Public Class DistrictTracker
         singleteam(1) = oneteams(OneTeamlst.SelectedIndex).teamname
         Dim rings(10) As teamring
         getteamrings(currentmeet.MeetNumber, rings)
-        Dim ring As String = rings.FirstOrDefault(Function(one) one.teamcode = singleteam(0)).ring
+        Dim ring As String = Nothing
+        For r = 0 To UBound(rings)
+            If rings(r).teamcode = singleteam(0) Then
+                ring = rings(r).ring
+                Exit For
+            End If
+        Next
         If currentmeet.TypeofMeet = "Junior" Then
             JuniorMultiDivisionMultiRing.currentring = ring
             showscreen(JuniorOneTeam, Me)

@@ -1,39 +1,60 @@
 ''' <summary>
-''' The junior report pages that Reports calls, and the page writing that the senior pages in
-''' srMiscForms share. Pages go under forms, relative to the current directory, like the pages of
-''' commonreport.
+''' The junior report pages that Reports calls, and the pieces of page writing that the senior
+''' pages in srMiscForms share. Pages go under forms, relative to the current directory, like the
+''' pages of commonreport, and are written line by line in the markup of its standings pages.
 ''' </summary>
 Module JrMiscForms
     ''' <summary>
-    ''' Writes one page: the heading lines, then a table with the column heads and the rows.
+    ''' Writes the start of a page into an open writer, as the top team standings and team list
+    ''' pages of commonreport start: the heading lines and a rule, then the table the rows go in,
+    ''' with the column titles.
     ''' </summary>
-    Sub writepage(ByVal filename As String, ByVal headings As IEnumerable(Of String), ByVal columns() As String, ByVal rows As IEnumerable(Of String()))
-        System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(filename))
-        Using sw As New System.IO.StreamWriter(filename)
-            writetable(sw, headings, columns, rows)
-        End Using
+    Sub startpage(ByRef sw As System.IO.StreamWriter, ByVal headings() As String, ByVal columns() As String)
+        sw.WriteLine(" <!DOCTYPE html PUBLIC>")
+        sw.WriteLine("<html>")
+        sw.WriteLine("<body>")
+        sw.WriteLine("<table border=" + """0""" + " width=100% >")
+        For x = 0 To UBound(headings)
+            sw.WriteLine("<tr><td height=23>" + "</td><td colspan=5 nowrap valign=TOP>" + "<font face=" + """Arial""" + " size=3>")
+            sw.WriteLine("<b>" + headings(x) + "</b></font></td></tr>")
+        Next
+        sw.WriteLine("<tr><td colspan=5 valign=TOP><hr></td></tr>")
+        sw.WriteLine("</table>")
+        sw.WriteLine("<table border=" + """0""" + " width=100% >")
+        sw.WriteLine("<tr>")
+        For x = 0 To UBound(columns)
+            sw.WriteLine("<th nowrap align=left valign=TOP>" + "<font face=" + """Arial""" + " size=2>" + "<b>" + columns(x) + "</b></font></th>")
+        Next
+        sw.WriteLine("</tr>")
     End Sub
 
-    ''' <summary>
-    ''' Writes a page into an open writer. Cell text is HTML-encoded, so a team name with an
-    ''' ampersand shows as written.
-    ''' </summary>
-    Sub writetable(ByVal sw As System.IO.StreamWriter, ByVal headings As IEnumerable(Of String), ByVal columns() As String, ByVal rows As IEnumerable(Of String()))
-        sw.WriteLine("<!DOCTYPE html>" + vbCrLf + "<html><head><meta http-equiv=" + """Content-Type"" content=" + """text/html; charset=utf-8""></head><body>")
-        For Each heading In headings
-            sw.WriteLine("<p><font face=" + """Arial""" + " size=3><b>" + Net.WebUtility.HtmlEncode(heading) + "</b></font></p>")
-        Next
-        sw.WriteLine("<table border=" + """1""" + " width=100% >")
-        sw.WriteLine("<tr><th>" + String.Join("</th><th>", columns) + "</th></tr>")
-        For Each row In rows
-            sw.WriteLine("<tr><td>" + String.Join("</td><td>", row.Select(Function(cell) Net.WebUtility.HtmlEncode(cell & ""))) + "</td></tr>")
-        Next
-        sw.WriteLine("</table>" + vbCrLf + "</body>" + vbCrLf + "</html>")
+    ''' <summary>One cell of a row, in the font of the standings pages' rows.</summary>
+    Function cell(ByVal celltext As String) As String
+        Return "<td colspan=1 nowrap valign=TOP>" + "<font face=" + """Arial""" + " size=2>" + "<b>" + celltext + "</b></font></td>"
+    End Function
+
+    ''' <summary>Writes the end of a page and closes the writer.</summary>
+    Sub endpage(ByRef sw As System.IO.StreamWriter)
+        sw.WriteLine("<tr><td colspan=8 valign=TOP><hr></td></tr>")
+        sw.WriteLine("</TABLE>")
+        sw.WriteLine(" </body>")
+        sw.WriteLine(" </html>")
+        sw.Close()
     End Sub
 
-    ''' <summary>The line that names the district, the meet and its date on every page.</summary>
+    ''' <summary>The line that names the district, the meet and its date on every meet page.</summary>
     Function meetheading(ByVal typeofmeet As String) As String
         Return "District " & currentmeet.DistrictNumber & "  " & typeofmeet & " Meet " & currentmeet.MeetNumber & "  " & currentmeet.MeetDate
+    End Function
+
+    ''' <summary>Whether a rider of riders is on the team with that code.</summary>
+    Function teamhasriders(ByVal riders() As meetrider, ByVal teamcode As String) As Boolean
+        For r = 0 To UBound(riders)
+            If teamcode <> "" And riders(r).ridernumber <> "" And riders(r).teamcode = teamcode Then
+                Return True
+            End If
+        Next
+        Return False
     End Function
 
     ''' <summary>
@@ -41,15 +62,18 @@ Module JrMiscForms
     ''' the list carries are left out.
     ''' </summary>
     Sub writeclassform(ByVal folder As String, ByVal classname As String, ByVal classnumber As String, ByVal typeofmeet As String, ByVal orderedlist() As eventorder, ByVal ring As String)
-        Dim rows As New List(Of String())
-        For Each entry In orderedlist
-            If entry.ridernumber <> "" Then
-                rows.Add({CStr(rows.Count + 1), entry.ridernumber, entry.teamname, entry.teamdivision, entry.partner})
+        Dim order As Integer = 0
+        System.IO.Directory.CreateDirectory(folder)
+        Dim sw As New System.IO.StreamWriter(folder + "/class" + classnumber + "-ring" + ring + ".htm")
+        startpage(sw, {meetheading(typeofmeet), "Class " + classnumber + "  " + classname, "Ring " + ring}, {"Order", "Rider #", "Team", "Division", "Partner"})
+        For x = 0 To UBound(orderedlist)
+            If orderedlist(x).ridernumber <> "" Then
+                order = order + 1
+                sw.WriteLine("<tr>" + cell(CStr(order)) + cell(orderedlist(x).ridernumber) + cell(orderedlist(x).teamname) + _
+                             cell(orderedlist(x).teamdivision) + cell(orderedlist(x).partner) + "</tr>")
             End If
         Next
-        writepage(folder & "/class" & classnumber & "-ring" & ring & ".htm",
-                  {meetheading(typeofmeet), "Class " & classnumber & "  " & classname, "Ring " & ring},
-                  {"Order", "Rider #", "Team", "Division", "Partner"}, rows)
+        endpage(sw)
     End Sub
 
     ''' <summary>
@@ -59,43 +83,101 @@ Module JrMiscForms
     ''' Reports.createclassSheets.
     ''' </summary>
     Sub writejudgeforms(ByVal folder As String, ByVal classes As Array, ByVal typeofmeet As String)
+        Dim sdivision() As String = {"A", "B", "C", "D"}
+        Dim numbers() As Double
+        Dim entries() As eventorder
+        Dim count As Integer
+        Dim judgeteam As String
+        Dim oneclass As Object
+        System.IO.Directory.CreateDirectory(folder)
         For x = 1 To classes.Length
-            Dim oneclass = classes.GetValue(x - 1)
-            If oneclass.classname <> "" Then
-                For Each division In {"A", "B", "C", "D"}
-                    Dim entries = riderorder.Where(Function(entry) entry.eventclass = x And entry.teamdivision = division And entry.ridernumber <> "") _
-                                            .OrderBy(Function(entry) Val(entry.ridernumber)).ToList()
-                    If entries.Count > 0 Then
-                        Dim judgeteam As String = ""
-                        sqlcallsadmin.getjudgeassignments(division, CInt(oneclass.classnumber), judgeteam)
-                        writepage(folder & "/judge" & oneclass.classnumber & "-" & division & ".htm",
-                                  {meetheading(typeofmeet), "Judge Sheet  Class " & oneclass.classnumber & "  " & oneclass.classname,
-                                   "Division " & division & "  Judge team " & judgeteam},
-                                  {"Rider #", "Team", "Ring", "Place", "Points"},
-                                  entries.Select(Function(entry) New String() {entry.ridernumber, entry.teamname, entry.ring, "", ""}))
+            oneclass = classes.GetValue(x - 1)
+            If oneclass.classname = "" Then
+                Continue For
+            End If
+            For di = 0 To UBound(sdivision)
+                ReDim numbers(UBound(riderorder))
+                ReDim entries(UBound(riderorder))
+                count = 0
+                For r = 0 To UBound(riderorder)
+                    If riderorder(r).eventclass = x And riderorder(r).teamdivision = sdivision(di) And riderorder(r).ridernumber <> "" Then
+                        numbers(count) = Val(riderorder(r).ridernumber)
+                        entries(count) = riderorder(r)
+                        count = count + 1
                     End If
                 Next
-            End If
+                If count = 0 Then
+                    Continue For
+                End If
+                Array.Sort(numbers, entries, 0, count)
+                judgeteam = ""
+                sqlcallsadmin.getjudgeassignments(sdivision(di), CInt(oneclass.classnumber), judgeteam)
+                Dim sw As New System.IO.StreamWriter(folder + "/judge" + CStr(oneclass.classnumber) + "-" + sdivision(di) + ".htm")
+                startpage(sw, {meetheading(typeofmeet), "Judge Sheet  Class " + CStr(oneclass.classnumber) + "  " + CStr(oneclass.classname),
+                               "Division " + sdivision(di) + "  Judge team " + judgeteam}, {"Rider #", "Team", "Ring", "Place", "Points"})
+                For r = 0 To count - 1
+                    sw.WriteLine("<tr>" + cell(entries(r).ridernumber) + cell(entries(r).teamname) + cell(entries(r).ring) + cell("") + cell("") + "</tr>")
+                Next
+                endpage(sw)
+            Next
         Next
     End Sub
 
     ''' <summary>
-    ''' One slot form per team of the meet: its available riders with the classes each is entered
-    ''' in, then the slots the team has used and has left in each class (the class's entries per
-    ''' team less those used). Also writes forms/CreateDate.txt, whose first line is when the forms
-    ''' were made.
+    ''' One slot form per team with riders in the meet: its available riders with the classes each
+    ''' is entered in, then the slots the team has used and has left in each class (the class's
+    ''' entries per team less those used). Also writes forms/CreateDate.txt, whose first line is
+    ''' when the forms were made.
     ''' </summary>
     Sub writeslotforms(ByVal folder As String, ByVal classes As Array, ByVal typeofmeet As String)
-        Dim shown = Enumerable.Range(0, classes.Length).Where(Function(i) classes.GetValue(i).classname <> "").ToList()
-        Dim columns = {"Rider #", "Name"}.Concat(shown.Select(Function(i) CStr(classes.GetValue(i).classnumber))).ToArray()
-        For Each team In MeetTeams.Where(Function(one) one.teamcode <> "" AndAlso MeetRiders.Any(Function(rider) rider.ridernumber <> "" And rider.teamcode = one.teamcode))
-            Dim riders = MeetRiders.Where(Function(rider) rider.teamcode = team.teamcode And rider.lastname <> "" And rider.notavailable <> "X").ToList()
-            Dim rows = riders.Select(Function(rider) {rider.ridernumber, rider.lastname}.Concat(shown.Select(Function(i) rider.classes(i + 1))).ToArray()).ToList()
-            Dim used = shown.Select(Function(i) riders.Where(Function(rider) rider.classes(i + 1) = "X").Count()).ToList()
-            rows.Add({"", "Slots used"}.Concat(used.Select(Function(count) CStr(count))).ToArray())
-            rows.Add({"", "Slots left"}.Concat(shown.Select(Function(i, n) CStr(classes.GetValue(i).numberentries - used(n)))).ToArray())
-            writepage(folder & "/slots" & team.teamcode & ".htm",
-                      {meetheading(typeofmeet), "Slot Form  " & team.teamname & "  Division " & team.teamdivision}, columns, rows)
+        Dim used() As Integer
+        ' The column titles: rider number, name, then the number of each named class.
+        Dim columns(1) As String
+        columns(0) = "Rider #"
+        columns(1) = "Name"
+        For i = 0 To classes.Length - 1
+            If classes.GetValue(i).classname <> "" Then
+                ReDim Preserve columns(UBound(columns) + 1)
+                columns(UBound(columns)) = CStr(classes.GetValue(i).classnumber)
+            End If
+        Next
+        System.IO.Directory.CreateDirectory(folder)
+        For t = 0 To UBound(MeetTeams)
+            If Not teamhasriders(MeetRiders, MeetTeams(t).teamcode) Then
+                Continue For
+            End If
+            Dim sw As New System.IO.StreamWriter(folder + "/slots" + MeetTeams(t).teamcode + ".htm")
+            startpage(sw, {meetheading(typeofmeet), "Slot Form  " + MeetTeams(t).teamname + "  Division " + MeetTeams(t).teamdivision}, columns)
+            ReDim used(classes.Length - 1)
+            For r = 0 To UBound(MeetRiders)
+                If MeetRiders(r).teamcode = MeetTeams(t).teamcode And MeetRiders(r).lastname <> "" And MeetRiders(r).notavailable <> "X" Then
+                    sw.WriteLine("<tr>" + cell(MeetRiders(r).ridernumber) + cell(MeetRiders(r).lastname))
+                    For i = 0 To classes.Length - 1
+                        If classes.GetValue(i).classname <> "" Then
+                            sw.WriteLine(cell(MeetRiders(r).classes(i + 1)))
+                            If MeetRiders(r).classes(i + 1) = "X" Then
+                                used(i) = used(i) + 1
+                            End If
+                        End If
+                    Next
+                    sw.WriteLine("</tr>")
+                End If
+            Next
+            sw.WriteLine("<tr>" + cell("") + cell("Slots used"))
+            For i = 0 To classes.Length - 1
+                If classes.GetValue(i).classname <> "" Then
+                    sw.WriteLine(cell(CStr(used(i))))
+                End If
+            Next
+            sw.WriteLine("</tr>")
+            sw.WriteLine("<tr>" + cell("") + cell("Slots left"))
+            For i = 0 To classes.Length - 1
+                If classes.GetValue(i).classname <> "" Then
+                    sw.WriteLine(cell(CStr(classes.GetValue(i).numberentries - used(i))))
+                End If
+            Next
+            sw.WriteLine("</tr>")
+            endpage(sw)
         Next
         System.IO.File.WriteAllText("forms/CreateDate.txt", Now.ToString & vbCrLf)
     End Sub
@@ -121,37 +203,85 @@ Module JrMiscForms
     End Sub
 
     ''' <summary>
-    ''' Overall team standings for the season: each team's points in every scored meet of the
-    ''' current meet's type, and their total, ranked by total within each division.
+    ''' Overall team standings for the season: each team of the current meet's type (a team with
+    ''' riders of that grade) with its riders' points in every scheduled meet of that type, and
+    ''' their total, largest total first within each division. The place is the position after the
+    ''' sort, as on the top team standings.
     ''' </summary>
     Public Sub createjuniorOverallStandings()
         Dim typeofmeet As String = currentmeet.TypeofMeet
-        Dim riders = seasonriders(typeofmeet)
-        Dim meets = DistrictTracker.meetschedule.Where(Function(meet) meet.TypeofMeet = typeofmeet AndAlso meet.MeetNumber <> "").OrderBy(Function(meet) meet.MeetNumber).ToList()
+        Dim sdivision() As String = {"A", "B", "C", "D"}
+        Dim riders(10) As meetrider
         Dim teams(10) As team
+        Dim meets(0) As String
+        Dim meetcount As Integer = 0
+        Dim scores(20, 3, 4) As scoring
+        Dim points(20) As Double
+        Dim total() As Double
+        Dim teamindex() As Integer
+        Dim count As Integer
+        Dim myRC As New myReverserClass
+        seasonriders(typeofmeet, riders)
         sqlcallsadmin.getallteams(teams)
-        Dim teampoints As New Dictionary(Of String, Double())
-        For Each team In teams.Where(Function(one) one.teamcode <> "")
-            teampoints(team.teamcode) = New Double(meets.Count) {}
+        ' The scheduled meets of this type, in meet number order.
+        For m = 0 To UBound(DistrictTracker.meetschedule)
+            If DistrictTracker.meetschedule(m).TypeofMeet = typeofmeet And DistrictTracker.meetschedule(m).MeetNumber <> "" Then
+                ReDim Preserve meets(meetcount)
+                meets(meetcount) = DistrictTracker.meetschedule(m).MeetNumber
+                meetcount = meetcount + 1
+            End If
         Next
-        For m = 0 To meets.Count - 1
-            Dim points = riderpoints(meetscores(meets(m).MeetNumber))
-            For Each rider In points.Keys.Where(Function(number) riders.ContainsKey(number))
-                If teampoints.ContainsKey(riders(rider).teamcode) Then teampoints(riders(rider).teamcode)(m) += points(rider).Sum()
+        Array.Sort(meets, 0, meetcount)
+        ' teampoints(t, m) is team t's points in meet m; slot meetcount holds the season total.
+        Dim teampoints(UBound(teams), meetcount) As Double
+        For m = 0 To meetcount - 1
+            meetscores(meets(m), scores)
+            For r = 0 To UBound(riders)
+                If riders(r).ridernumber = "" Then
+                    Continue For
+                End If
+                riderclasspoints(scores, riders(r).ridernumber, points)
+                For t = 0 To UBound(teams)
+                    If teams(t).teamcode <> "" And teams(t).teamcode = riders(r).teamcode Then
+                        For c = 0 To UBound(points)
+                            teampoints(t, m) = teampoints(t, m) + points(c)
+                            teampoints(t, meetcount) = teampoints(t, meetcount) + points(c)
+                        Next
+                    End If
+                Next
             Next
         Next
-        Dim rows As New List(Of String())
-        For Each division In {"A", "B", "C", "D"}
-            Dim ranked = teams.Where(Function(team) team.teamcode <> "" And team.teamdivision = division AndAlso riders.Values.Any(Function(rider) rider.teamcode = team.teamcode)) _
-                              .OrderByDescending(Function(team) teampoints(team.teamcode).Sum()).ToList()
-            Dim places = rankplaces(ranked.Select(Function(team) teampoints(team.teamcode).Sum()).ToList())
-            For t = 0 To ranked.Count - 1
-                Dim totals = teampoints(ranked(t).teamcode)
-                rows.Add({division, CStr(places(t)), ranked(t).teamname}.Concat(totals.Take(meets.Count).Select(Function(total) CStr(total))) _
-                         .Concat({CStr(totals.Sum())}).ToArray())
+        Dim columns(meetcount + 3) As String
+        columns(0) = "Division"
+        columns(1) = "Place"
+        columns(2) = "Team"
+        For m = 0 To meetcount - 1
+            columns(m + 3) = meets(m)
+        Next
+        columns(meetcount + 3) = "Total"
+        System.IO.Directory.CreateDirectory("forms/Misc")
+        Dim sw As New System.IO.StreamWriter("forms/Misc/TeamOverallStandings.htm")
+        startpage(sw, {"District " + currentmeet.DistrictNumber + "  " + typeofmeet + " Overall Team Standings"}, columns)
+        For di = 0 To UBound(sdivision)
+            ReDim total(UBound(teams))
+            ReDim teamindex(UBound(teams))
+            count = 0
+            For t = 0 To UBound(teams)
+                If teams(t).teamdivision = sdivision(di) AndAlso teamhasriders(riders, teams(t).teamcode) Then
+                    total(count) = teampoints(t, meetcount)
+                    teamindex(count) = t
+                    count = count + 1
+                End If
+            Next
+            Array.Sort(total, teamindex, 0, count, myRC)
+            For n = 0 To count - 1
+                sw.WriteLine("<tr>" + cell(sdivision(di)) + cell(CStr(n + 1)) + cell(teams(teamindex(n)).teamname))
+                For m = 0 To meetcount - 1
+                    sw.WriteLine(cell(CStr(teampoints(teamindex(n), m))))
+                Next
+                sw.WriteLine(cell(CStr(total(n))) + "</tr>")
             Next
         Next
-        writepage("forms/Misc/TeamOverallStandings.htm", {"District " & currentmeet.DistrictNumber & "  " & typeofmeet & " Overall Team Standings"},
-                  {"Division", "Place", "Team"}.Concat(meets.Select(Function(meet) meet.MeetNumber)).Concat({"Total"}).ToArray(), rows)
+        endpage(sw)
     End Sub
 End Module

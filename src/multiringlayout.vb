@@ -41,6 +41,16 @@ Module multiringlayout
 
     ''' <summary>The headers of a grid's first and last columns, with the class columns between left blank.</summary>
     Function gridheaders(ByVal first() As String, ByVal classcolumns As Integer, ByVal last() As String) As String()
-        Return first.Concat(Enumerable.Repeat("", classcolumns)).Concat(last).ToArray()
+        Dim headers(UBound(first) + classcolumns + UBound(last) + 1) As String
+        For x = 0 To UBound(headers)
+            headers(x) = ""
+        Next
+        For x = 0 To UBound(first)
+            headers(x) = first(x)
+        Next
+        For x = 0 To UBound(last)
+            headers(UBound(first) + 1 + classcolumns + x) = last(x)
+        Next
+        Return headers
     End Function
 End Module

@@ -56,9 +56,9 @@ Module srMiscForms
         writeendofseason("forms/srrpts", sclasses, "Senior")
     End Sub
 
-    ''' <summary>A meet's judge cards as getmeetpoints loads them, every cell with its entry arrays.</summary>
-    Function meetscores(ByVal meetnumber As String) As scoring(,,)
-        Dim scores(20, 3, 4) As scoring
+    ''' <summary>Fills scores with a meet's judge cards as getmeetpoints loads them, every cell with its entry arrays.</summary>
+    Sub meetscores(ByVal meetnumber As String, ByRef scores(,,) As scoring)
+        ReDim scores(20, 3, 4)
         For c = 0 To 20
             For j = 0 To 3
                 For d = 0 To 4
@@ -73,106 +73,150 @@ Module srMiscForms
             Next
         Next
         schedulesqlcalls.getmeetpoints(scores, meetnumber)
-        Return scores
-    End Function
+    End Sub
 
     ''' <summary>
-    ''' The points of each rider number in one class and division: the points on the judges'
-    ''' cards (judge 1 up) that name the rider, added up. Card 0 only marks the class as scored,
-    ''' as the placing reports read it.
+    ''' Fills numbers and totals with the riders of one class and division and their points there:
+    ''' the points on the judges' cards (judge 1 up) that name the rider, added up. Card 0 only
+    ''' marks the class as scored, as the placing reports read it. count is how many are filled.
     ''' </summary>
-    Function cardpoints(ByVal scores(,,) As scoring, ByVal classnumber As Integer, ByVal division As Integer) As Dictionary(Of String, Double)
-        Dim points As New Dictionary(Of String, Double)
+    Sub cardpoints(ByVal scores(,,) As scoring, ByVal classnumber As Integer, ByVal division As Integer, ByRef numbers() As String, ByRef totals() As Double, ByRef count As Integer)
+        Dim n As Integer
+        ReDim numbers(maxaccumdentries)
+        ReDim totals(maxaccumdentries)
+        count = 0
         For j = 1 To UBound(scores, 2)
-            Dim card = scores(classnumber, j, division)
-            If card.RiderNumber Is Nothing Then Continue For
-            For k = 0 To UBound(card.RiderNumber)
-                If card.RiderNumber(k) <> "" Then
-                    points(card.RiderNumber(k)) = If(points.ContainsKey(card.RiderNumber(k)), points(card.RiderNumber(k)), 0) + Val(card.entrypoints(k))
+            If scores(classnumber, j, division).RiderNumber Is Nothing Then
+                Continue For
+            End If
+            For k = 0 To UBound(scores(classnumber, j, division).RiderNumber)
+                If scores(classnumber, j, division).RiderNumber(k) <> "" Then
+                    ' A rider on several judges' cards has one entry, with the points added up.
+                    n = 0
+                    Do While n < count AndAlso numbers(n) <> scores(classnumber, j, division).RiderNumber(k)
+                        n = n + 1
+                    Loop
+                    If n = count Then
+                        If count > UBound(numbers) Then
+                            ReDim Preserve numbers(count + 10)
+                            ReDim Preserve totals(count + 10)
+                        End If
+                        numbers(count) = scores(classnumber, j, division).RiderNumber(k)
+                        count = count + 1
+                    End If
+                    totals(n) = totals(n) + Val(scores(classnumber, j, division).entrypoints(k))
                 End If
             Next
         Next
-        Return points
-    End Function
+    End Sub
 
-    ''' <summary>Each rider number's points in a meet, class by class (0 to 20), all divisions together.</summary>
-    Function riderpoints(ByVal scores(,,) As scoring) As Dictionary(Of String, Double())
-        Dim points As New Dictionary(Of String, Double())
+    ''' <summary>
+    ''' Fills points(c) with one rider's points in class c of a meet (1 to 20), all divisions
+    ''' together, from the judges' cards as cardpoints reads them.
+    ''' </summary>
+    Sub riderclasspoints(ByVal scores(,,) As scoring, ByVal ridernumber As String, ByRef points() As Double)
+        ReDim points(20)
         For c = 1 To UBound(scores, 1)
             For d = 0 To UBound(scores, 3)
-                For Each entry In cardpoints(scores, c, d)
-                    If Not points.ContainsKey(entry.Key) Then points(entry.Key) = New Double(20) {}
-                    points(entry.Key)(c) += entry.Value
+                For j = 1 To UBound(scores, 2)
+                    If scores(c, j, d).RiderNumber Is Nothing Then
+                        Continue For
+                    End If
+                    For k = 0 To UBound(scores(c, j, d).RiderNumber)
+                        If scores(c, j, d).RiderNumber(k) <> "" And scores(c, j, d).RiderNumber(k) = ridernumber Then
+                            points(c) = points(c) + Val(scores(c, j, d).entrypoints(k))
+                        End If
+                    Next
                 Next
             Next
         Next
-        Return points
-    End Function
+    End Sub
 
-    ''' <summary>
-    ''' The places of totals sorted largest first: equal totals share a place, and the next
-    ''' place counts them all, so 30, 20, 20, 10 place 1, 2, 2, 4.
-    ''' </summary>
-    Function rankplaces(ByVal totals As IList(Of Double)) As Integer()
-        Dim places(totals.Count - 1) As Integer
-        For i = 0 To totals.Count - 1
-            places(i) = If(i > 0 AndAlso totals(i) = totals(i - 1), places(i - 1), i + 1)
-        Next
-        Return places
-    End Function
-
-    ''' <summary>The riders of a grade in TblPerson by number, with their team's name and division.</summary>
-    Function seasonriders(ByVal typeofmeet As String) As Dictionary(Of String, meetrider)
-        Dim registered(10) As meetrider
-        sqlcallsadmin.getallriders(registered, typeofmeet)
+    ''' <summary>Fills riders with the riders of a grade in TblPerson, each with its team's name and division.</summary>
+    Sub seasonriders(ByVal typeofmeet As String, ByRef riders() As meetrider)
         Dim teams(10) As team
+        sqlcallsadmin.getallriders(riders, typeofmeet)
         sqlcallsadmin.getallteams(teams)
-        Dim riders As New Dictionary(Of String, meetrider)
-        For Each rider In registered.Where(Function(one) one.ridernumber <> "")
-            For Each team In teams.Where(Function(one) one.teamcode = rider.teamcode)
-                rider.teamname = team.teamname
-                rider.teamdivision = team.teamdivision
+        For r = 0 To UBound(riders)
+            For t = 0 To UBound(teams)
+                If riders(r).ridernumber <> "" And teams(t).teamcode = riders(r).teamcode Then
+                    riders(r).teamname = teams(t).teamname
+                    riders(r).teamdivision = teams(t).teamdivision
+                End If
             Next
-            riders(rider.ridernumber) = rider
         Next
-        Return riders
-    End Function
+    End Sub
+
+    ''' <summary>Fills rider with the rider of that number in riders, or an empty rider when none has it.</summary>
+    Sub findrider(ByVal riders() As meetrider, ByVal ridernumber As String, ByRef rider As meetrider)
+        rider = New meetrider
+        For r = 0 To UBound(riders)
+            If riders(r).ridernumber <> "" And riders(r).ridernumber = ridernumber Then
+                rider = riders(r)
+            End If
+        Next
+    End Sub
 
     ''' <summary>
     ''' The current meet's results by class and division: each rider's points from the judges'
-    ''' cards, largest first, with places.
+    ''' cards, largest first. The place is the position after the sort, as on the top team
+    ''' standings.
     ''' </summary>
     Sub writeindividualresults(ByVal folder As String, ByVal classes As Array, ByVal typeofmeet As String)
-        Dim scores = meetscores(currentmeet.MeetNumber)
-        Dim riders = seasonriders(typeofmeet)
-        Dim rows As New List(Of String())
-        For Each oneclass In classes.Cast(Of Object).Where(Function(one) one.classname <> "")
+        Dim sdivision() As String = {"A", "B", "C", "D"}
+        Dim scores(20, 3, 4) As scoring
+        Dim riders(10) As meetrider
+        Dim rider As New meetrider
+        Dim numbers(0) As String
+        Dim totals(0) As Double
+        Dim count As Integer
+        Dim oneclass As Object
+        Dim myRC As New myReverserClass
+        meetscores(currentmeet.MeetNumber, scores)
+        seasonriders(typeofmeet, riders)
+        System.IO.Directory.CreateDirectory(folder)
+        Dim sw As New System.IO.StreamWriter(folder + "/IndividualResults.htm")
+        startpage(sw, {meetheading(typeofmeet), "Individual Results"}, {"Class", "Class Name", "Division", "Place", "Rider #", "Rider", "Team", "Points"})
+        For x = 0 To classes.Length - 1
+            oneclass = classes.GetValue(x)
+            If oneclass.classname = "" Then
+                Continue For
+            End If
             For d = 1 To 4
-                Dim ranked = cardpoints(scores, CInt(oneclass.classnumber), d).OrderByDescending(Function(entry) entry.Value).ToList()
-                Dim places = rankplaces(ranked.Select(Function(entry) entry.Value).ToList())
-                For r = 0 To ranked.Count - 1
-                    Dim rider As meetrider = If(riders.ContainsKey(ranked(r).Key), riders(ranked(r).Key), Nothing)
-                    rows.Add({CStr(oneclass.classnumber), oneclass.classname, "ABCD"(d - 1), CStr(places(r)), ranked(r).Key,
-                              rider.firstname & " " & rider.lastname, rider.teamname, CStr(ranked(r).Value)})
+                cardpoints(scores, CInt(oneclass.classnumber), d, numbers, totals, count)
+                Array.Sort(totals, numbers, 0, count, myRC)
+                For n = 0 To count - 1
+                    findrider(riders, numbers(n), rider)
+                    sw.WriteLine("<tr>" + cell(CStr(oneclass.classnumber)) + cell(CStr(oneclass.classname)) + cell(sdivision(d - 1)) + cell(CStr(n + 1)) + _
+                                 cell(numbers(n)) + cell(rider.firstname + " " + rider.lastname) + cell(rider.teamname) + cell(CStr(totals(n))) + "</tr>")
                 Next
             Next
         Next
-        writepage(folder & "/IndividualResults.htm", {meetheading(typeofmeet), "Individual Results"},
-                  {"Class", "Class Name", "Division", "Place", "Rider #", "Rider", "Team", "Points"}, rows)
+        endpage(sw)
     End Sub
 
     ''' <summary>
     ''' Season results by class: each rider of the grade with the points of every meet of that
-    ''' grade added up (getindividualpoints), ranked largest first (BubbleSortendofseason).
+    ''' grade added up (getindividualpoints), largest first (BubbleSortendofseason). The place is
+    ''' the position after the sort.
     ''' </summary>
     Sub writeendofseason(ByVal folder As String, ByVal classes As Array, ByVal typeofmeet As String)
-        Dim riders = seasonriders(typeofmeet).Values.ToList()
+        Dim riders(10) As meetrider
+        Dim rider As New meetrider
+        Dim total As Double
+        Dim hasrows As Boolean
+        Dim classnumber As Integer
+        Dim oneclass As Object
+        seasonriders(typeofmeet, riders)
         Dim season(classes.Length - 1) As individclass
         For x = 0 To UBound(season)
-            season(x).ridernumber = New String(Math.Max(riders.Count - 1, 0)) {}
-            season(x).ridertotal = New String(Math.Max(riders.Count - 1, 0)) {}
+            ReDim season(x).ridernumber(UBound(riders))
+            ReDim season(x).ridertotal(UBound(riders))
         Next
-        For r = 0 To riders.Count - 1
+        For r = 0 To UBound(riders)
+            If riders(r).ridernumber = "" Then
+                Continue For
+            End If
             Dim scores(9, 25, 4) As scoring
             For m = 0 To 9
                 For c = 0 To 25
@@ -184,82 +228,152 @@ Module srMiscForms
                     Next
                 Next
             Next
-            Dim hasrows As Boolean
             schedulesqlcalls.getindividualpoints(scores, riders(r).ridernumber, hasrows)
             For x = 0 To UBound(season)
-                Dim classnumber = Val(classes.GetValue(x).classnumber)
-                Dim total As Double = 0
+                classnumber = Val(classes.GetValue(x).classnumber)
+                total = 0
                 For m = 0 To 9
-                    If Not (scores(m, classnumber, 0).MeetNumber & "").StartsWith(typeofmeet) Then Continue For
+                    ' Only the meets of this grade count; a meet's number is kept on division 0.
+                    If InStr(scores(m, classnumber, 0).MeetNumber, typeofmeet) <> 1 Then
+                        Continue For
+                    End If
                     For d = 1 To 4
                         For k = 0 To maxaccumdentries
-                            If scores(m, classnumber, d).RiderNumber(k) = riders(r).ridernumber Then total += Val(scores(m, classnumber, d).entrypoints(k))
+                            If scores(m, classnumber, d).RiderNumber(k) = riders(r).ridernumber Then
+                                total = total + Val(scores(m, classnumber, d).entrypoints(k))
+                            End If
                         Next
                     Next
                 Next
                 season(x).ridernumber(r) = riders(r).ridernumber
-                season(x).ridertotal(r) = If(total > 0, CStr(total), "")
+                If total > 0 Then
+                    season(x).ridertotal(r) = CStr(total)
+                Else
+                    season(x).ridertotal(r) = ""
+                End If
             Next
         Next
         utilities.BubbleSortendofseason(season)
-        Dim rows As New List(Of String())
+        System.IO.Directory.CreateDirectory(folder)
+        Dim sw As New System.IO.StreamWriter(folder + "/EndofSeasonrpts.htm")
+        startpage(sw, {"District " + currentmeet.DistrictNumber + "  " + typeofmeet + " End of Season Results"},
+                  {"Class", "Class Name", "Place", "Rider #", "Rider", "Team", "Total Points"})
         For x = 0 To UBound(season)
-            Dim oneclass = classes.GetValue(x)
-            If oneclass.classname = "" Then Continue For
-            Dim totals = season(x).ridertotal.TakeWhile(Function(total) total <> "").Select(Function(total) Val(total)).ToList()
-            Dim places = rankplaces(totals)
-            For r = 0 To totals.Count - 1
-                Dim rider = riders.First(Function(one) one.ridernumber = season(x).ridernumber(r))
-                rows.Add({CStr(oneclass.classnumber), oneclass.classname, CStr(places(r)), rider.ridernumber, rider.firstname & " " & rider.lastname, rider.teamname, CStr(totals(r))})
+            oneclass = classes.GetValue(x)
+            If oneclass.classname = "" Then
+                Continue For
+            End If
+            ' The sort leaves the riders with points first, so the first blank total ends the list.
+            For r = 0 To UBound(season(x).ridertotal)
+                If season(x).ridertotal(r) = "" Then
+                    Exit For
+                End If
+                findrider(riders, season(x).ridernumber(r), rider)
+                sw.WriteLine("<tr>" + cell(CStr(oneclass.classnumber)) + cell(CStr(oneclass.classname)) + cell(CStr(r + 1)) + cell(rider.ridernumber) + _
+                             cell(rider.firstname + " " + rider.lastname) + cell(rider.teamname) + cell(season(x).ridertotal(r)) + "</tr>")
             Next
         Next
-        writepage(folder & "/EndofSeasonrpts.htm", {"District " & currentmeet.DistrictNumber & "  " & typeofmeet & " End of Season Results"},
-                  {"Class", "Class Name", "Place", "Rider #", "Rider", "Team", "Total Points"}, rows)
+        endpage(sw)
     End Sub
 
     ''' <summary>
     ''' The event team standings page, written into the open writer and closed: each team of the
-    ''' meet with its riders' points added up, largest first within each division.
+    ''' meet with its riders' points added up, largest first within each division (only that
+    ''' division when one is given). The place is the position after the sort.
     ''' </summary>
     Public Sub createSrteamstandings(sw As System.IO.StreamWriter, allclasses() As individualmeet, bestteamstanding(,,) As scoring, division As String)
-        Dim points = riderpoints(bestteamstanding)
-        Dim teams = allclasses.Where(Function(rider) rider.teamcode <> "").GroupBy(Function(rider) rider.teamcode).ToList()
-        Dim rows As New List(Of String())
-        For Each onedivision In {"A", "B", "C", "D"}.Where(Function(one) division = "" Or one = division)
-            Dim ranked = teams.Where(Function(team) team.First().teamdivision = onedivision) _
-                              .Select(Function(team) New With {.name = team.First().teamname, .total = team.Select(Function(rider) rider.ridernumber).Distinct() _
-                                      .Sum(Function(number) If(points.ContainsKey(number), points(number).Sum(), 0))}) _
-                              .OrderByDescending(Function(team) team.total).ToList()
-            Dim places = rankplaces(ranked.Select(Function(team) team.total).ToList())
-            For t = 0 To ranked.Count - 1
-                rows.Add({onedivision, CStr(places(t)), ranked(t).name, CStr(ranked(t).total)})
+        Dim sdivision() As String = {"A", "B", "C", "D"}
+        Dim total() As Double
+        Dim teamindex() As Integer
+        Dim count As Integer
+        Dim firstentry As Boolean
+        Dim myRC As New myReverserClass
+        startpage(sw, {meetheading(currentmeet.TypeofMeet), "Event Team Standings"}, {"Division", "Place", "Team", "Points"})
+        For di = 0 To UBound(sdivision)
+            If division <> "" And sdivision(di) <> division Then
+                Continue For
+            End If
+            ReDim total(UBound(allclasses))
+            ReDim teamindex(UBound(allclasses))
+            count = 0
+            ' A team stands in allclasses at its first entry, whose division is the team's.
+            For i = 0 To UBound(allclasses)
+                If allclasses(i).teamcode = "" Or allclasses(i).teamdivision <> sdivision(di) Then
+                    Continue For
+                End If
+                firstentry = True
+                For j = 0 To i - 1
+                    If allclasses(j).teamcode = allclasses(i).teamcode Then
+                        firstentry = False
+                    End If
+                Next
+                If firstentry Then
+                    total(count) = teampoints(allclasses, i, bestteamstanding)
+                    teamindex(count) = i
+                    count = count + 1
+                End If
+            Next
+            Array.Sort(total, teamindex, 0, count, myRC)
+            For n = 0 To count - 1
+                sw.WriteLine("<tr>" + cell(sdivision(di)) + cell(CStr(n + 1)) + cell(allclasses(teamindex(n)).teamname) + cell(CStr(total(n))) + "</tr>")
             Next
         Next
-        writetable(sw, {meetheading(currentmeet.TypeofMeet), "Event Team Standings"}, {"Division", "Place", "Team", "Points"}, rows)
-        sw.Close()
+        endpage(sw)
     End Sub
+
+    ''' <summary>
+    ''' The points of the team whose first entry in allclasses is first: its riders' points in the
+    ''' meet, each rider counted once however often it is listed.
+    ''' </summary>
+    Function teampoints(ByVal allclasses() As individualmeet, ByVal first As Integer, ByVal bestteamstanding(,,) As scoring) As Double
+        Dim points(20) As Double
+        Dim counted As Boolean
+        Dim total As Double = 0
+        For k = first To UBound(allclasses)
+            If allclasses(k).teamcode <> allclasses(first).teamcode Or allclasses(k).ridernumber = "" Then
+                Continue For
+            End If
+            counted = False
+            For j = first To k - 1
+                If allclasses(j).teamcode = allclasses(first).teamcode And allclasses(j).ridernumber = allclasses(k).ridernumber Then
+                    counted = True
+                End If
+            Next
+            If Not counted Then
+                riderclasspoints(bestteamstanding, allclasses(k).ridernumber, points)
+                For c = 0 To UBound(points)
+                    total = total + points(c)
+                Next
+            End If
+        Next
+        Return total
+    End Function
 
     ''' <summary>
     ''' Fills each rider of MeetRiders (the same index in indtigstanding) with its points in the
     ''' meet slot meet, class by class, from the judges' cards.
     ''' </summary>
     Public Sub getscoringforindividuals(bestteamstanding(,,) As scoring, ByRef indtigstanding() As individteam, meet As Integer)
-        Dim points = riderpoints(bestteamstanding)
+        Dim points(20) As Double
+        Dim names() As String
         For i = 0 To Math.Min(UBound(indtigstanding), UBound(MeetRiders))
-            If MeetRiders(i).ridernumber = "" Then Continue For
-            Dim names() As String = Split(MeetRiders(i).lastname & ",", ",")
+            If MeetRiders(i).ridernumber = "" Then
+                Continue For
+            End If
+            names = Split(MeetRiders(i).lastname & ",", ",")
             indtigstanding(i).ridernumber = MeetRiders(i).ridernumber
             indtigstanding(i).riderlastname = names(0)
             indtigstanding(i).riderfirstname = names(1)
             indtigstanding(i).teamcode = MeetRiders(i).teamcode
             indtigstanding(i).teamname = MeetRiders(i).teamname
             indtigstanding(i).teamdivision = MeetRiders(i).teamdivision
-            If points.ContainsKey(MeetRiders(i).ridernumber) Then
-                For c = 1 To 20
-                    indtigstanding(i).meets(meet).points(c) = points(MeetRiders(i).ridernumber)(c)
-                    If points(MeetRiders(i).ridernumber)(c) > 0 Then indtigstanding(i).meets(meet).classes(c) = CStr(c)
-                Next
-            End If
+            riderclasspoints(bestteamstanding, MeetRiders(i).ridernumber, points)
+            For c = 1 To 20
+                indtigstanding(i).meets(meet).points(c) = points(c)
+                If points(c) > 0 Then
+                    indtigstanding(i).meets(meet).classes(c) = CStr(c)
+                End If
+            Next
         Next
     End Sub
 
@@ -269,16 +383,32 @@ Module srMiscForms
     ''' </summary>
     Public Sub getscoringforteams(indtigstanding() As individteam, meet As Integer, ByRef teamresults() As teamscore, allteams() As team)
         Dim slot As Integer = 0
-        For Each team In allteams.Where(Function(one) one.teamcode <> "")
-            If slot > UBound(teamresults) Then ReDim Preserve teamresults(slot + 10)
-            If teamresults(slot).meet Is Nothing Then ReDim teamresults(slot).meet(8)
-            teamresults(slot).teamcode = team.teamcode
-            teamresults(slot).teamname = team.teamname
-            teamresults(slot).teamdivision = team.teamdivision
-            teamresults(slot).meet(meet) = indtigstanding.Where(Function(rider) rider.teamcode = team.teamcode AndAlso rider.meets IsNot Nothing) _
-                                                          .Sum(Function(rider) rider.meets(meet).points.Sum())
-            teamresults(slot).meettotals = teamresults(slot).meet.Sum()
-            slot += 1
+        For t = 0 To UBound(allteams)
+            If allteams(t).teamcode = "" Then
+                Continue For
+            End If
+            If slot > UBound(teamresults) Then
+                ReDim Preserve teamresults(slot + 10)
+            End If
+            If teamresults(slot).meet Is Nothing Then
+                ReDim teamresults(slot).meet(8)
+            End If
+            teamresults(slot).teamcode = allteams(t).teamcode
+            teamresults(slot).teamname = allteams(t).teamname
+            teamresults(slot).teamdivision = allteams(t).teamdivision
+            teamresults(slot).meet(meet) = 0
+            For i = 0 To UBound(indtigstanding)
+                If indtigstanding(i).teamcode = allteams(t).teamcode And indtigstanding(i).meets IsNot Nothing Then
+                    For c = 0 To UBound(indtigstanding(i).meets(meet).points)
+                        teamresults(slot).meet(meet) = teamresults(slot).meet(meet) + indtigstanding(i).meets(meet).points(c)
+                    Next
+                End If
+            Next
+            teamresults(slot).meettotals = 0
+            For m = 0 To UBound(teamresults(slot).meet)
+                teamresults(slot).meettotals = teamresults(slot).meettotals + teamresults(slot).meet(m)
+            Next
+            slot = slot + 1
         Next
     End Sub
 End Module

@@ -41,8 +41,8 @@ Public Class OneTeamTests
         Assert.Contains("too many entries in a class", messages.Single())
         Dim elm = Stored("Junior-2", "Junior").Single(Function(rider) rider.ridernumber = "5")
         Assert.Equal(("", "X", "2"), (elm.classes(1) & "", elm.classes(3), elm.classring(3)))
-        Assert.Contains("<td>5</td><td>Valley Junior</td>", File.ReadAllText("forms/jrclass/class3-ring2.htm"))
-        Assert.Contains("<td>6</td>", File.ReadAllText("forms/jrclass/class1-ring1.htm"))
+        Assert.Contains("|5|Valley Junior|", ReportsTests.Rows("forms/jrclass/class3-ring2.htm")(0))
+        Assert.Contains("|6|", ReportsTests.Rows("forms/jrclass/class1-ring1.htm")(0))
     End Sub
 
     <Fact>
@@ -60,6 +60,6 @@ Public Class OneTeamTests
         Assert.Equal(("2", "X", "", "1"), (ash.pairingpartner, ash.classes(17), ash.classes(18) & "", ash.classring(17)))
         Dim birch = saved.Single(Function(rider) rider.ridernumber = "2")
         Assert.Equal(("X", "1"), (birch.classes(2), birch.classring(2)))
-        Assert.Contains("<td>2</td><td>Valley Senior</td>", File.ReadAllText("forms/srclass/class2-ring1.htm"))
+        Assert.Contains("|2|Valley Senior|", ReportsTests.Rows("forms/srclass/class2-ring1.htm")(0))
     End Sub
 End Class

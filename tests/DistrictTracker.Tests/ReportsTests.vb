@@ -10,10 +10,16 @@ Public Class ReportsTests
         Return screen
     End Function
 
+    ''' <summary>The rows of a report page's table, each as its cells joined with "|".</summary>
+    Public Shared Function Rows(ByVal page As String) As String()
+        Dim cell As New Text.RegularExpressions.Regex("<td colspan=1 nowrap valign=TOP><font face=""Arial"" size=2><b>(.*?)</b></font></td>")
+        Return File.ReadAllText(page).Split({"<tr>"}, StringSplitOptions.None).Where(Function(row) cell.IsMatch(row)) _
+            .Select(Function(row) String.Join("|", cell.Matches(row).Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value))).ToArray()
+    End Function
+
     ''' <summary>A column of a page's table, in row order: the rider numbers of a class sheet by default.</summary>
     Private Function Numbers(ByVal page As String, Optional ByVal column As Integer = 1) As String()
-        Return File.ReadAllLines(page).Where(Function(line) line.StartsWith("<tr><td>")) _
-            .Select(Function(line) line.Split({"<td>"}, StringSplitOptions.None)(column + 1).Split("<"c)(0)).ToArray()
+        Return Rows(page).Select(Function(row) row.Split("|"c)(column)).ToArray()
     End Function
 
     <Fact>
@@ -68,15 +74,18 @@ Public Class ReportsTests
     <Fact>
     Public Sub SlotFormsShowEachTeamsEntriesAndSlotsLeft()
         TestDatabase.CurrentMeet("Junior", "12 Avery 3 1 1 3", "9 Bell 3 1 1 2", "100 Cole 5 2 1")
+        sqlcallsadmin.AddTeam("Oak Junior", "7", "C", "4")
         Dim screen = OpenReports()
         Screens.Answer("Yes")
         screen.CreateSlotbtn.PerformClick()
-        Dim valley = File.ReadAllText("forms/jrslot/slots3.htm")
-        Assert.Contains("Slot Form  Valley Junior  Division A", valley)
-        Assert.Contains("<tr><td>12</td><td>Avery,F12</td><td>X</td><td></td><td>X</td>", valley)
-        Assert.Contains("<tr><td></td><td>Slots used</td><td>2</td><td>1</td><td>1</td><td>0</td>", valley)
-        Assert.Contains("<tr><td></td><td>Slots left</td><td>2</td><td>3</td><td>3</td><td>4</td>", valley)
-        Assert.Contains("<td>100</td><td>Cole,F100</td><td>X</td>", File.ReadAllText("forms/jrslot/slots5.htm"))
+        Assert.Contains("Slot Form  Valley Junior  Division A", File.ReadAllText("forms/jrslot/slots3.htm"))
+        Dim valley = Rows("forms/jrslot/slots3.htm")
+        Assert.StartsWith("12|Avery,F12|X||X|", valley(0))
+        Assert.StartsWith("|Slots used|2|1|1|0|", valley(2))
+        Assert.StartsWith("|Slots left|2|3|3|4|", valley(3))
+        Assert.StartsWith("100|Cole,F100|X|", Rows("forms/jrslot/slots5.htm")(0))
+        ' A team with no riders in the meet gets no form.
+        Assert.False(File.Exists("forms/jrslot/slots7.htm"))
         Assert.Equal(File.ReadAllLines("forms/CreateDate.txt")(0), screen.TextBox5.Text)
         Assert.Equal("Junior Slot Forms have been created", screen.TextBox2.Text)
         screen.Close()

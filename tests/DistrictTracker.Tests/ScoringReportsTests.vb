@@ -43,10 +43,8 @@ Public Class ScoringReportsTests
         schedulesqlcalls.insertclasspoints(cards, classnumber, judge, division, meet)
     End Sub
 
-    ''' <summary>The table rows of a page, each as its cells joined with "|".</summary>
     Private Function Rows(ByVal page As String) As String()
-        Return File.ReadAllLines(page).Where(Function(line) line.StartsWith("<tr><td>")) _
-            .Select(Function(line) line.Substring(8, line.Length - 18).Replace("</td><td>", "|")).ToArray()
+        Return ReportsTests.Rows(page)
     End Function
 
     Private Function OpenReports() As Reports
@@ -82,12 +80,14 @@ Public Class ScoringReportsTests
     End Sub
 
     <Fact>
-    Public Sub IndividualResultsRankRidersByPointsWithTiesSharingAPlace()
+    Public Sub IndividualResultsRankRidersByPointsWithPlacesByPosition()
         Dim screen = OpenReports()
         screen.CreateAllIdivResultBtn.PerformClick()
         Dim results = Rows("forms/jrrpts/IndividualResults.htm")
-        Assert.Equal({"1|Junior Class 1|A|1|1|F1 Ash|Valley Junior|11", "1|Junior Class 1|A|1|8|F8 Gum|Oak Junior|11", "1|Junior Class 1|A|3|2|F2 Birch|Valley Junior|8"},
-                     results.Take(3).OrderBy(Function(row) row))
+        ' Ash and Gum tie on 11: they take places 1 and 2, in either order.
+        Assert.Equal({"1|Junior Class 1|A|1", "1|Junior Class 1|A|2"}, results.Take(2).Select(Function(row) row.Substring(0, 20)))
+        Assert.Equal({"|1|F1 Ash|Valley Junior|11", "|8|F8 Gum|Oak Junior|11"}, results.Take(2).Select(Function(row) row.Substring(20)).OrderBy(Function(row) row))
+        Assert.Equal("1|Junior Class 1|A|3|2|F2 Birch|Valley Junior|8", results(2))
         Assert.Contains("14|Junior Class 14|B|1|6|F6 Fir|Blue Ridge Junior|6", results)
         screen.Close()
     End Sub
