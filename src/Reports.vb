@@ -540,7 +540,7 @@ Public Class Reports
         dir = Directory.GetCurrentDirectory
         commonreport.createallridersnumbers(currentmeet.TypeofMeet)
         TextBox2.Text = "Riders Number Available form have been created"
-        myFile = dir + "\forms\Misc\RidersNumberAvailable.htm"
+        myFile = dir + "\Forms\Misc\RidersNumberAvailable.htm"
     End Sub
     Private Sub RiderTeamsAvailbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RiderTeamsAvailbtn.Click
         Dim dir As String
@@ -548,7 +548,7 @@ Public Class Reports
         dir = Directory.GetCurrentDirectory
         commonreport.createallridersteam(currentmeet.TypeofMeet)
         TextBox2.Text = "Riders Teams Available form have been created"
-        myFile = dir + "\forms\Misc\RidersTeamsAvailable.htm"
+        myFile = dir + "\Forms\Misc\RidersTeamsAvailable.htm"
 
     End Sub
 

@@ -53,7 +53,7 @@ Partial Public Class SeniorMultiDivisionMultiRing
                 rider.classring(ccount) = "1"
             Next
             rider.numberevents = 0
-            ' Cell n fills class n-1, for example cell 2 to class 1 and cell 19 to class 18. Only
+            ' Cell n fills class n-1, for example cell 2 to class 1 and cell 18 to class 17. Only
             ' cells that are neither empty nor "n/a" count, so 3 entries plus 2 "n/a" give
             ' numberevents = 3.
             For ccount = 2 To 18

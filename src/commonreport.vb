@@ -1189,8 +1189,8 @@ Module commonreport
         ' Points for the whole meet are loaded once, before any file is chosen or written.
         Call schedulesqlcalls.getmeetpoints(bestteamstanding, currentmeet.MeetNumber)
 
-        ' Only the folder follows typeofmatch; the page title follows currentmeet.TypeofMeet
-        ' instead.
+        ' The folder and the class data follow typeofmatch; the page title follows
+        ' currentmeet.TypeofMeet instead.
         ' Junior pages take the junior classes' names, numbers and pictures, senior pages the senior ones.
         Dim reportclasses As Object = If(typeofmatch = "Junior", CObj(jclasses), CObj(sclasses))
         If typeofmatch = "Junior" Then
@@ -1211,7 +1211,7 @@ Module commonreport
                 ' reportclasses(n - 1).
                 For bestring = 14 To UBound(bestteamstanding, 1)
                     ' A file is made only for slots that have a meet number in record slot 0 and a
-                    ' picture name in sclasses.
+                    ' picture name in reportclasses.
                     If bestteamstanding(bestring, 0, sring).MeetNumber <> "" And reportclasses(bestring - 1).picname <> "" Then
                         'create all class for this division and this meet
                         Dim razzz() As String = Split(UCase(reportclasses(bestring - 1).picname), "FORM")

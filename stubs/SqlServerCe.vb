@@ -42,7 +42,7 @@ Namespace System.Data.SqlServerCe
 
         Public Sub Open()
             If Not IO.File.Exists(Path) Then
-                Throw New SqlCeException("The database file cannot be found. [ Data Source = " & Path & " ]", Nothing)
+                Throw New SqlCeException("No database file at " & Path, Nothing)
             End If
             Engine(Sub() Inner.Open())
         End Sub

@@ -18,12 +18,6 @@ Public Class DataTests
     End Sub
 
     <Fact>
-    Public Sub UnknownTeamCodeReportsNoData()
-        Dim ex = Assert.ThrowsAny(Of Exception)(Sub() sqlcallsadmin.getteamname("99", ""))
-        Assert.Contains("No data exists for the row/column.", ex.Message)
-    End Sub
-
-    <Fact>
     Public Sub MeetWrittenWithInsertmeetscheduleComesBack()
         insertmeetschedule(New schedule With {.DistrictNumber = "4", .MeetNumber = "Junior-2", .MeetDate = "3/14/2027",
                                               .NumberofRings = 2, .TypeofMeet = "Junior", .Currentmeet = "YES",

@@ -170,6 +170,23 @@ Public Class MultiRingTests
     End Sub
 
     <Fact>
+    Public Sub AFullTeamRefusesAnEntryInAClassWithRoom()
+        ' A division D team of two riders may make 16 entries in all: Ash holds 11, Birch 5.
+        sqlcallsadmin.AddTeam("Dell Junior", "7", "D", "4")
+        TestDatabase.CurrentMeet("Junior", "1 Ash 7 1 1 2 3 4 5 7 8 9 11 12 13", "2 Birch 7 1 1 2 3 14 15")
+        dontrider = True
+        Dim screen As New JuniorMultiDivisionMultiRing
+        screen.Show()
+        Dim messages As New List(Of String)
+        Screens.Answer("OK", messages)
+        ClickRider(screen, "A", 1, 17)
+        Assert.Contains("Dell Junior has too many entries", messages.Single())
+        Assert.Equal("", screen.ADivisionRiders.Rows(1).Cells(17).Value & "")
+        Assert.Equal(0, CInt(screen.ADivisionTeams.Rows(0).Cells(20).Value))
+        screen.Close()
+    End Sub
+
+    <Fact>
     Public Sub SeniorEntriesKeepTheClassLimitTakePartnersAndAreSavedWithAvailability()
         TestDatabase.CurrentMeet("Senior", "1 Ash 3 1 1", "2 Birch 3 1 1", "3 Cedar 3 1 1", "4 Dale 3 1 1", "5 Elm 3 1", "6 Fir 5 4", "7 Gum 5 4", "8 Hay 5 4")
         Screens.Answer("No")

@@ -134,7 +134,7 @@ Public Class ReportsTests
         screen.DisplayFormbtn.PerformClick()
         Assert.Equal({"forms/jrclass/class1-ring1.htm", "forms/jrclass/judge1-A.htm"}, listed.Select(Function(page) page.Replace("\", "/")))
         ' No program here opens pages; the attempt is reported, not lost.
-        Assert.All(messages, Sub(message) Assert.Contains("Cannot read file from disk", message))
+        Assert.Contains("Cannot read file from disk", messages.Single())
         screen.Close()
     End Sub
 End Class
