@@ -9,7 +9,7 @@ Module JrMiscForms
     ''' pages of commonreport start: the heading lines and a rule, then the table the rows go in,
     ''' with the column titles.
     ''' </summary>
-    Sub startpage(ByRef sw As System.IO.StreamWriter, ByVal headings() As String, ByVal columns() As String)
+    Sub startpage(ByVal sw As System.IO.StreamWriter, ByVal headings() As String, ByVal columns() As String)
         sw.WriteLine(" <!DOCTYPE html PUBLIC>")
         sw.WriteLine("<html>")
         sw.WriteLine("<body>")
@@ -34,7 +34,7 @@ Module JrMiscForms
     End Function
 
     ''' <summary>Writes the end of a page and closes the writer.</summary>
-    Sub endpage(ByRef sw As System.IO.StreamWriter)
+    Sub endpage(ByVal sw As System.IO.StreamWriter)
         sw.WriteLine("<tr><td colspan=8 valign=TOP><hr></td></tr>")
         sw.WriteLine("</TABLE>")
         sw.WriteLine(" </body>")
@@ -215,7 +215,7 @@ Module JrMiscForms
         Dim teams(10) As team
         Dim meets(0) As String
         Dim meetcount As Integer = 0
-        Dim scores(20, 3, 4) As scoring
+        Dim scores(,,) As scoring = Nothing
         Dim points(20) As Double
         Dim total() As Double
         Dim teamindex() As Integer

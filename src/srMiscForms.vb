@@ -164,7 +164,7 @@ Module srMiscForms
     ''' </summary>
     Sub writeindividualresults(ByVal folder As String, ByVal classes As Array, ByVal typeofmeet As String)
         Dim sdivision() As String = {"A", "B", "C", "D"}
-        Dim scores(20, 3, 4) As scoring
+        Dim scores(,,) As scoring = Nothing
         Dim riders(10) As meetrider
         Dim rider As New meetrider
         Dim numbers(0) As String
