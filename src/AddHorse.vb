@@ -107,30 +107,34 @@ Public Class AddHorse
         '   was the save (OK ) button pressed but where we editing a record ?
         If InStr(Administration.btntype, "Edit") Then
             '   if so update from form to record
-            testarray = Split(ListBox1.SelectedItem, " - ")
             ' Each list item is split on " - ": field 0 is the rider number, field 2 the team name
             ' and field 3 the team code, so an item needs at least four fields; field 1 is not
-            ' stored.
-            onehorse.RiderNumber = testarray(0)
-            onehorse.Teamcode = testarray(3)
-            onehorse.Teamname = testarray(2)
+            ' stored. With no rider selected the horse keeps the rider it has.
+            If ListBox1.SelectedIndex <> -1 Then
+                testarray = Split(ListBox1.SelectedItem, " - ")
+                onehorse.RiderNumber = testarray(0)
+                onehorse.Teamcode = testarray(3)
+                onehorse.Teamname = testarray(2)
+            End If
             onehorse.Name = TextBox1.Text
             onehorse.Registration = TextBox2.Text
 
 
-            sqlcallsadmin.updateonehorse(onehorse)
+            ' The stored row is found by the rider and name it was opened with; after the update
+            ' that is the horse as now saved.
+            sqlcallsadmin.updateonehorse(onehorse, Administration.horserecord)
+            Administration.horserecord = onehorse.RiderNumber & "," & onehorse.Name
             ' Style 4 shows Yes and No buttons.
             returnvalue = MsgBox("Horse was updated - update again?", 4, "Horse was updated")
             If returnvalue = MsgBoxResult.No Then
                 Me.Dispose()
                 Me.Close()
             Else
-                ' Yes keeps the dialog open with the fields cleared for another entry, reusing the
-                ' same onehorse object.
+                ' Yes keeps the dialog open on the same horse, as just saved, for another change.
                 Me.TextBox1.Focus()
-                Me.TextBox2.Text = ""
-                Me.TextBox1.Text = ""
-                Me.ListBox1.SelectedIndex = (-1)
+                Me.TextBox2.Text = onehorse.Registration
+                Me.TextBox1.Text = onehorse.Name
+                Me.ListBox1.SelectedIndex = ListBox1.FindString(onehorse.RiderNumber & " - ")
             End If
             Exit Sub
         End If

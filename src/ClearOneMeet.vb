@@ -8,10 +8,10 @@ Public Class ClearOneMeet
             Dim answer As Microsoft.VisualBasic.MsgBoxResult
             answer = MsgBox("Are You sure you want to delete this meet (" & meetnumber & ")?", MsgBoxStyle.YesNo, "Meet Deletion")
             If answer = MsgBoxResult.Yes Then
-                'delete meet
-                sqlcallsadmin.deleteonemeetriders(DataGridView1.SelectedRows(0).Cells(1).Value)
-                sqlcallsadmin.deleteonemeetpoints(DataGridView1.SelectedRows(0).Cells(1).Value)
-                sqlcallsadmin.deleteonemeetschedule(DataGridView1.SelectedRows(0).Cells(1).Value)
+                'delete the meet the question named
+                sqlcallsadmin.deleteonemeetriders(meetnumber)
+                sqlcallsadmin.deleteonemeetpoints(meetnumber)
+                sqlcallsadmin.deleteonemeetschedule(meetnumber)
                 ' The schedule is rebuilt as 11 empty slots (indexes 0 to 10) before reloading, so
                 ' the deleted meet is not left behind.
                 DistrictTracker.meetschedule = New schedule(10) {}

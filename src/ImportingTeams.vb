@@ -108,9 +108,12 @@ Public Class ImportingTeams
     End Sub
     Private Sub Importteambtn_Click(sender As Object, e As EventArgs) Handles Importteambtn.Click
         Dim selectedRowCount As Integer = DataGridView1.SelectedRows.Count
+        ' A warning keeps the screen open with its import data, so the choice can be corrected.
+        Dim missingoption As Boolean = False
         If selectedRowCount > 0 Then
         Else
             MsgBox("Need at least one team to be selected", , "Import Teams")
+            Exit Sub
         End If
         Dim button As MsgBoxResult
         For Each row As DataGridViewRow In DataGridView1.SelectedRows
@@ -118,6 +121,7 @@ Public Class ImportingTeams
                 ' "No" counts as a choice; only a row with all three cells blank is rejected.
                 If row.Cells(4).Value = "" And row.Cells(5).Value = "" And row.Cells(6).Value = "" Then
                     button = MsgBox("Need at least one option to be selected", , row.Cells(0).Value)
+                    missingoption = True
                     Continue For
                 Else
                     Dim i As Integer
@@ -125,6 +129,8 @@ Public Class ImportingTeams
                         importdata(i) = row.Cells(i).Value
                     Next
                     RiderNumberAssignment.ShowDialog()
+                    ' An imported team is not imported again when the screen stays open.
+                    row.Selected = False
                 End If
             Else
                 If row.Cells(4).Value = "N/A" And row.Cells(5).Value = "N/A" And row.Cells(6).Value = "N/A" Then
@@ -133,11 +139,13 @@ Public Class ImportingTeams
                         importdata(i) = row.Cells(i).Value
                     Next
                     RiderNumberAssignment.ShowDialog()
+                    row.Selected = False
                 Else
                     Continue For
                 End If
             End If
         Next
+        If missingoption Then Exit Sub
         importriders = Nothing
         importcoaches = Nothing
         importteams = Nothing

@@ -135,10 +135,12 @@ Partial Public Class JuniorMultiDivisionMultiRing
         ' availableall starts False, so when no team passes it stays False and a multi-ring meet
         ' still gets the fix prompt. The first team that fails ends the scan.
         Do Until teamnumber > meetteamcount1
-            If MeetTeams(teamnumber).teamcode <> "" Or MeetTeams(teamnumber).teamcode IsNot Nothing Then
-                If Trim(MeetTeams(teamnumber).ring) <> "" And MeetTeams(teamnumber).ring <> 0 And MeetTeams(teamnumber).numberridersavailable > 0 Then
+            ' A blank ring is not converted to a number; a team with no riders available does not
+            ' need a ring.
+            If MeetTeams(teamnumber).teamcode <> "" And MeetTeams(teamnumber).teamcode IsNot Nothing Then
+                If Trim(MeetTeams(teamnumber).ring) <> "" AndAlso MeetTeams(teamnumber).ring <> 0 And MeetTeams(teamnumber).numberridersavailable > 0 Then
                     availableall = True
-                ElseIf Trim(MeetTeams(teamnumber).ring) = "" Or MeetTeams(teamnumber).ring = 0 And MeetTeams(teamnumber).numberridersavailable > 0 Then
+                ElseIf (Trim(MeetTeams(teamnumber).ring) = "" OrElse MeetTeams(teamnumber).ring = 0) And MeetTeams(teamnumber).numberridersavailable > 0 Then
                     availableall = False
                     Exit Do
                 End If
@@ -159,15 +161,15 @@ Partial Public Class JuniorMultiDivisionMultiRing
                 RingAssignment.ShowDialog()
             Loop
         End If
-        ' Any exception ends filling with no message; rows added before it stay in the grids.
+        ' Any exception ends filling with a message; rows added before it stay in the grids.
         Try
             Dim meetlines As Integer
             ridernumber1 = 0
             meetlines = UBound(MeetRiders)
             Do Until ridernumber1 > meetlines
-                ' A partner of "0" is not blank here, so it gets "X" before it is cleared below,
-                ' and it is cleared only for riders who get a row.
-                If MeetRiders(ridernumber1).pairingpartner <> "" Then
+                ' A partner of "0" is no partner, so it gets no "X"; it is cleared below only for
+                ' riders who get a row.
+                If MeetRiders(ridernumber1).pairingpartner <> "" And MeetRiders(ridernumber1).pairingpartner <> "0" Then
                     MeetRiders(ridernumber1).classes(18) = "X"
                 Else
                     MeetRiders(ridernumber1).classes(18) = ""
@@ -286,7 +288,7 @@ Partial Public Class JuniorMultiDivisionMultiRing
             Loop
 
         Catch ex As Exception
-
+            MsgBox("The riders and teams could not all be shown: " & ex.Message, MsgBoxStyle.Critical, "Scheduling")
         End Try
 
     End Sub

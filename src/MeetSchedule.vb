@@ -29,6 +29,8 @@ Public Class MeetSchedule
         ComboBox2.SelectedIndex = -1
         ComboBox3.SelectedIndex = -1
         ComboBox6.SelectedIndex = -1
+        ' The grid is loaded anew, so no row is picked for editing or deleting.
+        selectedrow(0) = -1
         ' "NULL" marks a date not yet chosen. checkentries swaps it for today's date before
         ' saving.
         newmeetschedule.MeetDate = "NULL"
@@ -251,8 +253,14 @@ Public Class MeetSchedule
             Return 1
         End If
         newmeetschedule.TypeofMeet = Gradetxtbx.Text
-        ' The box must hold a whole number, because CInt raises an error on an empty or
-        ' non-numeric value.
+        ' The box must hold a number, because CInt raises an error on an empty or non-numeric
+        ' value.
+        If Not IsNumeric(Maxpointtxtbx.Text) Then
+            Dim msg As String = "need the max points for first"
+            MsgBox(msg, MsgBoxStyle.OkOnly, "Max Points")
+            Me.Maxpointtxtbx.Focus()
+            Return 1
+        End If
         newmeetschedule.MaxpointsForFirst = CInt(Maxpointtxtbx.Text)
         ' And binds tighter than Or, so this reads as (past date And unscored) Or unset date. An
         ' unscored meet dated yesterday is saved with today's date, while a scored meet keeps its

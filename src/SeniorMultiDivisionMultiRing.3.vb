@@ -139,12 +139,13 @@ Partial Public Class SeniorMultiDivisionMultiRing
         createsslotsdivision(teamavail)
 
         ' ringsassigned turns True for a team that has a ring and available riders. A team with
-        ' riders available but no ring stops the scan with it False.
+        ' riders available but no ring stops the scan with it False. A blank ring is not
+        ' converted to a number.
         For rowcnt = 0 To UBound(MeetTeams)
-            If MeetTeams(rowcnt).teamcode <> "" Or MeetTeams(rowcnt).teamcode IsNot Nothing Then
-                If Trim(MeetTeams(rowcnt).ring) <> "" And CInt(MeetTeams(rowcnt).ring) <> 0 And CInt(MeetTeams(rowcnt).numberridersavailable) > 0 Then
+            If MeetTeams(rowcnt).teamcode <> "" And MeetTeams(rowcnt).teamcode IsNot Nothing Then
+                If Trim(MeetTeams(rowcnt).ring) <> "" AndAlso CInt(MeetTeams(rowcnt).ring) <> 0 And CInt(MeetTeams(rowcnt).numberridersavailable) > 0 Then
                     ringsassigned = True
-                ElseIf Trim(MeetTeams(rowcnt).ring) = "" Or CInt(MeetTeams(rowcnt).ring) = 0 And CInt(MeetTeams(rowcnt).numberridersavailable) > 0 Then
+                ElseIf (Trim(MeetTeams(rowcnt).ring) = "" OrElse CInt(MeetTeams(rowcnt).ring) = 0) And CInt(MeetTeams(rowcnt).numberridersavailable) > 0 Then
                     'if the ring is not assigned and riders are then force the ring to be displayed 
                     ringsassigned = False
                     Exit For
@@ -168,13 +169,14 @@ Partial Public Class SeniorMultiDivisionMultiRing
         End If
 
 
-        ' Any exception from here down ends the fill with no message, and rows already added stay
+        ' Any exception from here down ends the fill with a message, and rows already added stay
         ' in the grids.
         Try
             For greaterridercnt = 0 To UBound(MeetRiders)
-                If MeetRiders(greaterridercnt).pairingpartner <> "" Then
+                If MeetRiders(greaterridercnt).pairingpartner <> "" And MeetRiders(greaterridercnt).pairingpartner <> "0" Then
                     ' Column 17 follows pairingpartner: "X" when a partner is stored, blank
-                    ' otherwise. Every rider is reset here, including riders who are not shown.
+                    ' otherwise ("0" is no partner). Every rider is reset here, including riders
+                    ' who are not shown.
                     MeetRiders(greaterridercnt).classes(17) = "X"
                 Else
                     MeetRiders(greaterridercnt).classes(17) = ""
@@ -438,7 +440,7 @@ Partial Public Class SeniorMultiDivisionMultiRing
             ' This builds the team rows once refreshsclasses has refreshed teamentryslots for the
             ' current classes.
             For rowregcdcounter = 0 To UBound(MeetTeams)
-                If MeetTeams(rowregcdcounter).teamname <> "" Or MeetTeams(rowregcdcounter).teamname IsNot Nothing And MeetTeams(rowregcdcounter).ring <> 0 Then
+                If MeetTeams(rowregcdcounter).teamname <> "" OrElse MeetTeams(rowregcdcounter).teamname IsNot Nothing And MeetTeams(rowregcdcounter).ring <> 0 Then
                     For teamcnt = 0 To UBound(teamavail)
                         If MeetTeams(rowregcdcounter).teamcode = teamavail(teamcnt).teamcode Then
                             ' getsteamslots sets teamslotsavailable for this team, and that value
@@ -567,7 +569,7 @@ Partial Public Class SeniorMultiDivisionMultiRing
             Next
 
         Catch ex As Exception
-
+            MsgBox("The riders and teams could not all be shown: " & ex.Message, MsgBoxStyle.Critical, "Scheduling")
         End Try
 
 

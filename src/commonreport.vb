@@ -86,7 +86,9 @@ Module commonreport
                 ' both sides; numbers are compared as they are. The same number in two grades
                 ' gives two separate rows.
                 If ridernames(actualteamcount).ridernumber = riderlist(0, teamcount) And Trim(ridernames(actualteamcount).grade) = Trim(riderlist(1, teamcount)) Then
-                    ' This is a linear search by code, and the first matching code gives the name.
+                    ' This is a linear search by code, and the first matching code gives the name;
+                    ' a code not in the list gives no name.
+                    teamname = ""
                     For i As Integer = 0 To UBound(teamcodes, 2)
                         If ridernames(actualteamcount).teamcode = teamcodes(0, i) Then
                             teamname = teamcodes(1, i)
@@ -492,8 +494,9 @@ Module commonreport
                     actbacknumber = 0
                     firstshowed = 0
                     ' After the sort, equal numbers sit next to each other. A number equal to the
-                    ' one just before it is blanked, so it is not listed twice.
-                    For countbacknumber = 1 To UBound(backnumbers, 1)
+                    ' one just before it is blanked, so it is not listed twice. Going from the end,
+                    ' each number is compared before its own slot is blanked, so a third copy goes too.
+                    For countbacknumber = UBound(backnumbers, 1) To 1 Step -1
                         If backnumbers(countbacknumber) = "" Then
                             Continue For
                         End If
@@ -598,7 +601,8 @@ Module commonreport
         ridercount = 0
         actbacknumber = 0
         firstshowed = 0
-        For countbacknumber = 1 To UBound(backnumbers, 1)
+        ' From the end, as for the other teams above, so a third copy is blanked too.
+        For countbacknumber = UBound(backnumbers, 1) To 1 Step -1
             If backnumbers(countbacknumber) = "" Then
                 Continue For
             End If

@@ -25,14 +25,15 @@ Module exportxml
         ' With no named team no file is written and any existing file is left as it is.
         If numteamstoexport > 0 Then
             ' False overwrites an existing file. The default encoding, UTF-8, matches the
-            ' declaration written next.
+            ' declaration written next. Each value is escaped, so "&" or "<" in it is read back as
+            ' written.
             Dim writefile As New System.IO.StreamWriter(outputfile, False)
 
             writefile.WriteLine("<?xml version=""1.0"" encoding=""utf-8"" ?>")
             writefile.WriteLine("<ExtractTeam>")
             writefile.WriteLine("<!-- ExtractTeam DataSource -->")
             ' The importer does not read this element.
-            writefile.WriteLine("<DataSourceString>" & outputfile & "</DataSourceString>")
+            writefile.WriteLine("<DataSourceString>" & Security.SecurityElement.Escape(outputfile) & "</DataSourceString>")
             writefile.WriteLine("<!-- Number of teams in DataSource -->")
             ' The header counts only size the arrays on import. The importer grows them when
             ' entries run past, so a count lower than the entries written still imports.
@@ -47,32 +48,32 @@ Module exportxml
             For ct = 0 To UBound(mdbteam)
                 If mdbteam(ct).teamname <> "" Then
                     writefile.WriteLine("<TeamExtract>")
-                    writefile.WriteLine("<TeamName>" & mdbteam(ct).teamname & "</TeamName>")
-                    writefile.WriteLine("<TeamCode>" & mdbteam(ct).teamcode & "</TeamCode>")
-                    writefile.WriteLine("<TeamDivision>" & mdbteam(ct).teamdivision & "</TeamDivision>")
-                    writefile.WriteLine("<TeamDistrict>" & mdbteam(ct).teamdistrict & "</TeamDistrict>")
+                    writefile.WriteLine("<TeamName>" & Security.SecurityElement.Escape(mdbteam(ct).teamname) & "</TeamName>")
+                    writefile.WriteLine("<TeamCode>" & Security.SecurityElement.Escape(mdbteam(ct).teamcode) & "</TeamCode>")
+                    writefile.WriteLine("<TeamDivision>" & Security.SecurityElement.Escape(mdbteam(ct).teamdivision) & "</TeamDivision>")
+                    writefile.WriteLine("<TeamDistrict>" & Security.SecurityElement.Escape(mdbteam(ct).teamdistrict) & "</TeamDistrict>")
                     writefile.WriteLine("</TeamExtract>")
 
                     writefile.WriteLine("<CoachExtract>")
                     'write the coach information for this team
                     For c2 = 0 To UBound(mdbcoach)
                         If mdbcoach(c2).TeamCode = mdbteam(ct).teamcode Then
-                            writefile.WriteLine("<CoachFirstName>" & mdbcoach(c2).FirstName & "</CoachFirstName>")
-                            writefile.WriteLine("<CoachLastName>" & mdbcoach(c2).LastName & "</CoachLastName>")
-                            writefile.WriteLine("<CoachPosition>" & mdbcoach(c2).Position & "</CoachPosition>")
+                            writefile.WriteLine("<CoachFirstName>" & Security.SecurityElement.Escape(mdbcoach(c2).FirstName) & "</CoachFirstName>")
+                            writefile.WriteLine("<CoachLastName>" & Security.SecurityElement.Escape(mdbcoach(c2).LastName) & "</CoachLastName>")
+                            writefile.WriteLine("<CoachPosition>" & Security.SecurityElement.Escape(mdbcoach(c2).Position) & "</CoachPosition>")
                             ' The tag name includes a dot. importxml matches tag names exactly, so
                             ' names here and there must change together.
-                            If mdbcoach(c2).Address <> "" Then writefile.WriteLine("<Coach.Address>" & mdbcoach(c2).Address & "</Coach.Address>")
-                            If mdbcoach(c2).City <> "" Then writefile.WriteLine("<CoachCity>" & mdbcoach(c2).City & "</CoachCity>")
-                            If mdbcoach(c2).State <> "" Then writefile.WriteLine("<CoachState>" & mdbcoach(c2).State & "</CoachState>")
-                            If mdbcoach(c2).Zip <> "" Then writefile.WriteLine("<CoachZip>" & mdbcoach(c2).Zip & "</CoachZip>")
-                            If mdbcoach(c2).PrimaryPhone <> "" Then writefile.WriteLine("<CoachPrimaryPhone>" & mdbcoach(c2).PrimaryPhone & "</CoachPrimaryPhone>")
-                            If mdbcoach(c2).SecondaryPhone <> "" Then writefile.WriteLine("<CoachSecondaryPhone>" & mdbcoach(c2).SecondaryPhone & "</CoachSecondaryPhone>")
+                            If mdbcoach(c2).Address <> "" Then writefile.WriteLine("<Coach.Address>" & Security.SecurityElement.Escape(mdbcoach(c2).Address) & "</Coach.Address>")
+                            If mdbcoach(c2).City <> "" Then writefile.WriteLine("<CoachCity>" & Security.SecurityElement.Escape(mdbcoach(c2).City) & "</CoachCity>")
+                            If mdbcoach(c2).State <> "" Then writefile.WriteLine("<CoachState>" & Security.SecurityElement.Escape(mdbcoach(c2).State) & "</CoachState>")
+                            If mdbcoach(c2).Zip <> "" Then writefile.WriteLine("<CoachZip>" & Security.SecurityElement.Escape(mdbcoach(c2).Zip) & "</CoachZip>")
+                            If mdbcoach(c2).PrimaryPhone <> "" Then writefile.WriteLine("<CoachPrimaryPhone>" & Security.SecurityElement.Escape(mdbcoach(c2).PrimaryPhone) & "</CoachPrimaryPhone>")
+                            If mdbcoach(c2).SecondaryPhone <> "" Then writefile.WriteLine("<CoachSecondaryPhone>" & Security.SecurityElement.Escape(mdbcoach(c2).SecondaryPhone) & "</CoachSecondaryPhone>")
                             ' Email is always written, even when blank, and always last, because
                             ' importxml counts a coach as finished at the CoachEmail end tag. A
                             ' self-closed or missing email tag would merge two coaches into one
                             ' slot.
-                            writefile.WriteLine("<CoachEmail>" & mdbcoach(c2).Email & "</CoachEmail>")
+                            writefile.WriteLine("<CoachEmail>" & Security.SecurityElement.Escape(mdbcoach(c2).Email) & "</CoachEmail>")
                         End If
                     Next c2
                     writefile.WriteLine("</CoachExtract>")
@@ -80,19 +81,19 @@ Module exportxml
                     'Write the rider information for this team
                     For c2 = 0 To UBound(mdbrider)
                         If mdbrider(c2).TeamCode = mdbteam(ct).teamcode Then
-                            writefile.WriteLine("<RiderFirstName>" & mdbrider(c2).FirstName & "</RiderFirstName>")
-                            writefile.WriteLine("<RiderLastName>" & mdbrider(c2).LastName & "</RiderLastName>")
-                            writefile.WriteLine("<RiderNumber>" & mdbrider(c2).RiderNumber & "</RiderNumber>")
-                            If mdbrider(c2).Address <> "" Then writefile.WriteLine("<RiderAddress>" & mdbrider(c2).Address & "</RiderAddress>")
-                            If mdbrider(c2).City <> "" Then writefile.WriteLine("<RiderCity>" & mdbrider(c2).City & "</RiderCity>")
-                            If mdbrider(c2).State <> "" Then writefile.WriteLine("<RiderState>" & mdbrider(c2).State & "</RiderState>")
-                            If mdbrider(c2).Zip <> "" Then writefile.WriteLine("<RiderZip>" & mdbrider(c2).Zip & "</RiderZip>")
-                            If mdbrider(c2).PrimaryPhone <> "" Then writefile.WriteLine("<RiderPrimaryPhone>" & mdbrider(c2).PrimaryPhone & "</RiderPrimaryPhone>")
-                            If mdbrider(c2).SecondaryPhone <> "" Then writefile.WriteLine("<RiderSecondaryPhone>" & mdbrider(c2).SecondaryPhone & "</RiderSecondaryPhone>")
-                            If mdbrider(c2).Grade <> "" Then writefile.WriteLine("<RiderGrade>" & mdbrider(c2).Grade & "</RiderGrade>")
+                            writefile.WriteLine("<RiderFirstName>" & Security.SecurityElement.Escape(mdbrider(c2).FirstName) & "</RiderFirstName>")
+                            writefile.WriteLine("<RiderLastName>" & Security.SecurityElement.Escape(mdbrider(c2).LastName) & "</RiderLastName>")
+                            writefile.WriteLine("<RiderNumber>" & Security.SecurityElement.Escape(mdbrider(c2).RiderNumber) & "</RiderNumber>")
+                            If mdbrider(c2).Address <> "" Then writefile.WriteLine("<RiderAddress>" & Security.SecurityElement.Escape(mdbrider(c2).Address) & "</RiderAddress>")
+                            If mdbrider(c2).City <> "" Then writefile.WriteLine("<RiderCity>" & Security.SecurityElement.Escape(mdbrider(c2).City) & "</RiderCity>")
+                            If mdbrider(c2).State <> "" Then writefile.WriteLine("<RiderState>" & Security.SecurityElement.Escape(mdbrider(c2).State) & "</RiderState>")
+                            If mdbrider(c2).Zip <> "" Then writefile.WriteLine("<RiderZip>" & Security.SecurityElement.Escape(mdbrider(c2).Zip) & "</RiderZip>")
+                            If mdbrider(c2).PrimaryPhone <> "" Then writefile.WriteLine("<RiderPrimaryPhone>" & Security.SecurityElement.Escape(mdbrider(c2).PrimaryPhone) & "</RiderPrimaryPhone>")
+                            If mdbrider(c2).SecondaryPhone <> "" Then writefile.WriteLine("<RiderSecondaryPhone>" & Security.SecurityElement.Escape(mdbrider(c2).SecondaryPhone) & "</RiderSecondaryPhone>")
+                            If mdbrider(c2).Grade <> "" Then writefile.WriteLine("<RiderGrade>" & Security.SecurityElement.Escape(mdbrider(c2).Grade) & "</RiderGrade>")
                             ' Same rule for riders: the RiderEmail end tag closes the rider on
                             ' import and adds one to its team's available riders.
-                            writefile.WriteLine("<RiderEmail>" & mdbrider(c2).email & "</RiderEmail>")
+                            writefile.WriteLine("<RiderEmail>" & Security.SecurityElement.Escape(mdbrider(c2).email) & "</RiderEmail>")
                         End If
                     Next c2
                 End If
@@ -139,7 +140,7 @@ Module exportxml
         xr.XmlResolver = Nothing
         Dim numberteams As Integer, numbercoaches As Integer, numberofriders As Integer
         ' Any error, such as a non-numeric count or a rider before the first team, ends the import
-        ' without a message and keeps whatever was read up to that point.
+        ' with a message and keeps whatever was read up to that point.
         Try
             Dim importlength As Long = New System.IO.FileInfo(importfilename).Length
 
@@ -223,11 +224,12 @@ Module exportxml
                         If cn = "CoachPrimaryPhone" Then mdbcoach(numbercoaches).PrimaryPhone = xr.Value
                         If cn = "CoachSecondaryPhone" Then mdbcoach(numbercoaches).SecondaryPhone = xr.Value
                         If cn = "CoachEmail" Then mdbcoach(numbercoaches).Email = xr.Value
-                        If numberteams > 0 Then
+                        If numberteams > 0 And InStr(cn, "Coach") = 1 Then
                             ' Each coach takes the team of the most recently closed TeamExtract,
                             ' so a team's coaches and riders must come after its TeamExtract and
-                            ' before the next one. This runs on every text node, so the last value
-                            ' before the CoachEmail end tag is the one kept.
+                            ' before the next one. This runs on every coach text node, so the last
+                            ' value before the CoachEmail end tag is the one kept; other text leaves
+                            ' the next, unfilled coach slot alone.
                             mdbcoach(numbercoaches).TeamCode = mdbteam(numberteams - 1).originalteamcode
                             mdbcoach(numbercoaches).District = mdbteam(numberteams - 1).teamdistrict
                             mdbcoach(numbercoaches).team = mdbteam(numberteams - 1).teamname
@@ -244,7 +246,7 @@ Module exportxml
                         If cn = "RiderSecondaryPhone" Then mdbrider(numberofriders).SecondaryPhone = xr.Value
                         If cn = "RiderGrade" Then mdbrider(numberofriders).Grade = xr.Value
                         If cn = "RiderEmail" Then mdbrider(numberofriders).email = xr.Value
-                        If numberteams > 0 Then
+                        If numberteams > 0 And InStr(cn, "Rider") = 1 Then
                             mdbrider(numberofriders).TeamCode = mdbteam(numberteams - 1).originalteamcode
                             mdbrider(numberofriders).district = mdbteam(numberteams - 1).teamdistrict
                             mdbrider(numberofriders).team = mdbteam(numberteams - 1).teamname
@@ -274,7 +276,8 @@ Module exportxml
             Loop
             xr.Close()
         Catch ex As Exception
-
+            xr.Close()
+            MsgBox("The import file could not be read: " & ex.Message, MsgBoxStyle.Critical, "Import Teams")
         End Try
 
     End Sub

@@ -1445,8 +1445,9 @@ Module schedulesqlcalls
                         Do While individualscores(Split(drd.Item(0), "-")(1), drd.Item(1), drd.Item(2)).RiderNumber(divisioncounter) <> ""
                             divisioncounter = divisioncounter + 1
                         Loop
-                        ' dataspot takes the values 0, 4, 8 up to 48, which is 13 passes. Together
-                        ' they read columns 3 to 54 into 13 slots.
+                        ' dataspot takes the values 0, 4, 8 up to 56, which is 15 passes, one for
+                        ' each rider group selected. Together they read columns 3 to 62 into 15
+                        ' slots.
                         dataspot = 0
 
                         Do
@@ -1466,7 +1467,7 @@ Module schedulesqlcalls
                             End If
                             divisioncounter = divisioncounter + 1
                             dataspot = dataspot + 4
-                        Loop Until dataspot > 48
+                        Loop Until dataspot > 56
 
 
                         divisioncounter = 0

@@ -62,7 +62,7 @@ Module sqlcallsadmin
                         teamcodes(0, counter) = reader.Item(0)
                         teamcodes(1, counter) = reader.Item(1)
                         counter += 1
-                        If counter >= UBound(teamcodes, 1) Then
+                        If counter >= UBound(teamcodes, 2) Then
                             ReDim Preserve teamcodes(2, counter + 10)
                         End If
                     End If
@@ -633,7 +633,11 @@ Module sqlcallsadmin
             sqlconnection.Close()
         End Using
     End Sub
-    Sub updateonecoach(ByVal onecoach As Districtglobals.coach)
+    ''' <summary>
+    ''' The row is found by the coach's stored names, oldfirstname and oldlastname, so the names
+    ''' themselves can change.
+    ''' </summary>
+    Sub updateonecoach(ByVal onecoach As Districtglobals.coach, ByVal oldfirstname As String, ByVal oldlastname As String)
         ' Primary is bracketed in the SET list because it is an SQL reserved word.
         Dim sqlstr As String = "UPDATE TblCoach SET FirstName  = @firstname" _
             & ",LastName = @lastname" _
@@ -661,8 +665,8 @@ Module sqlcallsadmin
             addsqlparameter(sqlcommand, "@position", onecoach.Position)
             addsqlparameter(sqlcommand, "@teamcode", onecoach.TeamCode)
             addsqlparameter(sqlcommand, "@district", onecoach.District)
-            addsqlparameter(sqlcommand, "@oldfirstname", onecoach.FirstName)
-            addsqlparameter(sqlcommand, "@oldlastname", onecoach.LastName)
+            addsqlparameter(sqlcommand, "@oldfirstname", oldfirstname)
+            addsqlparameter(sqlcommand, "@oldlastname", oldlastname)
             Try
                 sqlconnection.Open()
                 sqlcommand.CommandType = CommandType.Text
@@ -804,13 +808,17 @@ Module sqlcallsadmin
             sqlconnection.Close()
         End Using
     End Sub
-    Sub updateonehorse(ByRef onehorse As Districtglobals.horse)
+    ''' <summary>
+    ''' horserecord is the stored horse's "ridernumber,horsename", as getonehorse reads it.
+    ''' </summary>
+    Sub updateonehorse(ByRef onehorse As Districtglobals.horse, ByVal horserecord As String)
+        Dim temphorse() As String = Split(horserecord, ",")
         Dim sqlstr As String = "UPDATE Tblhorse SET Ridernumber  = @ridernumber" _
         & ",teamcode = @teamcode" _
         & ",teamname  = @teamname" _
         & ",horsename  = @horsename" _
         & ",horseregistration  = @registration" _
-        & " WHERE horsename  = @oldhorsename"
+        & " WHERE horsename  = @oldhorsename and ridernumber = @oldridernumber"
 
         Using sqlconnection As New SqlServerCe.SqlCeConnection(SqlConnectionSt)
             Dim sqlcommand As New SqlServerCe.SqlCeCommand(sqlstr, sqlconnection)
@@ -819,7 +827,8 @@ Module sqlcallsadmin
             addsqlparameter(sqlcommand, "@teamname", onehorse.Teamname)
             addsqlparameter(sqlcommand, "@horsename", onehorse.Name)
             addsqlparameter(sqlcommand, "@registration", onehorse.Registration)
-            addsqlparameter(sqlcommand, "@oldhorsename", onehorse.Name)
+            addsqlparameter(sqlcommand, "@oldhorsename", temphorse(1))
+            addsqlparameter(sqlcommand, "@oldridernumber", temphorse(0))
             Try
                 sqlconnection.Open()
                 sqlcommand.CommandType = CommandType.Text
@@ -1274,10 +1283,11 @@ Module sqlcallsadmin
         End Using
     End Sub
     ''' <summary>
-    ''' The row is found by oldnumber, which lets the rider number itself change. Every TblPerson
-    ''' row with oldnumber is updated, in any grade.
+    ''' The row is found by oldnumber and oldgrade, which lets the rider number and grade change.
+    ''' Number and grade together are the key, so a rider of the other grade with the same number
+    ''' is left alone.
     ''' </summary>
-    Sub updateonerider(ByRef onerider As Districtglobals.rider, ByVal oldnumber As String)
+    Sub updateonerider(ByRef onerider As Districtglobals.rider, ByVal oldnumber As String, ByVal oldgrade As String)
         Dim sqlstr As String = "UPDATE TblPerson SET FirstName  = @firstname" _
             & ",LastName = @lastname" _
             & ",RiderNumber= @ridernumber" _
@@ -1290,7 +1300,7 @@ Module sqlcallsadmin
             & ",TeamCode  = @teamcode" _
             & ",Grade  = @grade" _
             & ",District = @district" _
-            & " WHERE RiderNumber  = @oldnumber"
+            & " WHERE RiderNumber  = @oldnumber and Grade = @oldgrade"
 
         Using sqlconnection As New SqlServerCe.SqlCeConnection(SqlConnectionSt)
             Dim sqlcommand As New SqlServerCe.SqlCeCommand(sqlstr, sqlconnection)
@@ -1307,6 +1317,7 @@ Module sqlcallsadmin
             addsqlparameter(sqlcommand, "@grade", onerider.Grade)
             addsqlparameter(sqlcommand, "@district", onerider.district)
             addsqlparameter(sqlcommand, "@oldnumber", oldnumber)
+            addsqlparameter(sqlcommand, "@oldgrade", oldgrade)
             Try
                 sqlconnection.Open()
                 sqlcommand.CommandType = CommandType.Text
@@ -1320,17 +1331,18 @@ Module sqlcallsadmin
         End Using
     End Sub
     ''' <summary>
-    ''' Moves the meet entries from oldnumber to the rider's new number. The TblPerson update alone
-    ''' does not touch Tblmeetriders.
+    ''' Moves the meet entries from oldnumber to the rider's new number, in the rider's grade only.
+    ''' The TblPerson update alone does not touch Tblmeetriders.
     ''' </summary>
     Sub updateoneridernumber(ByRef onerider As Districtglobals.rider, ByVal oldnumber As String)
         Dim sqlstr As String = "UPDATE Tblmeetriders SET ridernumber  = @ridernumber" _
-            & " WHERE RiderNumber  = @oldnumber"
+            & " WHERE RiderNumber  = @oldnumber and grade = @grade"
 
         Using sqlconnection As New SqlServerCe.SqlCeConnection(SqlConnectionSt)
             Dim sqlcommand As New SqlServerCe.SqlCeCommand(sqlstr, sqlconnection)
             addsqlparameter(sqlcommand, "@ridernumber", onerider.RiderNumber)
             addsqlparameter(sqlcommand, "@oldnumber", oldnumber)
+            addsqlparameter(sqlcommand, "@grade", onerider.Grade)
             Try
                 sqlconnection.Open()
                 sqlcommand.CommandType = CommandType.Text
@@ -1551,14 +1563,14 @@ Module sqlcallsadmin
 
     End Sub
     ''' <summary>
-    ''' The match is on rider number alone, so rows with this number in every grade are deleted.
-    ''' checkonerider treats number and grade together as the key.
+    ''' The match is on rider number and grade, which together are the key, as in checkonerider.
     ''' </summary>
-    Sub deleterider(ByVal ridernumber As String)
-        Dim sqlstr As String = "Delete from TblPerson where Ridernumber =  @ridernumber"
+    Sub deleterider(ByVal ridernumber As String, ByVal grade As String)
+        Dim sqlstr As String = "Delete from TblPerson where Ridernumber =  @ridernumber and Grade = @grade"
         Using sqlconnection As New SqlServerCe.SqlCeConnection(SqlConnectionSt)
             Dim sqlcommand As New SqlServerCe.SqlCeCommand(sqlstr, sqlconnection)
             addsqlparameter(sqlcommand, "@ridernumber", ridernumber)
+            addsqlparameter(sqlcommand, "@grade", grade)
             Try
                 sqlconnection.Open()
                 sqlcommand.CommandType = CommandType.Text
@@ -1718,9 +1730,9 @@ Module sqlcallsadmin
 
         Dim returnvalue As MsgBoxResult
 
-        ' The stamp joins year, month, day and the current second as plain numbers, with no
-        ' padding or separators.
-        Dim todaysdate As String = Today.Year & Today.Month & Today.Day & Today.Second
+        ' The stamp joins year, month, day and the current second, each padded to its full width,
+        ' so two dates never give the same name.
+        Dim todaysdate As String = Format(Now, "yyyyMMddss")
         Dim temp() As String
         Dim currentdirectory As String = System.IO.Directory.GetCurrentDirectory
         Dim databasename As String = "District" & DistrictNumber & todaysdate & ".sdf"
@@ -1794,7 +1806,7 @@ Module sqlcallsadmin
         End Using
     End Sub
     Sub getteamhorses(ByVal teamrecord As String, ByRef horsegrid As DataGridView)
-        Dim sqlstr As String = "SELECT Horsename,ridernumber1,HorseRegistration  FROM TblHorse where teamcode = @teamcode or teamcode = @teamnumber"
+        Dim sqlstr As String = "SELECT Horsename,ridernumber,HorseRegistration  FROM TblHorse where teamcode = @teamcode or teamcode = @teamnumber"
         Using sqlconnection As New SqlServerCe.SqlCeConnection(SqlConnectionSt)
             Dim sqlcommand As New SqlServerCe.SqlCeCommand(sqlstr, sqlconnection)
             addsqlparameter(sqlcommand, "@teamcode", teamrecord)

@@ -659,6 +659,9 @@ redo:
         ' Class check: the team's X marks in the clicked column may not exceed that class's limit.
         ' Example: a limit of 3 with 4 marks returns True, and the caller removes the new X.
         If slotsrequested > JuniorMultiDivisionMultiRing.teamentryslots(teamavailindex).teamslotsavail(ColumnIndex - 2) Then
+            ' The team cell was not written with the rejected X, and the caller adds one back for
+            ' it, so one is taken off first.
+            teamgridview.Rows(currentteamrowindex).Cells(jglobals.teamslotsmax).Value -= 1
             Return True
         Else
             ' This reads the class slot value before getjslotcolumntotals reduces it, so it must
@@ -920,7 +923,9 @@ redo:
                     ridergridview.Rows(currentrow).Cells(jglobals.englishetrot).Value = ""
                     ridergridview.Rows(currentrow).Cells(jglobals.westernetrot).Value = ""
                 End If
-            Case jglobals.saddleequit, jglobals.huntseat, jglobals.ebareback, jglobals.westerne, jglobals.westernriding, jglobals.westernbareback
+            Case jglobals.saddleequit, jglobals.huntseat, jglobals.ebareback, jglobals.westerne, jglobals.westernriding, jglobals.westernbareback, jglobals.saddlepattern, jglobals.equitOverFences
+                ' The rejected cell is cleared before the count, so it does not hold the etrots.
+                ridergridview.Rows(currentrow).Cells(columnindex).Value = ""
                 Dim Cntofclasses As Integer = 0
                 If ridergridview.Rows(currentrow).Cells(jglobals.saddlepattern).Value = "X" Then Cntofclasses += 1
                 If ridergridview.Rows(currentrow).Cells(jglobals.equitOverFences).Value = "X" Then Cntofclasses += 1
@@ -1290,6 +1295,8 @@ redo:
         Next
         ' Same class-limit check as the junior form, for 17 classes in grid columns 2 to 18.
         If slotsrequested > SeniorMultiDivisionMultiRing.teamentryslots(teamavailindex).teamslotsavail(ColumnIndex - 2) Then
+            ' As in the junior form, the caller adds one back to the team cell that was not written.
+            teamgridview.Rows(currentteamrowindex).Cells(sglobals.teamslotsmax).Value -= 1
             Return True
         Else
             teamgridview.Rows(currentteamrowindex).Cells(ColumnIndex).Value = SeniorMultiDivisionMultiRing.teamentryslots(teamavailindex).teamslotsavail(ColumnIndex - 2) - slotsrequested
