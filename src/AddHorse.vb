@@ -120,21 +120,20 @@ Public Class AddHorse
             onehorse.Registration = TextBox2.Text
 
 
-            ' The stored row is found by the rider and name it was opened with; after the update
-            ' that is the horse as now saved.
+            ' The stored row is found by the rider and name the horse was opened with.
             sqlcallsadmin.updateonehorse(onehorse, Administration.horserecord)
-            Administration.horserecord = onehorse.RiderNumber & "," & onehorse.Name
             ' Style 4 shows Yes and No buttons.
             returnvalue = MsgBox("Horse was updated - update again?", 4, "Horse was updated")
             If returnvalue = MsgBoxResult.No Then
                 Me.Dispose()
                 Me.Close()
             Else
-                ' Yes keeps the dialog open on the same horse, as just saved, for another change.
+                ' Yes keeps the dialog open with the fields cleared for another entry, reusing the
+                ' same onehorse object.
                 Me.TextBox1.Focus()
-                Me.TextBox2.Text = onehorse.Registration
-                Me.TextBox1.Text = onehorse.Name
-                Me.ListBox1.SelectedIndex = ListBox1.FindString(onehorse.RiderNumber & " - ")
+                Me.TextBox2.Text = ""
+                Me.TextBox1.Text = ""
+                Me.ListBox1.SelectedIndex = (-1)
             End If
             Exit Sub
         End If

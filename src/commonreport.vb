@@ -494,9 +494,8 @@ Module commonreport
                     actbacknumber = 0
                     firstshowed = 0
                     ' After the sort, equal numbers sit next to each other. A number equal to the
-                    ' one just before it is blanked, so it is not listed twice. Going from the end,
-                    ' each number is compared before its own slot is blanked, so a third copy goes too.
-                    For countbacknumber = UBound(backnumbers, 1) To 1 Step -1
+                    ' one just before it is blanked, so it is not listed twice.
+                    For countbacknumber = 1 To UBound(backnumbers, 1)
                         If backnumbers(countbacknumber) = "" Then
                             Continue For
                         End If
@@ -601,8 +600,7 @@ Module commonreport
         ridercount = 0
         actbacknumber = 0
         firstshowed = 0
-        ' From the end, as for the other teams above, so a third copy is blanked too.
-        For countbacknumber = UBound(backnumbers, 1) To 1 Step -1
+        For countbacknumber = 1 To UBound(backnumbers, 1)
             If backnumbers(countbacknumber) = "" Then
                 Continue For
             End If

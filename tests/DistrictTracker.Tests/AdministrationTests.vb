@@ -33,6 +33,13 @@ Public Class AdministrationTests
         Assert.Equal(banner, screen.TextBox1.Text)
         Assert.Equal(banner, Global.DistrictTracker.My.MyProject.Forms.DistrictTracker.TextBox1.Text)
         Assert.Equal(banner, Global.DistrictTracker.My.MyProject.Forms.Administration.TextBox2.Text)
+        ' Max points left empty are asked for, and nothing is saved.
+        screen.Maxpointtxtbx.Text = ""
+        Screens.Answer("OK", messages)
+        Submit(screen, "Senior-3", "1", False)
+        Assert.Contains("need the max points", messages.Last())
+        Assert.Equal(2, Meets().Length)
+        screen.Maxpointtxtbx.Text = "8"
 
         ' Editing Junior-1 into the current meet clears the mark on Senior-2.
         ClickCell(screen, screen.DataGridView1, "DataGridView1_CellClick", 0, 1)
@@ -107,6 +114,7 @@ Public Class AdministrationTests
     <Fact>
     Public Sub ClearOneMeetRemovesTheMeetAndTheBanner()
         insertmeetschedule(New schedule With {.MeetNumber = "Junior-3", .TypeofMeet = "Junior", .Currentmeet = "YES", .MeetDate = "3/14/2027"})
+        insertmeetschedule(New schedule With {.MeetNumber = "Junior-4", .TypeofMeet = "Junior", .MeetDate = "3/21/2027"})
         schedulesqlcalls.insertmeetrider(NewRider("Junior-3", "12", "Avery", "Junior", "3"))
         DistrictTracker.loadcurrentmeet()
         Dim admin = Global.DistrictTracker.My.MyProject.Forms.Administration
@@ -115,11 +123,14 @@ Public Class AdministrationTests
         OnNextForm("ClearOneMeet", Sub(dialog)
                                        Dim clear = CType(dialog, ClearOneMeet)
                                        ClickCell(clear, clear.DataGridView1, "DataGridView1_CellClick", 0, 1)
+                                       ' The arrow keys move the selection; the meet clicked and asked about goes.
+                                       clear.DataGridView1.ClearSelection()
+                                       clear.DataGridView1.Rows(1).Selected = True
                                        Screens.Answer("Yes")
                                        clear.OK_Button.PerformClick()
                                    End Sub)
         admin.ClearOneMeetbtn.PerformClick()
-        Assert.Empty(Meets())
+        Assert.Equal({"Junior-4"}, Meets().Select(Function(meet) meet.MeetNumber))
         Dim count As Integer
         sqlcallsadmin.gettblmeetriderscount("Junior-3", count)
         Assert.Equal(0, count)
@@ -178,6 +189,35 @@ Public Class AdministrationTests
                                End Sub)
         admin.AddHorsebtn.PerformClick()
         Assert.Equal(" Add a Horse|", shown)
+
+        ' Rider 12's own Comet is left alone when rider 13's is edited.
+        sqlcallsadmin.addahorse(New horse With {.RiderNumber = "12", .Teamcode = "3", .Teamname = "Smith-Jones Farm", .Name = "Comet", .Registration = "C-200"})
+        sqlcallsadmin.addahorse(New horse With {.RiderNumber = "99", .Teamcode = "3", .Teamname = "Smith-Jones Farm", .Name = "Dash", .Registration = "D-1"})
+        admin.loadhorses()
+        EditHorse(admin, "13", "Comet", "C-102")
+        sqlcallsadmin.getonehorse("12,Comet", saved)
+        Assert.Equal("C-200", saved.Registration)
+        sqlcallsadmin.getonehorse("13,Comet", saved)
+        Assert.Equal("C-102", saved.Registration)
+        ' A horse whose rider is not in the list is saved with the rider it has.
+        Dim messages As New List(Of String)
+        Screens.Answer("OK", messages)
+        EditHorse(admin, "99", "Dash", "D-2")
+        Assert.Contains("Rider Number is not available", messages.Single())
+        sqlcallsadmin.getonehorse("99,Dash", saved)
+        Assert.Equal(("99", "D-2"), (saved.RiderNumber, saved.Registration))
         admin.Close()
+    End Sub
+
+    ''' <summary>Picks a horse in Administration's list and saves a new registration through Edit.</summary>
+    Private Sub EditHorse(ByVal admin As Administration, ByVal rider As String, ByVal name As String, ByVal registration As String)
+        admin.HorseGrid.ClearSelection()
+        admin.HorseGrid.Rows.Cast(Of DataGridViewRow).Single(Function(row) CStr(row.Cells(0).Value) = rider And CStr(row.Cells(1).Value) = name).Selected = True
+        OnNextForm("AddHorse", Sub(dialog)
+                                   CType(dialog, AddHorse).TextBox2.Text = registration
+                                   Screens.Answer("No")
+                                   CType(dialog, AddHorse).OK_Button.PerformClick()
+                               End Sub)
+        admin.EditHorsebtn.PerformClick()
     End Sub
 End Class

@@ -80,6 +80,41 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub AWarningKeepsTheScreenOpenWithItsImportData()
+        Dim screen As New ImportingTeams
+        screen.DataGridView1.Rows.Add("Blue Ridge", "2", "", "N/A", "", "", "", "3")
+        Dim messages As New List(Of String)
+        Screens.Answer("OK", messages)
+        Raise(screen, "Importteambtn_Click", EventArgs.Empty)
+        screen.DataGridView1.Rows(0).Selected = True
+        Screens.Answer("OK", messages)
+        Raise(screen, "Importteambtn_Click", EventArgs.Empty)
+        Assert.Equal(2, messages.Count)
+        Assert.Contains("Need at least one option", messages(1))
+        Assert.NotNull(ImportingTeams.importteams)
+        Assert.Equal("", TeamCode("Blue Ridge"))
+        screen.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AnExportedFileImportsAsItWasAndABadFileIsReported()
+        ImportingTeams.importteams(0).teamname = "Smith & Sons <East>"
+        Dim file = IO.Path.GetFullPath("export.xml")
+        exportxml.writeexportxml(ImportingTeams.importteams, ImportingTeams.importcoaches, ImportingTeams.importriders, file)
+        Dim teams(10) As team, coaches(10) As coach, riders(10) As rider
+        exportxml.importxml(file, teams, coaches, riders)
+        Assert.Equal("Smith & Sons <East>", teams(0).teamname)
+        Assert.Equal({"Ann 3", "Bo 7"}, coaches.Where(Function(one) one.TeamCode <> "").Select(Function(one) one.FirstName & " " & one.TeamCode))
+        Assert.Equal(6, riders.Count(Function(one) one.TeamCode <> ""))
+
+        IO.File.WriteAllText(file, "<ExtractTeam><NumberofTeam>many</NumberofTeam></ExtractTeam>")
+        Dim messages As New List(Of String)
+        Screens.Answer("OK", messages)
+        exportxml.importxml(file, teams, coaches, riders)
+        Assert.Contains("could not be read", messages.Single())
+    End Sub
+
+    <Fact>
     Public Sub CancellingTheFileDialogClosesTheScreenWithItsMessage()
         Dim admin = Global.DistrictTracker.My.MyProject.Forms.Administration
         admin.Show()

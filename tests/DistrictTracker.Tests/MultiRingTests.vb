@@ -132,16 +132,25 @@ Public Class MultiRingTests
     <Fact>
     Public Sub ClassClicksKeepTheClassLimitTheEtrotRuleAndTakePartnersOnEveryTab()
         TestDatabase.CurrentMeet("Junior", "1 Ash 3 1 1", "2 Birch 3 1 1", "3 Cedar 3 1 1", "4 Dale 3 1 1", "5 Elm 3 1", "6 Fir 5 3", "7 Gum 5 3")
+        ' A partner stored as "0" is no partner.
+        Dim dale = Stored("Junior-2", "Junior").Single(Function(rider) rider.ridernumber = "4")
+        dale.pairingpartner = "0"
+        schedulesqlcalls.delemeetrider(dale)
+        schedulesqlcalls.insertmeetrider(dale)
         dontrider = True
         Dim screen As New JuniorMultiDivisionMultiRing
         screen.Show()
         Dim grid = screen.ADivisionRiders
-        ' Class 1 allows four entries a team; the fifth is refused and left blank.
+        Assert.Equal("", grid.Rows(3).Cells(19).Value & "")
+        ' Class 1 allows four entries a team; the fifth is refused and left blank, and the team's
+        ' slots left stay as they were.
+        Dim teamleft = CInt(screen.ADivisionTeams.Rows(0).Cells(20).Value)
         Dim messages As New List(Of String)
         Screens.Answer("OK", messages)
         ClickRider(screen, "A", 4, 2)
         Assert.Contains("too many entries in a class", messages.Single())
         Assert.Equal("", grid.Rows(4).Cells(2).Value & "")
+        Assert.Equal(teamleft, CInt(screen.ADivisionTeams.Rows(0).Cells(20).Value))
         ' A click marks and a second click unmarks; the team's slots left follow.
         ClickRider(screen, "A", 4, 3)
         Assert.Equal("X", grid.Rows(4).Cells(3).Value)
@@ -183,6 +192,10 @@ Public Class MultiRingTests
         Assert.Contains("Dell Junior has too many entries", messages.Single())
         Assert.Equal("", screen.ADivisionRiders.Rows(1).Cells(17).Value & "")
         Assert.Equal(0, CInt(screen.ADivisionTeams.Rows(0).Cells(20).Value))
+        ' A refused class that blocks the etrots leaves them free again.
+        Screens.Answer("OK")
+        ClickRider(screen, "A", 1, 6)
+        Assert.Equal({"", "", ""}, {screen.ADivisionRiders.Rows(1).Cells(6).Value & "", screen.ADivisionRiders.Rows(1).Cells(7).Value & "", screen.ADivisionRiders.Rows(1).Cells(11).Value & ""})
         screen.Close()
     End Sub
 
@@ -200,10 +213,12 @@ Public Class MultiRingTests
         Assert.Equal({"1", "2", "3", "4", "5"}, Numbers(screen.ADivisionRiders))
         Assert.Equal({"6", "7"}, Numbers(screen.DDivisionRiders))
         Dim messages As New List(Of String)
+        Dim teamleft = CInt(screen.ADivisionTeams.Rows(0).Cells(19).Value)
         Screens.Answer("OK", messages)
         ClickRider(screen, "A", 4, 2)
         Assert.Contains("too many entries in a class", messages.Single())
         Assert.Equal("", screen.ADivisionRiders.Rows(4).Cells(2).Value & "")
+        Assert.Equal(teamleft, CInt(screen.ADivisionTeams.Rows(0).Cells(19).Value))
         ClickRider(screen, "A", 4, 17)
         screen.TabControl1.SelectedTab = screen.TabPage4
         ClickRider(screen, "D", 0, 18)

@@ -122,6 +122,8 @@ Public Class ScoringReportsTests
         sqlcallsadmin.addarider(New rider With {.FirstName = "S", .LastName = "Stone", .RiderNumber = "40", .TeamCode = "5", .Grade = "Senior"})
         insertmeetschedule(New schedule With {.MeetNumber = "Senior-1", .TypeofMeet = "Senior"})
         Card("Senior-1", 3, 1, 2, "40:1:7")
+        ' A rider in the 14th place of a card is counted too.
+        Card("Senior-1", 4, 1, 2, Enumerable.Range(1, 13).Select(Function(k) "99:" & k & ":1").Concat({"40:14:2"}).ToArray())
         Dim screen = OpenReports()
         Screens.Answer("OK")
         screen.CreateJrEndofSeasonResults.PerformClick()
@@ -131,7 +133,7 @@ Public Class ScoringReportsTests
         Assert.Contains("14|Junior Class 14|1|6|F6 Fir|Blue Ridge Junior|6", Rows("forms/jrrpts/EndofSeasonrpts.htm"))
         Screens.Answer("OK")
         screen.CreateSrEndofSeasonResults.PerformClick()
-        Assert.Equal({"3|Senior Class 3|1|40|S Stone|Blue Ridge Junior|7"}, Rows("forms/srrpts/EndofSeasonrpts.htm"))
+        Assert.Equal({"3|Senior Class 3|1|40|S Stone|Blue Ridge Junior|7", "4|Senior Class 4|1|40|S Stone|Blue Ridge Junior|2"}, Rows("forms/srrpts/EndofSeasonrpts.htm"))
         screen.Close()
     End Sub
 End Class
