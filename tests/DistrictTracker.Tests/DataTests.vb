@@ -18,6 +18,32 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Public Sub RidersCoachesAndHorsesAreChangedByTheirWholeKey()
+        sqlcallsadmin.AddTeam("Blue Ridge", "7", "B", "4")
+        ' Rider 5 is in both grades: the junior's edit and delete leave the senior alone.
+        sqlcallsadmin.addarider(New rider With {.FirstName = "Jo", .LastName = "Young", .RiderNumber = "5", .TeamCode = "7", .Grade = "Junior"})
+        sqlcallsadmin.addarider(New rider With {.FirstName = "Sam", .LastName = "Old", .RiderNumber = "5", .TeamCode = "7", .Grade = "Senior"})
+        sqlcallsadmin.updateonerider(New rider With {.FirstName = "Jo", .LastName = "Young", .RiderNumber = "6", .TeamCode = "7", .Grade = "Junior"}, "5", "Junior")
+        ' checkonerider is False while the number is taken in the grade.
+        Assert.False(sqlcallsadmin.checkonerider("6", "Junior"))
+        Assert.False(sqlcallsadmin.checkonerider("5", "Senior"))
+        sqlcallsadmin.deleterider("6", "Junior")
+        Assert.True(sqlcallsadmin.checkonerider("6", "Junior"))
+        Assert.False(sqlcallsadmin.checkonerider("5", "Senior"))
+        ' A coach's names can change.
+        sqlcallsadmin.addacoach(New coach With {.FirstName = "Ann", .LastName = "Coachman", .TeamCode = "7"})
+        sqlcallsadmin.updateonecoach(New coach With {.FirstName = "Anne", .LastName = "Rider", .TeamCode = "7"}, "Ann", "Coachman")
+        Dim coaches(10) As coach
+        sqlcallsadmin.getallcoachs(coaches)
+        Assert.Equal("Anne Rider", coaches(0).FirstName & " " & coaches(0).LastName)
+        ' A team's horses are listed with their riders.
+        sqlcallsadmin.addahorse(New horse With {.RiderNumber = "5", .Teamcode = "7", .Teamname = "Blue Ridge", .Name = "Comet", .Registration = "C-1"})
+        Dim grid As New DataGridView With {.AllowUserToAddRows = False, .ColumnCount = 3}
+        sqlcallsadmin.getteamhorses("7", grid)
+        Assert.Equal("Comet 5 C-1", grid.Rows(0).Cells(0).Value & " " & grid.Rows(0).Cells(1).Value & " " & grid.Rows(0).Cells(2).Value)
+    End Sub
+
+    <Fact>
     Public Sub MeetWrittenWithInsertmeetscheduleComesBack()
         insertmeetschedule(New schedule With {.DistrictNumber = "4", .MeetNumber = "Junior-2", .MeetDate = "3/14/2027",
                                               .NumberofRings = 2, .TypeofMeet = "Junior", .Currentmeet = "YES",
