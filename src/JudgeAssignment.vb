@@ -10,7 +10,7 @@ Public Class JudgeAssignment
     Dim judgeteams(2, 10) As String, alljudges(10) As Judge
 
     Private Sub JudgeAssignment_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim x, i, j As Integer
+        Dim x, i As Integer
         Dim jclasses(20) As Integer
         Dim judgeclasses(1, 25) As String
         TextBox1.Text = " select the team to judge then click on the division/event you want them to judge"

@@ -15,7 +15,6 @@ Partial Public Class JuniorMultiDivisionMultiRing
         Dim teamnumber As Integer
         Dim classringnumb As Integer = 0
         Dim gradenumb As Integer = 0
-        Dim classnumb As Integer
         Dim teamslotnumb As Integer = 0
         Dim classavailablebool As Boolean = False
         Dim classlineupbool As Boolean = False

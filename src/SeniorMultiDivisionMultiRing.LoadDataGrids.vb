@@ -13,24 +13,15 @@ Partial Public Class SeniorMultiDivisionMultiRing
         Dim rowcnt As Integer
         Dim teamcnt As Integer
 
-        Dim riderscnt As Integer
-        Dim datarow As Integer
         Dim teamslotsavailable As Integer
 
-        Dim greaterteamcnt As Integer
         Dim greaterridercnt As Integer
-        Dim pairingpartner As Integer
         Dim rowregcdcounter As Integer
         Dim teamcounter As Integer
 
-        Dim firstrider, secondTeam As Boolean
-        Dim notavailablecode As Boolean
-        Dim cntteams As Integer
-        Dim pairingpartnerstr As String
         Dim ridernumbername As String
         Dim riderslotsavailableforvideo(25) As String
         Dim result As Boolean
-        Dim currentcllEntry As Integer
         Dim msgboxresults, divisionresult As MsgBoxResult
         Dim ringsassigned As Boolean
 

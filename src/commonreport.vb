@@ -289,7 +289,6 @@ Module commonreport
         Dim ridernames(10) As meetrider
         Dim allteams(10) As team
         Dim sfilename As String = ""
-        Dim ttlstudent As Integer
         System.IO.Directory.CreateDirectory("forms/Misc")
         sfilename = "forms/Misc/AllTeamsAvailable.htm"
         Try
@@ -393,7 +392,6 @@ Module commonreport
         ' number's digit after the dash ("Junior-3" gives 3) is the meet index.
         Dim teampresent(10, 750) As String
         Dim actual As Integer
-        Dim actualteam As Integer
         Dim actualteamcount As Integer
         Dim backnumbers(10) As String
         Dim sfilename As String = ""
@@ -693,7 +691,6 @@ Module commonreport
         Dim teamstandings As String = ""
         Dim showriders As Boolean = False
         Dim maxarraysize As Integer = 45
-        Dim totalclassess As Integer
         ReDim bestteamstanding(20, 3, 4)
         Dim i As Integer
         Dim j As Integer
@@ -845,15 +842,9 @@ Module commonreport
         Dim meetthrees(1, 10) As Integer
         Dim sdivision() As String = {"A", "B", "C", "D"}
         Dim actualmeet As Integer
-        Dim actualmeetcount As Integer
-        Dim actualridercount As Integer
         Dim actualteamcount As Integer
-        Dim ltltotal As Double
 
-        Dim ltlteamname As String
-        Dim ubndbestteamstanding As Integer
         Dim ltlridername As String
-        Dim ltlteamcode As String
         Dim sw As System.IO.StreamWriter
         '                       for sorting the array from largest to smallest
         Dim total(10) As Double
@@ -937,9 +928,6 @@ Module commonreport
         Dim teamcount As Integer
         Dim meetcount As Integer
         Dim teamname As String
-        Dim actualteampts As Double
-        Dim zzz() As String
-        Dim udtrider As String
         For divisioncount = 0 To UBound(sdivision)
             sw.WriteLine("<tr><td colspan=8 valign=TOP><hr></td></tr>")
 
@@ -1053,14 +1041,9 @@ Module commonreport
         Dim sfilename As String = ""
         Dim meetthrees(1, 10) As Integer
         Dim sdivision() As String = {"A", "B", "C", "D"}
-        Dim actualmeet As Integer
-        Dim actualmeetcount As Integer
-        Dim actualridercount As Integer
         Dim actualteamcount As Integer
-        Dim ltltotal As Double
         Dim riderlist As String
         Dim sw As System.IO.StreamWriter
-        Dim ltlteamname As String
         System.IO.Directory.CreateDirectory("forms/Misc")
         sfilename = "forms/Misc/TeamLists.htm"
         Try
@@ -1089,7 +1072,6 @@ Module commonreport
         Dim divisioncount As Integer
         Dim actualteam As Integer
         Dim actualrider As Integer
-        Dim udtrider As String
         For divisioncount = 0 To UBound(sdivision)
             ' Numbering restarts in every division.
             actualteam = 1
@@ -1148,7 +1130,6 @@ Module commonreport
         Dim sfilename As String
         Dim sdesc As String
         Dim aridercount As Integer
-        Dim rest2 As meetrider
         Dim bestteamstanding(20, 2, 4) As scoring
         Dim classesitems As Integer
         Dim sring As Integer
@@ -1157,18 +1138,9 @@ Module commonreport
         Dim teamcode As String = ""
         Dim teamname As String = ""
         Dim divirider As String = ""
-        Dim zzz As String
-        Dim talsstopb As Integer
-        Dim temp As String
         classesitems = 3
         Dim countercrap As Integer
-        Dim countryname As String
-        Dim filename As String
-        Dim nbrweight As String
-        Dim udt As String
         Dim km As Integer
-        Dim oldteam As String
-        Dim oldnumber As String
 
         ' bestteamstanding is indexed by class slot (0 to 20), record slot (0 to 3) and division
         ' slot (0 to 4). Record slot 0 is only tested for the meet number, and the record loops
@@ -1413,7 +1385,6 @@ Module commonreport
         Dim sfilename As String
         Dim sdesc As String
         Dim aridercount As Integer
-        Dim rest2 As meetrider
         Dim bestteamstanding(20, 2, 4) As scoring
         Dim classesitems As Integer
         Dim sring As Integer
@@ -1422,18 +1393,9 @@ Module commonreport
         Dim teamcode As String = ""
         Dim teamname As String = ""
         Dim divirider As String = ""
-        Dim zzz As String
-        Dim talsstopb As Integer
-        Dim temp As String
         classesitems = 3
         Dim countercrap As Integer
-        Dim countryname As String
-        Dim filename As String
-        Dim nbrweight As String
-        Dim udt As String
         Dim km As Integer
-        Dim oldteam As String
-        Dim oldnumber As String
 
         ReDim bestteamstanding(20, classesitems, 4)
 
