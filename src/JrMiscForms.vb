@@ -69,7 +69,7 @@ Module JrMiscForms
         For x = 0 To UBound(orderedlist)
             If orderedlist(x).ridernumber <> "" Then
                 order = order + 1
-                sw.WriteLine("<tr>" + cell(CStr(order)) + cell(orderedlist(x).ridernumber) + cell(orderedlist(x).teamname) + _
+                sw.WriteLine("<tr>" + cell(order) + cell(orderedlist(x).ridernumber) + cell(orderedlist(x).teamname) + _
                              cell(orderedlist(x).teamdivision) + cell(orderedlist(x).partner) + "</tr>")
             End If
         Next
@@ -138,7 +138,7 @@ Module JrMiscForms
         For i = 0 To classes.Length - 1
             If classes.GetValue(i).classname <> "" Then
                 ReDim Preserve columns(UBound(columns) + 1)
-                columns(UBound(columns)) = CStr(classes.GetValue(i).classnumber)
+                columns(UBound(columns)) = classes.GetValue(i).classnumber
             End If
         Next
         System.IO.Directory.CreateDirectory(folder)
@@ -166,14 +166,14 @@ Module JrMiscForms
             sw.WriteLine("<tr>" + cell("") + cell("Slots used"))
             For i = 0 To classes.Length - 1
                 If classes.GetValue(i).classname <> "" Then
-                    sw.WriteLine(cell(CStr(used(i))))
+                    sw.WriteLine(cell(used(i)))
                 End If
             Next
             sw.WriteLine("</tr>")
             sw.WriteLine("<tr>" + cell("") + cell("Slots left"))
             For i = 0 To classes.Length - 1
                 If classes.GetValue(i).classname <> "" Then
-                    sw.WriteLine(cell(CStr(classes.GetValue(i).numberentries - used(i))))
+                    sw.WriteLine(cell(classes.GetValue(i).numberentries - used(i)))
                 End If
             Next
             sw.WriteLine("</tr>")
@@ -275,11 +275,11 @@ Module JrMiscForms
             Next
             Array.Sort(total, teamindex, 0, count, myRC)
             For n = 0 To count - 1
-                sw.WriteLine("<tr>" + cell(sdivision(di)) + cell(CStr(n + 1)) + cell(teams(teamindex(n)).teamname))
+                sw.WriteLine("<tr>" + cell(sdivision(di)) + cell(n + 1) + cell(teams(teamindex(n)).teamname))
                 For m = 0 To meetcount - 1
-                    sw.WriteLine(cell(CStr(teampoints(teamindex(n), m))))
+                    sw.WriteLine(cell(teampoints(teamindex(n), m)))
                 Next
-                sw.WriteLine(cell(CStr(total(n))) + "</tr>")
+                sw.WriteLine(cell(total(n)) + "</tr>")
             Next
         Next
         endpage(sw)

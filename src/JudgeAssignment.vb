@@ -207,7 +207,7 @@ Public Class JudgeAssignment
         ' A holdindex of -1 means nothing has been checked yet. Otherwise the previous item is
         ' unchecked, so only one team stays checked.
         If holdindex = -1 Then
-            holdindex = CInt(CheckedListBox1.SelectedIndex.ToString)
+            holdindex = CheckedListBox1.SelectedIndex
             CheckedListBox1.SetItemChecked(holdindex, True)
             ' Only the text before the first "-" is kept as the team, so a label that contains "-"
             ' is cut short.
@@ -216,7 +216,7 @@ Public Class JudgeAssignment
             Exit Sub
         Else
             CheckedListBox1.SetItemChecked(holdindex, False)
-            holdindex = CInt(CheckedListBox1.SelectedIndex.ToString)
+            holdindex = CheckedListBox1.SelectedIndex
             CheckedListBox1.SetItemChecked(holdindex, True)
             newcar = Split(CheckedListBox1.SelectedItem.ToString, "-")
             holdjudge = Trim(newcar(0))

@@ -106,7 +106,7 @@ Public Class MeetSchedule
 
         If checkentries() = 0 Then
             ' An empty ring number is stored as "0".
-            If holdringnumber = "" Then holdringnumber = CStr(0)
+            If holdringnumber = "" Then holdringnumber = "0"
             If selectedrow(0) <> -1 Then
                 'datagridview meet row change
                 If Trim(newmeetschedule.DateScored) <> "" Then

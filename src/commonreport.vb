@@ -963,9 +963,9 @@ Module commonreport
                 ' above 0, and only the "no teams" line is written.
                 If total(actualteamcount) = 0 Then
                     If actualteamcount = 0 Then
-                        sw.WriteLine("<tr><td colspan=1 nowrap valign=TOP>" + "<font face=" + """Arial""" + " size=2>" + "<b>" + CStr(1) + "</b></font></td>")
+                        sw.WriteLine("<tr><td colspan=1 nowrap valign=TOP>" + "<font face=" + """Arial""" + " size=2>" + "<b>1</b></font></td>")
                         sw.WriteLine("<td colspan=1 nowrap valign=TOP>" + "<font face=" + """Arial""" + " size=2>" + "<b>" + "No Division " + sdivision(divisioncount) + " teams Available" + "</b></font></td>")
-                        sw.WriteLine("<TD HEIGHT=" + CStr(19) + " class=""style1""</TD>" + "<TD COLSPAN=" + CStr(4) + " NOWRAP VALIGN=TOP></TD>")
+                        sw.WriteLine("<TD HEIGHT=19 class=""style1""</TD>" + "<TD COLSPAN=4 NOWRAP VALIGN=TOP></TD>")
                         sw.WriteLine("<TD COLSPAN=2 NOWRAP VALIGN=TOP>" + "<FONT FACE=" + """Arial""" + " SIZE=" + "2>" + "</FONT></TD></TR>")
                     End If
                     Continue For
@@ -977,13 +977,13 @@ Module commonreport
 
 
                 sw.WriteLine("<td colspan=1 nowrap valign=TOP>" + "<font face=" + """Arial""" + " size=2>" + "<b>" + teamname + "</b></font></td>")
-                sw.WriteLine("<TD HEIGHT=" + CStr(19) + " class=""style1""</TD>" + "<TD COLSPAN=" + CStr(4) + " NOWRAP VALIGN=TOP></TD>")
+                sw.WriteLine("<TD HEIGHT=19 class=""style1""</TD>" + "<TD COLSPAN=4 NOWRAP VALIGN=TOP></TD>")
                 sw.WriteLine("<TD COLSPAN=2 NOWRAP VALIGN=TOP>" + "<FONT FACE=" + """Arial""" + " SIZE=" + "2>" + "<B>" + "Total Points:" + "&nbsp" + "&nbsp" + "&nbsp" _
                              + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "</B>" + CStr(total(actualteamcount)) + "</FONT></TD></TR>")
                 ' Rider lines follow a team only when withriders is set; the team line above is
                 ' written either way.
                 If withriders Then
-                    sw.WriteLine("<tr><td height=" + CStr(9) + " class=""style1""</TD><td colspan=8 valign=TOP><hr></td></tr>")
+                    sw.WriteLine("<tr><td height=9 class=""style1""</TD><td colspan=8 valign=TOP><hr></td></tr>")
                     ReDim rndtotal(UBound(indtigstanding, 1))
                     ReDim rndteamcode(UBound(indtigstanding, 1))
                     teamcount = 0
@@ -1007,7 +1007,7 @@ Module commonreport
                         If rndtotal(actualint) = 0 Then
                             Continue For
                         End If
-                        sw.WriteLine("<tr><td height=" + CStr(28) + " class=""style1""></td>")
+                        sw.WriteLine("<tr><td height=28 class=""style1""></td>")
                         ltlridername = indtigstanding(rndteamcode(actualint)).ridernumber + "  " + _
                            indtigstanding(rndteamcode(actualint)).riderfirstname + " " + indtigstanding(rndteamcode(actualint)).riderlastname
                         sw.WriteLine("<td></td>" + "<td colspan=1 nowrap valign=TOP>" + "<font face=" + """Arial""" + " size=2>" + "<b>" + ltlridername + " " + "</b></font></td>")
@@ -1016,7 +1016,7 @@ Module commonreport
                                + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "</B>" + CStr(rndtotal(actualint)) + "</FONT></TD></TR>")
 
                     Next
-                    sw.WriteLine(" <tr><td height=" + CStr(28) + " class=""style1""></td>")
+                    sw.WriteLine(" <tr><td height=28 class=""style1""></td>")
                     sw.WriteLine("<td colspan=1 nowrap valign=TOP>" + "<font face=" + """Arial""" + " size=2>" + "</font></td></tr>")
 
                 End If
@@ -1092,7 +1092,7 @@ Module commonreport
                 End If
                 sw.WriteLine("<tr><td colspan=1 nowrap valign=TOP>" + "<font face=" + """Arial""" + " size=2>" + "<b>" + CStr(actualteam) + "</b></font></td>")
                 sw.WriteLine("<td colspan=1 nowrap valign=TOP>" + "<font face=" + """Arial""" + " size=2>" + "<b>" + allteams(actualteamcount).teamname + "</b></font></td>")
-                sw.WriteLine("<TD HEIGHT=" + CStr(19) + " class=""style1""</TD>" + "<TD COLSPAN=" + CStr(4) + " NOWRAP VALIGN=TOP></TD>")
+                sw.WriteLine("<TD HEIGHT=19 class=""style1""</TD>" + "<TD COLSPAN=4 NOWRAP VALIGN=TOP></TD>")
                 actualteam = actualteam + 1
                 ' Riders with an empty last name are skipped as unused slots.
                 For actualrider = 0 To UBound(ridernames)
@@ -1100,7 +1100,7 @@ Module commonreport
                         Continue For
                     End If
                     If ridernames(actualrider).teamcode = allteams(actualteamcount).teamcode Then
-                        sw.WriteLine("<tr><td height=" + CStr(28) + " class=""style1""></td>")
+                        sw.WriteLine("<tr><td height=28 class=""style1""></td>")
                         riderlist = ridernames(actualrider).ridernumber + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + _
                                 " " + ridernames(actualrider).firstname + " " + ridernames(actualrider).lastname
                         sw.WriteLine("<td></td>" + "<td colspan=1 nowrap valign=TOP>" + "<font face=" + """Arial""" + " size=2>" + "<b>" + riderlist + " " + "</b></font></td>")
@@ -1219,27 +1219,27 @@ Module commonreport
                                 Continue For
                             End If
                             sw.WriteLine("<TABLE border=" + """0""" + " width=" + """400""" + " cellspacing=" + """0""" + " cellpadding=" + """0""" + " table-layout: fixed >")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TD></TR>")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TD></TR>")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TD></TR>")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TD></TR>")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                             sw.WriteLine("<B>" + "VALVOZO " + sdesc + " Championship - Speed CLass Report" + "</B></font></div></center></TR>")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                             sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                             sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(sring - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(bestring - 1).classnumber) + _
                                          "&nbsp" + "&nbsp" + reportclasses(bestring - 1).classname)
                             sw.WriteLine("</FONT></TD></TR>")
                             sw.WriteLine("<TR>" + "</TR>")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(3) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TR>")
-                            sw.WriteLine("<TR>" + "<TD HEIGHT=" + CStr(9) + " COLSPAN=" + CStr(10) + " VALIGN=TOP><HR></TD></TR>")
-                            sw.WriteLine("<TR>" + "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Total Time" + "</B>" + "</FONT></TD>")
-                            sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Run Time:" + "</B>" + "</FONT></TD>")
-                            sw.WriteLine("<TD width=" + """20""" + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Penalty:" + "</B>" + "</FONT></TD>")
-                            sw.WriteLine("<TD width=" + """60""" + " " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Place:" + "</B>" + "</FONT></TD>")
-                            sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Points" + "</B>" + "</FONT></TD>")
-                            sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Rider #" + "</B>" + "</FONT></TD>")
-                            sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "RiderName" + "</B>" + "</FONT></TD>")
-                            sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Team" + "</B>" + "</FONT></TD></tr>")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=3 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TR>")
+                            sw.WriteLine("<TR>" + "<TD HEIGHT=9 COLSPAN=10 VALIGN=TOP><HR></TD></TR>")
+                            sw.WriteLine("<TR>" + "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Total Time" + "</B>" + "</FONT></TD>")
+                            sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Run Time:" + "</B>" + "</FONT></TD>")
+                            sw.WriteLine("<TD width=" + """20""" + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Penalty:" + "</B>" + "</FONT></TD>")
+                            sw.WriteLine("<TD width=" + """60""" + " " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Place:" + "</B>" + "</FONT></TD>")
+                            sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Points" + "</B>" + "</FONT></TD>")
+                            sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Rider #" + "</B>" + "</FONT></TD>")
+                            sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "RiderName" + "</B>" + "</FONT></TD>")
+                            sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Team" + "</B>" + "</FONT></TD></tr>")
 
                             ' Each judge record always gets 16 rows, 0 to 15, filled or not; empty
                             ' slots print a blank name and team. Entries 16 to 45 are never
@@ -1261,14 +1261,14 @@ Module commonreport
                                 End If
 
                                 sw.WriteLine("<tr>" + _
-                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(bestring, recordcount, sring).entrytotaltime(actual)) + "</td>" + _
-                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(bestring, recordcount, sring).entrytime(actual)) + "</td>" + _
-                                    "<TD width=" + """20""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(bestring, recordcount, sring).entrypenalty(actual)) + "</td>" + _
-                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(bestring, recordcount, sring).entryplace(actual)) + "</td>" + _
-                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(bestring, recordcount, sring).entrypoints(actual)) + "</td>" + _
-                                    "<TD width=" + """60""" + "  NOWRAP  " + "VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(bestring, recordcount, sring).RiderNumber(actual)) + "</td>" + _
-                                    "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(name) + "</td>" + _
-                                    "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(teamname) + "</td></tr>")
+                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(bestring, recordcount, sring).entrytotaltime(actual) + "</td>" + _
+                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(bestring, recordcount, sring).entrytime(actual) + "</td>" + _
+                                    "<TD width=" + """20""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(bestring, recordcount, sring).entrypenalty(actual) + "</td>" + _
+                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(bestring, recordcount, sring).entryplace(actual) + "</td>" + _
+                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(bestring, recordcount, sring).entrypoints(actual) + "</td>" + _
+                                    "<TD width=" + """60""" + "  NOWRAP  " + "VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(bestring, recordcount, sring).RiderNumber(actual) + "</td>" + _
+                                    "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + name + "</td>" + _
+                                    "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + teamname + "</td></tr>")
                             Next
                             sw.WriteLine("<TR>" + "</TR>" + "</table>")
                         Next
@@ -1316,27 +1316,27 @@ Module commonreport
                     sw.WriteLine("<body style=" + """margin:0;padding:0""" + ">")
 
                     sw.WriteLine("<TABLE border=" + """0""" + " width=" + """400""" + " cellspacing=" + """0""" + " cellpadding=" + """0""" + " table-layout: fixed >")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TD></TR>")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TD></TR>")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TD></TR>")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TD></TR>")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                     sw.WriteLine("<B>" + "VALVOZO " + sdesc + " Championship - Speed CLass Report" + "</B></font></div></center></TR>")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                     sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                     sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(aridercount - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(classesitems - 1).classnumber) + _
                                      "&nbsp" + "&nbsp" + reportclasses(classesitems - 1).classname)
                     sw.WriteLine("</FONT></TD></TR>")
                     sw.WriteLine("<TR>" + "</TR>")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(3) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TR>")
-                    sw.WriteLine("<TR>" + "<TD HEIGHT=" + CStr(9) + " COLSPAN=" + CStr(10) + " VALIGN=TOP><HR></TD></TR>")
-                    sw.WriteLine("<TR>" + "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Total Time" + "</B>" + "</FONT></TD>")
-                    sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Run Time:" + "</B>" + "</FONT></TD>")
-                    sw.WriteLine("<TD width=" + """20""" + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Penalty:" + "</B>" + "</FONT></TD>")
-                    sw.WriteLine("<TD width=" + """60""" + " " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Place:" + "</B>" + "</FONT></TD>")
-                    sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Points" + "</B>" + "</FONT></TD>")
-                    sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Rider #" + "</B>" + "</FONT></TD>")
-                    sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "RiderName" + "</B>" + "</FONT></TD>")
-                    sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Team" + "</B>" + "</FONT></TD></tr>")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=3 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TR>")
+                    sw.WriteLine("<TR>" + "<TD HEIGHT=9 COLSPAN=10 VALIGN=TOP><HR></TD></TR>")
+                    sw.WriteLine("<TR>" + "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Total Time" + "</B>" + "</FONT></TD>")
+                    sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Run Time:" + "</B>" + "</FONT></TD>")
+                    sw.WriteLine("<TD width=" + """20""" + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Penalty:" + "</B>" + "</FONT></TD>")
+                    sw.WriteLine("<TD width=" + """60""" + " " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Place:" + "</B>" + "</FONT></TD>")
+                    sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Points" + "</B>" + "</FONT></TD>")
+                    sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Rider #" + "</B>" + "</FONT></TD>")
+                    sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "RiderName" + "</B>" + "</FONT></TD>")
+                    sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Team" + "</B>" + "</FONT></TD></tr>")
 
 
                     For actual = 0 To 15
@@ -1353,14 +1353,14 @@ Module commonreport
                         End If
 
                         sw.WriteLine("<tr>" + _
-                                     "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(classesitems, recordcount, aridercount).entrytotaltime(actual)) + "</td>" + _
-                                     "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(classesitems, recordcount, aridercount).entrytime(actual)) + "</td>" + _
-                                     "<TD width=" + """20""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(classesitems, recordcount, aridercount).entrypenalty(actual)) + "</td>" + _
-                                     "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(classesitems, recordcount, aridercount).entryplace(actual)) + "</td>" + _
-                                     "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(classesitems, recordcount, aridercount).entrypoints(actual)) + "</td>" + _
-                                     "<TD width=" + """60""" + "  NOWRAP  " + "VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(classesitems, recordcount, aridercount).RiderNumber(actual)) + "</td>" + _
-                                     "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(name) + "</td>" + _
-                                     "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(teamname) + "</td></tr>")
+                                     "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(classesitems, recordcount, aridercount).entrytotaltime(actual) + "</td>" + _
+                                     "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(classesitems, recordcount, aridercount).entrytime(actual) + "</td>" + _
+                                     "<TD width=" + """20""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(classesitems, recordcount, aridercount).entrypenalty(actual) + "</td>" + _
+                                     "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(classesitems, recordcount, aridercount).entryplace(actual) + "</td>" + _
+                                     "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(classesitems, recordcount, aridercount).entrypoints(actual) + "</td>" + _
+                                     "<TD width=" + """60""" + "  NOWRAP  " + "VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(classesitems, recordcount, aridercount).RiderNumber(actual) + "</td>" + _
+                                     "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + name + "</td>" + _
+                                     "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + teamname + "</td></tr>")
                     Next
                     sw.WriteLine("<TR>" + "</TR>")
                 Next
@@ -1457,25 +1457,25 @@ Module commonreport
                             sw.WriteLine("<body style=" + """margin:0;padding:0""" + ">")
 
                             sw.WriteLine("<TABLE border=" + """0""" + " width=" + """400""" + " cellspacing=" + """0""" + " cellpadding=" + """0""" + " table-layout: fixed >")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TD></TR>")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TD></TR>")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TD></TR>")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TD></TR>")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                             sw.WriteLine("<B>" + "VALVOZO " + sdesc + " Championship - Speed CLass Report" + "</B></font></div></center></TR>")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                             sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                             sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(sring - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(bestring - 1).classnumber) + _
                                             "&nbsp" + "&nbsp" + reportclasses(bestring - 1).classname)
                             sw.WriteLine("</FONT></TD></TR>")
                             sw.WriteLine("<TR>" + "</TR>")
-                            sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(3) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TR>")
-                            sw.WriteLine("<TR>" + "<TD HEIGHT=" + CStr(9) + " COLSPAN=" + CStr(10) + " VALIGN=TOP><HR></TD></TR>")
+                            sw.WriteLine("<TR>" + "<TD COLSPAN=3 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TR>")
+                            sw.WriteLine("<TR>" + "<TD HEIGHT=9 COLSPAN=10 VALIGN=TOP><HR></TD></TR>")
 
-                            sw.WriteLine("<TD width=" + """60""" + " " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Place:" + "</B>" + "</FONT></TD>")
-                            sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Points" + "</B>" + "</FONT></TD>")
-                            sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Rider #" + "</B>" + "</FONT></TD>")
-                            sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "RiderName" + "</B>" + "</FONT></TD>")
-                            sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Team" + "</B>" + "</FONT></TD></tr>")
+                            sw.WriteLine("<TD width=" + """60""" + " " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Place:" + "</B>" + "</FONT></TD>")
+                            sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Points" + "</B>" + "</FONT></TD>")
+                            sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Rider #" + "</B>" + "</FONT></TD>")
+                            sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "RiderName" + "</B>" + "</FONT></TD>")
+                            sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Team" + "</B>" + "</FONT></TD></tr>")
 
                             ' Each judge record gets 15 rows, entries 0 to 14, filled or not.
                             For actual = 0 To 14
@@ -1492,11 +1492,11 @@ Module commonreport
                                 End If
 
                                 sw.WriteLine("</td>" + _
-                                            "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(bestring, recordcount, sring).entryplace(actual)) + "</td>" + _
-                                            "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(bestring, recordcount, sring).entrypoints(actual)) + "</td>" + _
-                                            "<TD width=" + """60""" + "  NOWRAP  " + "VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(bestring, recordcount, sring).RiderNumber(actual)) + "</td>" + _
-                                            "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(name) + "</td>" + _
-                                            "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(teamname) + "</td></tr>")
+                                            "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(bestring, recordcount, sring).entryplace(actual) + "</td>" + _
+                                            "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(bestring, recordcount, sring).entrypoints(actual) + "</td>" + _
+                                            "<TD width=" + """60""" + "  NOWRAP  " + "VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(bestring, recordcount, sring).RiderNumber(actual) + "</td>" + _
+                                            "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + name + "</td>" + _
+                                            "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + teamname + "</td></tr>")
                             Next
                             sw.WriteLine("<TR>" + "</TR>")
                         Next
@@ -1552,25 +1552,25 @@ Module commonreport
                     sw.WriteLine("<body style=" + """margin:0;padding:0""" + ">")
 
                     sw.WriteLine("<TABLE border=" + """0""" + " width=" + """400""" + " cellspacing=" + """0""" + " cellpadding=" + """0""" + " table-layout: fixed >")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TD></TR>")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TD></TR>")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TD></TR>")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TD></TR>")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                     sw.WriteLine("<B>" + "VALVOZO " + sdesc + " Championship - Speed CLass Report" + "</B></font></div></center></TR>")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                     sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(5) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + ">")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                     sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(aridercount - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(km - 1).classnumber) + _
                                             "&nbsp" + "&nbsp" + reportclasses(km - 1).classname)
                     sw.WriteLine("</FONT></TD></TR>")
                     sw.WriteLine("<TR>" + "</TR>")
-                    sw.WriteLine("<TR>" + "<TD COLSPAN=" + CStr(3) + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(3) + "></TR>")
-                    sw.WriteLine("<TR>" + "<TD HEIGHT=" + CStr(9) + " COLSPAN=" + CStr(10) + " VALIGN=TOP><HR></TD></TR>")
+                    sw.WriteLine("<TR>" + "<TD COLSPAN=3 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3></TR>")
+                    sw.WriteLine("<TR>" + "<TD HEIGHT=9 COLSPAN=10 VALIGN=TOP><HR></TD></TR>")
 
-                    sw.WriteLine("<TD width=" + """60""" + " " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Place:" + "</B>" + "</FONT></TD>")
-                    sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Points" + "</B>" + "</FONT></TD>")
-                    sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Rider #" + "</B>" + "</FONT></TD>")
-                    sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "RiderName" + "</B>" + "</FONT></TD>")
-                    sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + "<B>" + "Team" + "</B>" + "</FONT></TD></tr>")
+                    sw.WriteLine("<TD width=" + """60""" + " " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Place:" + "</B>" + "</FONT></TD>")
+                    sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Points" + "</B>" + "</FONT></TD>")
+                    sw.WriteLine("<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Rider #" + "</B>" + "</FONT></TD>")
+                    sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "RiderName" + "</B>" + "</FONT></TD>")
+                    sw.WriteLine("<TD width=" + """120""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + "<B>" + "Team" + "</B>" + "</FONT></TD></tr>")
 
                     For actual = 0 To 14
                         name = ""
@@ -1586,11 +1586,11 @@ Module commonreport
                         End If
 
                         sw.WriteLine("</td>" + _
-                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(km, recordcount, aridercount).entryplace(actual)) + "</td>" + _
-                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(km, recordcount, aridercount).entrypoints(actual)) + "</td>" + _
-                                    "<TD width=" + """60""" + "  NOWRAP  " + "VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(bestteamstanding(km, recordcount, aridercount).RiderNumber(actual)) + "</td>" + _
-                                    "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(name) + "</td>" + _
-                                    "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=" + CStr(2) + ">" + CStr(teamname) + "</td></tr>")
+                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(km, recordcount, aridercount).entryplace(actual) + "</td>" + _
+                                    "<TD width=" + """60""" + " NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(km, recordcount, aridercount).entrypoints(actual) + "</td>" + _
+                                    "<TD width=" + """60""" + "  NOWRAP  " + "VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + bestteamstanding(km, recordcount, aridercount).RiderNumber(actual) + "</td>" + _
+                                    "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + name + "</td>" + _
+                                    "<TD width=" + """120""" + "  NOWRAP  " + " VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=2>" + teamname + "</td></tr>")
 
                     Next
 

@@ -187,8 +187,8 @@ Module srMiscForms
                 Array.Sort(totals, numbers, 0, count, myRC)
                 For n = 0 To count - 1
                     findrider(riders, numbers(n), rider)
-                    sw.WriteLine("<tr>" + cell(CStr(oneclass.classnumber)) + cell(CStr(oneclass.classname)) + cell(sdivision(d - 1)) + cell(CStr(n + 1)) + _
-                                 cell(numbers(n)) + cell(rider.firstname + " " + rider.lastname) + cell(rider.teamname) + cell(CStr(totals(n))) + "</tr>")
+                    sw.WriteLine("<tr>" + cell(oneclass.classnumber) + cell(oneclass.classname) + cell(sdivision(d - 1)) + cell(n + 1) + _
+                                 cell(numbers(n)) + cell(rider.firstname + " " + rider.lastname) + cell(rider.teamname) + cell(totals(n)) + "</tr>")
                 Next
             Next
         Next
@@ -247,7 +247,7 @@ Module srMiscForms
                 Next
                 season(x).ridernumber(r) = riders(r).ridernumber
                 If total > 0 Then
-                    season(x).ridertotal(r) = CStr(total)
+                    season(x).ridertotal(r) = total
                 Else
                     season(x).ridertotal(r) = ""
                 End If
@@ -269,7 +269,7 @@ Module srMiscForms
                     Exit For
                 End If
                 findrider(riders, season(x).ridernumber(r), rider)
-                sw.WriteLine("<tr>" + cell(CStr(oneclass.classnumber)) + cell(CStr(oneclass.classname)) + cell(CStr(r + 1)) + cell(rider.ridernumber) + _
+                sw.WriteLine("<tr>" + cell(oneclass.classnumber) + cell(oneclass.classname) + cell(r + 1) + cell(rider.ridernumber) + _
                              cell(rider.firstname + " " + rider.lastname) + cell(rider.teamname) + cell(season(x).ridertotal(r)) + "</tr>")
             Next
         Next
@@ -315,7 +315,7 @@ Module srMiscForms
             Next
             Array.Sort(total, teamindex, 0, count, myRC)
             For n = 0 To count - 1
-                sw.WriteLine("<tr>" + cell(sdivision(di)) + cell(CStr(n + 1)) + cell(allclasses(teamindex(n)).teamname) + cell(CStr(total(n))) + "</tr>")
+                sw.WriteLine("<tr>" + cell(sdivision(di)) + cell(n + 1) + cell(allclasses(teamindex(n)).teamname) + cell(total(n)) + "</tr>")
             Next
         Next
         endpage(sw)
@@ -371,7 +371,7 @@ Module srMiscForms
             For c = 1 To 20
                 indtigstanding(i).meets(meet).points(c) = points(c)
                 If points(c) > 0 Then
-                    indtigstanding(i).meets(meet).classes(c) = CStr(c)
+                    indtigstanding(i).meets(meet).classes(c) = c
                 End If
             Next
         Next
