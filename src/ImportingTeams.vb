@@ -8,7 +8,7 @@ Public Class ImportingTeams
     ''' </summary>
     Public Shared importdata(7) As String
     Dim importfilename As String = ""
-    Private Sub ImportingThings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ImportingTeams_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         exportxml.importxmldirectory(importfilename)
         If importfilename = "" Then
             MsgBox("no file was chosen for import", , "No file picked")
@@ -51,17 +51,17 @@ Public Class ImportingTeams
 
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         Dim column As Integer
-        Dim xyz As String
+        Dim cellvalue As String
         Dim showriders As Integer
         column = e.ColumnIndex
-        xyz = ""
+        cellvalue = ""
         DataGridView2.Visible = False
         ' A header click gives a row index of -1.
         If e.RowIndex = -1 Then
             Exit Sub
         End If
         showriders = e.RowIndex
-        xyz = DataGridView1.Rows(showriders).Cells(e.ColumnIndex).Value
+        cellvalue = DataGridView1.Rows(showriders).Cells(e.ColumnIndex).Value
         Dim j As Integer
         ' The rider list is shown only for existing teams; riders are matched on the hidden team
         ' code in column 7.
@@ -82,15 +82,15 @@ Public Class ImportingTeams
             Case Else
                 Exit Sub
         End Select
-        If xyz = "" Then
-            xyz = "Yes"
-            DataGridView1.Rows(showriders).Cells(e.ColumnIndex).Value = xyz
-        ElseIf xyz = "Yes" Then
-            xyz = "No"
-            DataGridView1.Rows(showriders).Cells(e.ColumnIndex).Value = xyz
-        ElseIf xyz = "No" Then
-            xyz = "Yes"
-            DataGridView1.Rows(showriders).Cells(e.ColumnIndex).Value = xyz
+        If cellvalue = "" Then
+            cellvalue = "Yes"
+            DataGridView1.Rows(showriders).Cells(e.ColumnIndex).Value = cellvalue
+        ElseIf cellvalue = "Yes" Then
+            cellvalue = "No"
+            DataGridView1.Rows(showriders).Cells(e.ColumnIndex).Value = cellvalue
+        ElseIf cellvalue = "No" Then
+            cellvalue = "Yes"
+            DataGridView1.Rows(showriders).Cells(e.ColumnIndex).Value = cellvalue
         End If
         ' Seq and Rand cannot both be "Yes"; Comp is not tied to either.
         If DataGridView1.Rows(showriders).Cells(4).Value = "Yes" And e.ColumnIndex = 4 Then

@@ -27,7 +27,7 @@ Partial Public Class JuniorMultiDivisionMultiRing
             oneriderresult.ridernumber = ADivisionRiders.Rows(e).Cells(1).Value
             oneriderresult.lastname = ADivisionRiders.Rows(e).Cells(0).Value
             oneriderresult.eventtype = eventtype
-            oneriderresult.pairingpartner = ADivisionRiders.Rows(e).Cells(20).Value
+            oneriderresult.pairingpartner = ADivisionRiders.Rows(e).Cells(jglobals.partnernumber).Value
             oneriderresult.pairingposition = ""
             oneriderresult.ghost = ADivisionRiders.Rows(e).Cells(21).Value
             ' The search stops at the first rider with this number. If none matches, grade, team
@@ -98,7 +98,7 @@ Partial Public Class JuniorMultiDivisionMultiRing
             oneriderresult.ridernumber = BDivisionRiders.Rows(e).Cells(1).Value
             oneriderresult.lastname = BDivisionRiders.Rows(e).Cells(0).Value
             oneriderresult.eventtype = eventtype
-            oneriderresult.pairingpartner = BDivisionRiders.Rows(e).Cells(20).Value
+            oneriderresult.pairingpartner = BDivisionRiders.Rows(e).Cells(jglobals.partnernumber).Value
             oneriderresult.pairingposition = ""
             oneriderresult.ghost = BDivisionRiders.Rows(e).Cells(21).Value
             For f = 0 To UBound(MeetRiders)
@@ -156,7 +156,7 @@ Partial Public Class JuniorMultiDivisionMultiRing
             oneriderresult.ridernumber = CDivisionRiders.Rows(e).Cells(1).Value
             oneriderresult.lastname = CDivisionRiders.Rows(e).Cells(0).Value
             oneriderresult.eventtype = eventtype
-            oneriderresult.pairingpartner = CDivisionRiders.Rows(e).Cells(20).Value
+            oneriderresult.pairingpartner = CDivisionRiders.Rows(e).Cells(jglobals.partnernumber).Value
             oneriderresult.pairingposition = ""
             oneriderresult.ghost = CDivisionRiders.Rows(e).Cells(21).Value
 
@@ -210,7 +210,7 @@ Partial Public Class JuniorMultiDivisionMultiRing
             oneriderresult.ridernumber = DDivisionRiders.Rows(e).Cells(1).Value
             oneriderresult.lastname = DDivisionRiders.Rows(e).Cells(0).Value
             oneriderresult.eventtype = eventtype
-            oneriderresult.pairingpartner = DDivisionRiders.Rows(e).Cells(20).Value
+            oneriderresult.pairingpartner = DDivisionRiders.Rows(e).Cells(jglobals.partnernumber).Value
             oneriderresult.pairingposition = ""
             oneriderresult.ghost = DDivisionRiders.Rows(e).Cells(21).Value
 

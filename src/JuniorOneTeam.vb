@@ -197,7 +197,7 @@ Public Class JuniorOneTeam
             updaterider.eventtype = eventtype
 
             ' Cell 20 is the partner column and cell 21 is the Slot # column filled at load.
-            updaterider.pairingpartner = DataGridView1.Rows(i).Cells(20).Value
+            updaterider.pairingpartner = DataGridView1.Rows(i).Cells(jglobals.partnernumber).Value
             updaterider.pairingposition = ""
             updaterider.ghost = DataGridView1.Rows(i).Cells(21).Value
 
@@ -295,7 +295,7 @@ Public Class JuniorOneTeam
     End Sub
 
     'close the form
-    Private Sub Form1_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+    Private Sub JuniorOneTeam_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         ' Every close, including the one after Update, sets the result to Cancel.
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Dispose()

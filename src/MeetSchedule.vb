@@ -370,7 +370,7 @@ Public Class MeetSchedule
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        Dialog1.ShowDialog()
+        DistrictNumberDialog.ShowDialog()
         ' Reloads the screen after the dialog closes, since the district number shown comes from
         ' DistrictTracker.DistrictNumber.
         Call initmeet()

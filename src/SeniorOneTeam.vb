@@ -245,7 +245,7 @@ Public Class SeniorOneTeam
         Me.Close()
     End Sub
 
-    Private Sub Form1_Closing(sender As Object, e As ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub SeniorOneTeam_Closing(sender As Object, e As ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         MyBase.Dispose()
         Me.Close()

@@ -1124,7 +1124,7 @@ Module commonreport
     ''' class slot classnumber for division checkedring and returns the file name in outfilename.
     ''' </summary>
     Sub createspeedreport(allriders() As meetrider, classnumber As Integer, checkedring As Integer, ByRef outfilename As String, typeofmatch As String)
-        Dim drivision() As String = {"1", "2", "3", "4"}
+        Dim divisions() As String = {"1", "2", "3", "4"}
         Dim riderlist(10) As String
         Dim drring As String = ""
         Dim sfilename As String
@@ -1180,7 +1180,7 @@ Module commonreport
         ' Both values must be -1 to produce every class. Any other pair is used directly as
         ' indices in the Else branch.
         If classnumber = -1 And checkedring = -1 Then
-            For sring = 1 To UBound(drivision, 1) + 1
+            For sring = 1 To UBound(divisions, 1) + 1
                 ' Speed classes occupy class slots 14 up to the top slot. Slot n is described by
                 ' reportclasses(n - 1).
                 For bestring = 14 To UBound(bestteamstanding, 1)
@@ -1188,17 +1188,17 @@ Module commonreport
                     ' picture name in reportclasses.
                     If bestteamstanding(bestring, 0, sring).MeetNumber <> "" And reportclasses(bestring - 1).picname <> "" Then
                         'create all class for this division and this meet
-                        Dim razzz() As String = Split(UCase(reportclasses(bestring - 1).picname), "FORM")
+                        Dim picnameparts() As String = Split(UCase(reportclasses(bestring - 1).picname), "FORM")
                         ' The class code in the file name is the text between the first "FORM" and
                         ' ".BMP" of the upper-cased picture name, so "Form12.bmp" gives "12". A
                         ' picture name without "FORM" makes index 1 fail.
-                        Dim zzz1() As String = Split(razzz(1), ".BMP")
+                        Dim picnumberparts() As String = Split(picnameparts(1), ".BMP")
 
                         ' Example: meet 3, division "2" and code 12 give "3-2speedclass12",
                         ' followed by today's date as yyyy-MM-dd. Running again the same day
                         ' overwrites that file, since this StreamWriter constructor truncates; a
                         ' different day gives a new file.
-                        sfilename = currentmeet.MeetNumber + "-" + Trim(drivision(sring - 1)) + "speedclass" + zzz1(0) + Format(Today, "yyyy-MM-dd")
+                        sfilename = currentmeet.MeetNumber + "-" + Trim(divisions(sring - 1)) + "speedclass" + picnumberparts(0) + Format(Today, "yyyy-MM-dd")
                         sfilename = myshowfolder + sfilename + ".htm"
 
                         Dim sw As New System.IO.StreamWriter(sfilename)
@@ -1226,7 +1226,7 @@ Module commonreport
                             sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                             sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
                             sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
-                            sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(sring - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(bestring - 1).classnumber) + _
+                            sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(divisions(sring - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(bestring - 1).classnumber) + _
                                          "&nbsp" + "&nbsp" + reportclasses(bestring - 1).classname)
                             sw.WriteLine("</FONT></TD></TR>")
                             sw.WriteLine("<TR>" + "</TR>")
@@ -1290,10 +1290,10 @@ Module commonreport
             classesitems = classnumber
 
             If bestteamstanding(classesitems, 0, aridercount).MeetNumber <> "" And reportclasses(classesitems - 1).picname <> "" Then
-                Dim razzz() As String = Split(UCase(reportclasses(classesitems - 1).picname), "FORM")
-                Dim zzz1() As String = Split(razzz(1), ".BMP")
+                Dim picnameparts() As String = Split(UCase(reportclasses(classesitems - 1).picname), "FORM")
+                Dim picnumberparts() As String = Split(picnameparts(1), ".BMP")
 
-                sfilename = currentmeet.MeetNumber + "-" + Trim(drivision(aridercount - 1)) + "speedclass" + zzz1(0) + Format(Today, "yyyy-MM-dd")
+                sfilename = currentmeet.MeetNumber + "-" + Trim(divisions(aridercount - 1)) + "speedclass" + picnumberparts(0) + Format(Today, "yyyy-MM-dd")
                 sfilename = myshowfolder + sfilename + ".htm"
 
                 Dim sw As New System.IO.StreamWriter(sfilename)
@@ -1323,7 +1323,7 @@ Module commonreport
                     sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                     sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
                     sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
-                    sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(aridercount - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(classesitems - 1).classnumber) + _
+                    sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(divisions(aridercount - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(classesitems - 1).classnumber) + _
                                      "&nbsp" + "&nbsp" + reportclasses(classesitems - 1).classname)
                     sw.WriteLine("</FONT></TD></TR>")
                     sw.WriteLine("<TR>" + "</TR>")
@@ -1379,7 +1379,7 @@ Module commonreport
     ''' "Junior".
     ''' </summary>
     Sub createnonspeedreport(allriders() As meetrider, classnumber As Integer, checkedring As Integer, ByRef outfilename As String, typeofmatch As String)
-        Dim drivision() As String = {"1", "2", "3", "4"}
+        Dim divisions() As String = {"1", "2", "3", "4"}
         Dim riderlist(10) As String
         Dim drring As String = ""
         Dim sfilename As String
@@ -1427,17 +1427,17 @@ Module commonreport
         End If
 
         If classnumber = -1 And checkedring = -1 Then
-            For sring = 1 To UBound(drivision, 1) + 1
+            For sring = 1 To UBound(divisions, 1) + 1
                 ' The upper bound follows typeofmatch: 13 for other types, 14 for "Junior".
                 For bestring = 1 To classesitems
                     ' A file is made only for slots with a meet number in record slot 0 and a
                     ' picture name.
                     If bestteamstanding(bestring, 0, sring).MeetNumber <> "" And reportclasses(bestring - 1).picname <> "" Then
                         'create all class for this division and this meet
-                        Dim razzz() As String = Split(UCase(reportclasses(bestring - 1).picname), "FORM")
-                        Dim zzz1() As String = Split(razzz(1), ".BMP")
+                        Dim picnameparts() As String = Split(UCase(reportclasses(bestring - 1).picname), "FORM")
+                        Dim picnumberparts() As String = Split(picnameparts(1), ".BMP")
 
-                        sfilename = currentmeet.MeetNumber + "-" + Trim(drivision(sring - 1)) + "Nonspeedclass" + zzz1(0) + Format(Today, "yyyy-MM-dd")
+                        sfilename = currentmeet.MeetNumber + "-" + Trim(divisions(sring - 1)) + "Nonspeedclass" + picnumberparts(0) + Format(Today, "yyyy-MM-dd")
                         sfilename = myshowfolder + sfilename + ".htm"
 
                         Dim sw As New System.IO.StreamWriter(sfilename)
@@ -1464,7 +1464,7 @@ Module commonreport
                             sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                             sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
                             sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
-                            sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(sring - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(bestring - 1).classnumber) + _
+                            sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(divisions(sring - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(bestring - 1).classnumber) + _
                                             "&nbsp" + "&nbsp" + reportclasses(bestring - 1).classname)
                             sw.WriteLine("</FONT></TD></TR>")
                             sw.WriteLine("<TR>" + "</TR>")
@@ -1517,8 +1517,8 @@ Module commonreport
             km = classnumber
 
             If bestteamstanding(km, 0, aridercount).MeetNumber <> "" And reportclasses(km - 1).picname <> "" Then
-                Dim razzz() As String = Split(UCase(reportclasses(km - 1).picname), "FORM")
-                Dim zzz1() As String = Split(razzz(1), ".BMP")
+                Dim picnameparts() As String = Split(UCase(reportclasses(km - 1).picname), "FORM")
+                Dim picnumberparts() As String = Split(picnameparts(1), ".BMP")
 
                 If typeofmatch = "Junior" Then
                     System.IO.Directory.CreateDirectory("forms/jrrpts")
@@ -1530,7 +1530,7 @@ Module commonreport
                     classesitems = 13
                 End If
 
-                sfilename = currentmeet.MeetNumber + "-" + Trim(drivision(aridercount - 1)) + "Nonspeedclass" + zzz1(0) + Format(Today, "yyyy-MM-dd")
+                sfilename = currentmeet.MeetNumber + "-" + Trim(divisions(aridercount - 1)) + "Nonspeedclass" + picnumberparts(0) + Format(Today, "yyyy-MM-dd")
                 sfilename = myshowfolder + sfilename + ".htm"
                 ' This is set only inside this test, so the caller's value is unchanged when the
                 ' class has no results or no picture name.
@@ -1559,7 +1559,7 @@ Module commonreport
                     sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
                     sw.WriteLine("<B>" + "" + "</B></font></div></center></TR>")
                     sw.WriteLine("<TR>" + "<TD COLSPAN=5 NOWRAP VALIGN=TOP><FONT FACE=" + """Arial""" + " SIZE=3>")
-                    sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(drivision(aridercount - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(km - 1).classnumber) + _
+                    sw.WriteLine("<B>" + "Division " + "&nbsp" + "&nbsp" + Trim(divisions(aridercount - 1)) + "&nbsp" + "&nbsp" + "&nbsp" + "&nbsp" + "Class " + CStr(reportclasses(km - 1).classnumber) + _
                                             "&nbsp" + "&nbsp" + reportclasses(km - 1).classname)
                     sw.WriteLine("</FONT></TD></TR>")
                     sw.WriteLine("<TR>" + "</TR>")

@@ -11,7 +11,7 @@ Namespace My
             End Get
         End Property
 
-        ''' <summary>The district this copy of the program serves; Dialog1 changes it.</summary>
+        ''' <summary>The district this copy of the program serves; DistrictNumberDialog changes it.</summary>
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("")> _
         Public Property DistrictNumber() As String

@@ -95,13 +95,13 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
-    Public Sub DistrictNumberChangedInDialog1IsKeptAndTakenByNewMeets()
+    Public Sub DistrictNumberChangedInItsDialogIsKeptAndTakenByNewMeets()
         Dim screen As New MeetSchedule
         screen.Show()
-        OnNextForm("Dialog1", Sub(dialog)
-                                  CType(dialog, Dialog1).TextBox1.Text = "9"
-                                  CType(dialog, Dialog1).OK_Button.PerformClick()
-                              End Sub)
+        OnNextForm("DistrictNumberDialog", Sub(dialog)
+                                                  CType(dialog, DistrictNumberDialog).TextBox1.Text = "9"
+                                                  CType(dialog, DistrictNumberDialog).OK_Button.PerformClick()
+                                              End Sub)
         screen.Button3.PerformClick()
         Assert.Equal("9", DistrictTracker.DistrictNumber)
         Assert.Equal("9", Global.DistrictTracker.My.MySettings.Default.DistrictNumber)

@@ -1,9 +1,9 @@
 ''' <summary>
 ''' Changes the district number. It is kept in My.Settings, so the next start loads it again.
 ''' </summary>
-Public Class Dialog1
+Public Class DistrictNumberDialog
 
-    Private Sub Dialog1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub DistrictNumberDialog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         TextBox1.Text = DistrictTracker.DistrictNumber
     End Sub
 
