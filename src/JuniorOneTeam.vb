@@ -289,7 +289,7 @@ Public Class JuniorOneTeam
     End Sub
 
     'cancel the form 
-    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+    Private Sub Cancelbtn_Click(sender As Object, e As EventArgs) Handles Cancelbtn.Click
         Me.Dispose()
         Me.Close()
     End Sub

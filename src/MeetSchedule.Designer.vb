@@ -25,7 +25,7 @@ Partial Class MeetSchedule
         Me.TextBox1 = New System.Windows.Forms.TextBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.Exitbtn = New System.Windows.Forms.Button()
         Me.SetDistSubmitbtn = New System.Windows.Forms.Button()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
@@ -60,8 +60,8 @@ Partial Class MeetSchedule
         Me.Label13 = New System.Windows.Forms.Label()
         Me.Label15 = New System.Windows.Forms.Label()
         Me.TextBox2 = New System.Windows.Forms.TextBox()
-        Me.Button1 = New System.Windows.Forms.Button()
-        Me.Button3 = New System.Windows.Forms.Button()
+        Me.Deletebtn = New System.Windows.Forms.Button()
+        Me.ChangeDistrictbtn = New System.Windows.Forms.Button()
         Me.Gradetxtbx = New System.Windows.Forms.TextBox()
         Me.Maxpointtxtbx = New System.Windows.Forms.TextBox()
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -102,15 +102,15 @@ Partial Class MeetSchedule
         Me.Label2.TabIndex = 2
         Me.Label2.Text = "Number of Rings:"
         '
-        'Button2
+        'Exitbtn
         '
-        Me.Button2.Location = New System.Drawing.Point(404, 537)
-        Me.Button2.Margin = New System.Windows.Forms.Padding(4)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(100, 28)
-        Me.Button2.TabIndex = 12
-        Me.Button2.Text = "Exit"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.Exitbtn.Location = New System.Drawing.Point(404, 537)
+        Me.Exitbtn.Margin = New System.Windows.Forms.Padding(4)
+        Me.Exitbtn.Name = "Exitbtn"
+        Me.Exitbtn.Size = New System.Drawing.Size(100, 28)
+        Me.Exitbtn.TabIndex = 12
+        Me.Exitbtn.Text = "Exit"
+        Me.Exitbtn.UseVisualStyleBackColor = True
         '
         'SetDistSubmitbtn
         '
@@ -418,25 +418,25 @@ Partial Class MeetSchedule
         Me.TextBox2.Size = New System.Drawing.Size(100, 23)
         Me.TextBox2.TabIndex = 0
         '
-        'Button1
+        'Deletebtn
         '
-        Me.Button1.Location = New System.Drawing.Point(296, 537)
-        Me.Button1.Margin = New System.Windows.Forms.Padding(4)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(100, 28)
-        Me.Button1.TabIndex = 46
-        Me.Button1.Text = "Delete"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.Deletebtn.Location = New System.Drawing.Point(296, 537)
+        Me.Deletebtn.Margin = New System.Windows.Forms.Padding(4)
+        Me.Deletebtn.Name = "Deletebtn"
+        Me.Deletebtn.Size = New System.Drawing.Size(100, 28)
+        Me.Deletebtn.TabIndex = 46
+        Me.Deletebtn.Text = "Delete"
+        Me.Deletebtn.UseVisualStyleBackColor = True
         '
-        'Button3
+        'ChangeDistrictbtn
         '
-        Me.Button3.Location = New System.Drawing.Point(512, 537)
-        Me.Button3.Margin = New System.Windows.Forms.Padding(4)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(114, 28)
-        Me.Button3.TabIndex = 47
-        Me.Button3.Text = "Change Dist #"
-        Me.Button3.UseVisualStyleBackColor = True
+        Me.ChangeDistrictbtn.Location = New System.Drawing.Point(512, 537)
+        Me.ChangeDistrictbtn.Margin = New System.Windows.Forms.Padding(4)
+        Me.ChangeDistrictbtn.Name = "ChangeDistrictbtn"
+        Me.ChangeDistrictbtn.Size = New System.Drawing.Size(114, 28)
+        Me.ChangeDistrictbtn.TabIndex = 47
+        Me.ChangeDistrictbtn.Text = "Change Dist #"
+        Me.ChangeDistrictbtn.UseVisualStyleBackColor = True
         '
         'Gradetxtbx
         '
@@ -460,8 +460,8 @@ Partial Class MeetSchedule
         Me.ClientSize = New System.Drawing.Size(811, 592)
         Me.Controls.Add(Me.Maxpointtxtbx)
         Me.Controls.Add(Me.Gradetxtbx)
-        Me.Controls.Add(Me.Button3)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.ChangeDistrictbtn)
+        Me.Controls.Add(Me.Deletebtn)
         Me.Controls.Add(Me.TextBox2)
         Me.Controls.Add(Me.Label15)
         Me.Controls.Add(Me.Label13)
@@ -485,7 +485,7 @@ Partial Class MeetSchedule
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.SetDistSubmitbtn)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.Exitbtn)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.TextBox1)
@@ -501,7 +501,7 @@ Partial Class MeetSchedule
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Exitbtn As System.Windows.Forms.Button
     Friend WithEvents SetDistSubmitbtn As System.Windows.Forms.Button
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
@@ -525,8 +525,8 @@ Partial Class MeetSchedule
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Deletebtn As System.Windows.Forms.Button
+    Friend WithEvents ChangeDistrictbtn As System.Windows.Forms.Button
     Friend WithEvents Column7 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn

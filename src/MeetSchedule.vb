@@ -290,7 +290,7 @@ Public Class MeetSchedule
         Return 0
     End Function
 
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Exitbtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Exitbtn.Click
         Me.Dispose()
         Me.Close()
     End Sub
@@ -333,7 +333,7 @@ Public Class MeetSchedule
         End If
     End Sub
 
-    Private Sub Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Deletebtn.Click
         Dim number As Integer = 0
         ' Nothing happens until a grid row has been clicked.
         If selectedrow(0) <> -1 Then
@@ -369,7 +369,7 @@ Public Class MeetSchedule
 
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+    Private Sub ChangeDistrictbtn_Click(sender As Object, e As EventArgs) Handles ChangeDistrictbtn.Click
         DistrictNumberDialog.ShowDialog()
         ' Reloads the screen after the dialog closes, since the district number shown comes from
         ' DistrictTracker.DistrictNumber.

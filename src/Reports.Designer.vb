@@ -39,13 +39,13 @@ Partial Class Reports
         Me.CreateJrOverallStandingsBtn = New System.Windows.Forms.Button()
         Me.CreateJrEndofSeasonResults = New System.Windows.Forms.Button()
         Me.Panel1 = New System.Windows.Forms.Panel()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.CreateTeamsPresentbtn = New System.Windows.Forms.Button()
         Me.CreateTeamLstbtn = New System.Windows.Forms.Button()
         Me.CreateTopTeambtn = New System.Windows.Forms.Button()
         Me.RiderTeamsAvailbtn = New System.Windows.Forms.Button()
         Me.RiderNumbersAvailbtn = New System.Windows.Forms.Button()
         Me.CreateAllCoachesAvailbtn = New System.Windows.Forms.Button()
-        Me.CreateAllTeamsPresentbtn = New System.Windows.Forms.Button()
+        Me.CreateAllTeamsAvailbtn = New System.Windows.Forms.Button()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Panel2 = New System.Windows.Forms.Panel()
@@ -206,7 +206,7 @@ Partial Class Reports
         'Panel1
         '
         Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Panel1.Controls.Add(Me.Button1)
+        Me.Panel1.Controls.Add(Me.CreateTeamsPresentbtn)
         Me.Panel1.Controls.Add(Me.CreateTeamLstbtn)
         Me.Panel1.Controls.Add(Me.CreateTopTeambtn)
         Me.Panel1.Controls.Add(Me.RiderTeamsAvailbtn)
@@ -214,21 +214,21 @@ Partial Class Reports
         Me.Panel1.Controls.Add(Me.CreateAllEvenTeamStadbtn)
         Me.Panel1.Controls.Add(Me.CreateAllCoachesAvailbtn)
         Me.Panel1.Controls.Add(Me.CreateJrOverallStandingsBtn)
-        Me.Panel1.Controls.Add(Me.CreateAllTeamsPresentbtn)
+        Me.Panel1.Controls.Add(Me.CreateAllTeamsAvailbtn)
         Me.Panel1.Controls.Add(Me.CreateEvalbtn)
         Me.Panel1.Location = New System.Drawing.Point(303, 161)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(210, 285)
         Me.Panel1.TabIndex = 56
         '
-        'Button1
+        'CreateTeamsPresentbtn
         '
-        Me.Button1.Location = New System.Drawing.Point(4, 65)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(96, 47)
-        Me.Button1.TabIndex = 67
-        Me.Button1.Text = "Create All Teams Present"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.CreateTeamsPresentbtn.Location = New System.Drawing.Point(4, 65)
+        Me.CreateTeamsPresentbtn.Name = "CreateTeamsPresentbtn"
+        Me.CreateTeamsPresentbtn.Size = New System.Drawing.Size(96, 47)
+        Me.CreateTeamsPresentbtn.TabIndex = 67
+        Me.CreateTeamsPresentbtn.Text = "Create All Teams Present"
+        Me.CreateTeamsPresentbtn.UseVisualStyleBackColor = True
         '
         'CreateTeamLstbtn
         '
@@ -275,14 +275,14 @@ Partial Class Reports
         Me.CreateAllCoachesAvailbtn.Text = "Create All Coaches Available"
         Me.CreateAllCoachesAvailbtn.UseVisualStyleBackColor = True
         '
-        'CreateAllTeamsPresentbtn
+        'CreateAllTeamsAvailbtn
         '
-        Me.CreateAllTeamsPresentbtn.Location = New System.Drawing.Point(105, 2)
-        Me.CreateAllTeamsPresentbtn.Name = "CreateAllTeamsPresentbtn"
-        Me.CreateAllTeamsPresentbtn.Size = New System.Drawing.Size(91, 57)
-        Me.CreateAllTeamsPresentbtn.TabIndex = 45
-        Me.CreateAllTeamsPresentbtn.Text = "Create All Teams Present"
-        Me.CreateAllTeamsPresentbtn.UseVisualStyleBackColor = True
+        Me.CreateAllTeamsAvailbtn.Location = New System.Drawing.Point(105, 2)
+        Me.CreateAllTeamsAvailbtn.Name = "CreateAllTeamsAvailbtn"
+        Me.CreateAllTeamsAvailbtn.Size = New System.Drawing.Size(91, 57)
+        Me.CreateAllTeamsAvailbtn.TabIndex = 45
+        Me.CreateAllTeamsAvailbtn.Text = "Create All Teams Present"
+        Me.CreateAllTeamsAvailbtn.UseVisualStyleBackColor = True
         '
         'Label3
         '
@@ -433,7 +433,7 @@ Partial Class Reports
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents RiderNumbersAvailbtn As System.Windows.Forms.Button
     Friend WithEvents CreateAllCoachesAvailbtn As System.Windows.Forms.Button
-    Friend WithEvents CreateAllTeamsPresentbtn As System.Windows.Forms.Button
+    Friend WithEvents CreateAllTeamsAvailbtn As System.Windows.Forms.Button
     Friend WithEvents RiderTeamsAvailbtn As System.Windows.Forms.Button
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label4 As System.Windows.Forms.Label
@@ -446,6 +446,6 @@ Partial Class Reports
     Friend WithEvents CreateJudgebtn As System.Windows.Forms.Button
     Friend WithEvents CreateTopTeambtn As System.Windows.Forms.Button
     Friend WithEvents CreateTeamLstbtn As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents CreateTeamsPresentbtn As System.Windows.Forms.Button
     Friend WithEvents CreateJudgePlaceRpts As System.Windows.Forms.Button
 End Class

@@ -529,7 +529,7 @@ Public Class Reports
         randomclass.ShowDialog()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub CreateTeamsPresentbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateTeamsPresentbtn.Click
         commonreport.createmeetteampresent()
         TextBox2.Text = "Teams Present form have been created"
     End Sub
@@ -552,7 +552,7 @@ Public Class Reports
 
     End Sub
 
-    Private Sub CreateAllTeamsAvailbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateAllTeamsPresentbtn.Click
+    Private Sub CreateAllTeamsAvailbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateAllTeamsAvailbtn.Click
         Dim dir As String
         dir = Directory.GetCurrentDirectory
         commonreport.createallteamsavailable(currentmeet.TypeofMeet)

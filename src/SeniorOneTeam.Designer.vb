@@ -37,7 +37,7 @@ Partial Class SeniorOneTeam
         Me.TextBox4 = New System.Windows.Forms.TextBox()
         Me.class18pic = New System.Windows.Forms.PictureBox()
         Me.TableLayoutPanel4 = New System.Windows.Forms.TableLayoutPanel()
-        Me.Button6 = New System.Windows.Forms.Button()
+        Me.Cancelbtn = New System.Windows.Forms.Button()
         Me.Updatebtn = New System.Windows.Forms.Button()
         Me.class17pic = New System.Windows.Forms.PictureBox()
         Me.class16pic = New System.Windows.Forms.PictureBox()
@@ -157,7 +157,7 @@ Partial Class SeniorOneTeam
         Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 107.0!))
-        Me.TableLayoutPanel4.Controls.Add(Me.Button6, 2, 0)
+        Me.TableLayoutPanel4.Controls.Add(Me.Cancelbtn, 2, 0)
         Me.TableLayoutPanel4.Controls.Add(Me.Updatebtn, 0, 0)
         Me.TableLayoutPanel4.Location = New System.Drawing.Point(878, 671)
         Me.TableLayoutPanel4.Name = "TableLayoutPanel4"
@@ -166,16 +166,16 @@ Partial Class SeniorOneTeam
         Me.TableLayoutPanel4.Size = New System.Drawing.Size(136, 31)
         Me.TableLayoutPanel4.TabIndex = 342
         '
-        'Button6
+        'Cancelbtn
         '
-        Me.Button6.Anchor = System.Windows.Forms.AnchorStyles.None
-        Me.Button6.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.Button6.Location = New System.Drawing.Point(71, 4)
-        Me.Button6.Name = "Button6"
-        Me.Button6.Size = New System.Drawing.Size(62, 23)
-        Me.Button6.TabIndex = 2
-        Me.Button6.Text = "Cancel"
-        Me.Button6.Visible = False
+        Me.Cancelbtn.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.Cancelbtn.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Cancelbtn.Location = New System.Drawing.Point(71, 4)
+        Me.Cancelbtn.Name = "Cancelbtn"
+        Me.Cancelbtn.Size = New System.Drawing.Size(62, 23)
+        Me.Cancelbtn.TabIndex = 2
+        Me.Cancelbtn.Text = "Cancel"
+        Me.Cancelbtn.Visible = False
         '
         'Updatebtn
         '
@@ -1027,7 +1027,7 @@ Partial Class SeniorOneTeam
     Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
     Friend WithEvents class18pic As System.Windows.Forms.PictureBox
     Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Cancelbtn As System.Windows.Forms.Button
     Friend WithEvents Updatebtn As System.Windows.Forms.Button
     Friend WithEvents class17pic As System.Windows.Forms.PictureBox
     Friend WithEvents class16pic As System.Windows.Forms.PictureBox

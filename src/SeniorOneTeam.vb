@@ -240,7 +240,7 @@ Public Class SeniorOneTeam
         Next
 
     End Sub
-    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+    Private Sub Cancelbtn_Click(sender As Object, e As EventArgs) Handles Cancelbtn.Click
         MyBase.Dispose()
         Me.Close()
     End Sub

@@ -70,10 +70,10 @@ Public Class AdministrationTests
         Dim messages As New List(Of String)
         Screens.Answer("OK", messages)
         ClickCell(screen, screen.DataGridView1, "DataGridView1_CellClick", 0, 1)
-        screen.Button1.PerformClick()
+        screen.Deletebtn.PerformClick()
         Assert.Contains("already scored", messages.Single())
         ClickCell(screen, screen.DataGridView1, "DataGridView1_CellClick", 1, 1)
-        screen.Button1.PerformClick()
+        screen.Deletebtn.PerformClick()
         Assert.Equal({"Junior-3"}, Meets().Select(Function(meet) meet.MeetNumber))
         Dim count As Integer
         sqlcallsadmin.gettblmeetriderscount("Junior-4", count)
@@ -102,7 +102,7 @@ Public Class AdministrationTests
                                                   CType(dialog, DistrictNumberDialog).TextBox1.Text = "9"
                                                   CType(dialog, DistrictNumberDialog).OK_Button.PerformClick()
                                               End Sub)
-        screen.Button3.PerformClick()
+        screen.ChangeDistrictbtn.PerformClick()
         Assert.Equal("9", DistrictTracker.DistrictNumber)
         Assert.Equal("9", Global.DistrictTracker.My.MySettings.Default.DistrictNumber)
         Assert.Equal("9", screen.TextBox2.Text)
