@@ -7,11 +7,7 @@ Public Class AddHorse
     Public onehorse As Districtglobals.horse = New Districtglobals.horse
 
     Public Sub New()
-        Dim testrecord As Integer = 0
-        Dim booldummy As Boolean = False
         Dim I As Integer = 0
-        Dim a(10) As String
-        Dim riderinfo As String = ""
 
         Dim testarray(10) As String
 
@@ -100,7 +96,6 @@ Public Class AddHorse
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         Dim returnvalue As MsgBoxResult
         Dim testarray() As String
-        Dim I As Integer = 0
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
 

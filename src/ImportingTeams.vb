@@ -50,10 +50,8 @@ Public Class ImportingTeams
     End Sub
 
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
-        Dim column As Integer
         Dim cellvalue As String
         Dim showriders As Integer
-        column = e.ColumnIndex
         cellvalue = ""
         DataGridView2.Visible = False
         ' A header click gives a row index of -1.
@@ -115,12 +113,11 @@ Public Class ImportingTeams
             MsgBox("Need at least one team to be selected", , "Import Teams")
             Exit Sub
         End If
-        Dim button As MsgBoxResult
         For Each row As DataGridViewRow In DataGridView1.SelectedRows
             If row.Cells(2).Value <> "X" Then
                 ' "No" counts as a choice; only a row with all three cells blank is rejected.
                 If row.Cells(4).Value = "" And row.Cells(5).Value = "" And row.Cells(6).Value = "" Then
-                    button = MsgBox("Need at least one option to be selected", , row.Cells(0).Value)
+                    MsgBox("Need at least one option to be selected", , row.Cells(0).Value)
                     missingoption = True
                     Continue For
                 Else

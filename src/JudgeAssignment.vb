@@ -11,7 +11,6 @@ Public Class JudgeAssignment
 
     Private Sub JudgeAssignment_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim x, i As Integer
-        Dim jclasses(20) As Integer
         Dim judgeclasses(1, 25) As String
         TextBox1.Text = " select the team to judge then click on the division/event you want them to judge"
 

@@ -13,18 +13,8 @@ Partial Public Class JuniorMultiDivisionMultiRing
     Sub loadoldmultidatagriddata()
         Dim ridernumber1 As Integer
         Dim teamnumber As Integer
-        Dim classringnumb As Integer = 0
-        Dim gradenumb As Integer = 0
         Dim teamslotnumb As Integer = 0
-        Dim classavailablebool As Boolean = False
-        Dim classlineupbool As Boolean = False
-        Dim firstclassline As Boolean = False
-        Dim secondclassline As Boolean = False
-        Dim availridercount As Integer = 0
-        Dim tempavailablestring As String = ""
         Dim tempnotavailablestring As String = ""
-        Dim entrycheck(25) As String
-        Dim noavailable As Boolean
         Dim team1slots As Integer
         Dim msgresult As MsgBoxResult
         Dim availableall As Boolean
@@ -183,7 +173,7 @@ Partial Public Class JuniorMultiDivisionMultiRing
                     ' ends filling for every remaining rider and team.
                     Do Until teamnumber > teamslotcount
                         If MeetRiders(ridernumber1).teamcode = teamavail(teamnumber).teamcode Then
-                            noavailable = getjslotsavailable(teamavail(teamnumber), tempnotavailablestring, MeetRiders(ridernumber1))
+                            getjslotsavailable(teamavail(teamnumber), tempnotavailablestring, MeetRiders(ridernumber1))
                             Exit Do
                         End If
                         teamnumber = teamnumber + 1

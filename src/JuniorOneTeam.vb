@@ -19,10 +19,7 @@ Public Class JuniorOneTeam
 
         'set the datagrid column slots
         Dim maxslots As Integer
-        Dim needmp As Boolean
         Dim slotsavail As String = ""
-        Dim partner As String = ""
-        Dim nohighlight As Boolean = False
 
         'initialize the datagridviews to empty and the partner list
         initialall(DataGridView1, DataGridView2, Partnerlst)
@@ -69,7 +66,7 @@ Public Class JuniorOneTeam
                     ' Exit For leaves j on the matching team. teamavail(j) below depends on that
                     ' index for the n/a check and the max slots.
                     If MeetRiders(i).teamcode = teamavail(j).teamcode Then
-                        needmp = getjslotsavailable(teamavail(j), slotsavail, MeetRiders(i))
+                        getjslotsavailable(teamavail(j), slotsavail, MeetRiders(i))
                         Exit For
                     End If
                 Next

@@ -194,7 +194,7 @@ Public Class MeetSchedule
             Administration.TextBox2.Text = DistrictTracker.Meettext
 
             DistrictTracker.TextBox1.Text = DistrictTracker.Meettext
-            Dim chnghandictable As MsgBoxResult = MsgBox(response, MsgBoxStyle.OkOnly, "Current Meeting Number ")
+            MsgBox(response, MsgBoxStyle.OkOnly, "Current Meeting Number ")
         Else
             DistrictTracker.Meettext = "the current " & DistrictTracker.meetschedule(ii).TypeofMeet & _
                 " Meet Scheduled is Meet # " & DistrictTracker.meetschedule(ii).MeetNumber & " on " & DistrictTracker.meetschedule(ii).MeetDate

@@ -17,7 +17,6 @@ Public Class Reports
         ' Add any initialization after the InitializeComponent() call.
 
         Dim indx As Integer
-        Dim Teamnumbers As Integer = 0
         TextBox1.Text = DistrictTracker.Meettext
         TextBox2.Text = ""
         TextBox5.Text = ""
@@ -93,10 +92,8 @@ Public Class Reports
     End Sub
 
     Private Sub RiderEval_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateEvalbtn.Click
-        Dim dir As String
         commonreport.createRiderEval()
         TextBox2.Text = "Rider Evaluation form have been created"
-        dir = Directory.GetCurrentDirectory
 
     End Sub
 
@@ -111,10 +108,7 @@ Public Class Reports
     ''' Regeneration happens only after a Yes. No leaves the existing slot forms as they are.
     ''' </summary>
     Private Sub CreateSlotbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateSlotbtn.Click
-        Dim myStream As Stream = Nothing
-        Dim dir As String
         Dim ans As MsgBoxResult
-        dir = Directory.GetCurrentDirectory
         ans = MsgBox("do you want to recreate the slot Forms?", MsgBoxStyle.YesNo, "Create Slot Forms")
         If ans = vbYes Then
             ' Only the exact text "Junior" selects the junior path; any other meet type gets
@@ -178,7 +172,7 @@ Public Class Reports
         End Try
     End Sub
 
-    Private Sub CreateJrEndofSeasonResults_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateJrEndofSeasonResults.Click
+    Private Sub CreateJrEndofSeasonResults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateJrEndofSeasonResults.Click
         Dim dir As String
         dir = Directory.GetCurrentDirectory
         JrMiscForms.createjrEndofSeason()
@@ -199,7 +193,7 @@ Public Class Reports
         End Try
     End Sub
 
-    Private Sub CreateSrEndofSeasonResults_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateSrEndofSeasonResults.Click
+    Private Sub CreateSrEndofSeasonResults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateSrEndofSeasonResults.Click
         Dim dir As String
         dir = Directory.GetCurrentDirectory
         srMiscForms.createsrEndofSeason()
@@ -534,34 +528,22 @@ Public Class Reports
         TextBox2.Text = "Teams Present form have been created"
     End Sub
     Private Sub RiderNumbersAvailbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RiderNumbersAvailbtn.Click
-        Dim dir As String
-        Dim myFile As String
 
-        dir = Directory.GetCurrentDirectory
         commonreport.createallridersnumbers(currentmeet.TypeofMeet)
         TextBox2.Text = "Riders Number Available form have been created"
-        myFile = dir + "\Forms\Misc\RidersNumberAvailable.htm"
     End Sub
     Private Sub RiderTeamsAvailbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RiderTeamsAvailbtn.Click
-        Dim dir As String
-        Dim myFile As String
-        dir = Directory.GetCurrentDirectory
         commonreport.createallridersteam(currentmeet.TypeofMeet)
         TextBox2.Text = "Riders Teams Available form have been created"
-        myFile = dir + "\Forms\Misc\RidersTeamsAvailable.htm"
 
     End Sub
 
     Private Sub CreateAllTeamsAvailbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateAllTeamsAvailbtn.Click
-        Dim dir As String
-        dir = Directory.GetCurrentDirectory
         commonreport.createallteamsavailable(currentmeet.TypeofMeet)
         TextBox2.Text = "All Teams Available form have been created"
     End Sub
 
     Private Sub CreateAllCoachesAvailbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateAllCoachesAvailbtn.Click
-        Dim dir As String
-        dir = Directory.GetCurrentDirectory
         TextBox2.Text = "All Coaches Available form have been created"
         commonreport.createallcoaches(currentmeet.TypeofMeet)
     End Sub

@@ -20,8 +20,6 @@ Partial Public Class SeniorMultiDivisionMultiRing
         Dim teamcounter As Integer
 
         Dim ridernumbername As String
-        Dim riderslotsavailableforvideo(25) As String
-        Dim result As Boolean
         Dim msgboxresults, divisionresult As MsgBoxResult
         Dim ringsassigned As Boolean
 
@@ -188,7 +186,7 @@ Partial Public Class SeniorMultiDivisionMultiRing
                         If MeetRiders(greaterridercnt).teamcode = teamavail(teamcnt).teamcode Then
                             ' This fills ridernumbername, which goes into the row after the
                             ' partner column.
-                            result = utilities.getsslotsavailable(teamavail(teamcnt), ridernumbername, MeetRiders(greaterridercnt))
+                            utilities.getsslotsavailable(teamavail(teamcnt), ridernumbername, MeetRiders(greaterridercnt))
                             Exit For
                         End If
                     Next

@@ -16,11 +16,9 @@ Public Class SeniorOneTeam
         Dim i As Integer
         Dim j As Integer
         Dim classarray As String = ""
-        Dim notavail As String = ""
         Dim teamslot_avail(UBound(MeetTeams)) As sclassglobals.teamavailable
         Dim notavailable As Boolean
         Dim ridxcount As Integer
-        Dim pairedok As Boolean = False
 
 
         initialall(DataGridView1, DataGridView2, Partnerlst)

@@ -154,7 +154,6 @@ Module commonreport
         Dim actualteam As String
         Dim teamname As String
         Dim ridername As String = ""
-        Dim divisionname As String = ""
         For di = 0 To UBound(sdivision)
             For teamcount = 0 To UBound(teamcodes, 2)
                 teamname = ""
@@ -443,7 +442,6 @@ Module commonreport
         Dim ltlteamcode As String = ""
         Dim teamname As String = ""
         Dim colorckec As String = ""
-        Dim meetnumbers(10) As String
         ' ridercount is a String. ridercount + 1 adds numerically because VB converts the text,
         ' and the result is stored back as text for the rider-count cell.
         Dim ridercount As String = 0
@@ -677,19 +675,9 @@ Module commonreport
         ' Dimensions are 0 to 20, 0 to 3 and 0 to 4. Every cell gets entry arrays of 0 to 45
         ' below, the same bound as maxaccumdentries.
         Dim bestteamstanding As scoring(,,) = New scoring(20, 3, 4) {}
-        Dim schedule(10) As String
-        Dim teamlists(1, 20) As String
-        Dim title1 As String = ""
-        Dim title2 As String = ""
-        Dim sdivision() As String = {"A", "B", "C", "D"}
-        Dim findteams(10) As meetrider
         Dim allclasses(10) As Districtglobals.individualmeet
         Dim sfilename As String = ""
-        Dim stitle As String = ""
-        Dim juniorclasses(25) As juniorclass
-        Dim seniorclasses(25) As seniorclass
         Dim teamstandings As String = ""
-        Dim showriders As Boolean = False
         Dim maxarraysize As Integer = 45
         ReDim bestteamstanding(20, 3, 4)
         Dim i As Integer
@@ -839,7 +827,6 @@ Module commonreport
         Dim indtigstanding(20) As srMiscForms.individteam
         Dim allteams(10) As team
         Dim sfilename As String = ""
-        Dim meetthrees(1, 10) As Integer
         Dim sdivision() As String = {"A", "B", "C", "D"}
         Dim actualmeet As Integer
         Dim actualteamcount As Integer
@@ -1039,7 +1026,6 @@ Module commonreport
         Dim ridernames(10) As meetrider
         Dim allteams(10) As team
         Dim sfilename As String = ""
-        Dim meetthrees(1, 10) As Integer
         Dim sdivision() As String = {"A", "B", "C", "D"}
         Dim actualteamcount As Integer
         Dim riderlist As String
@@ -1125,7 +1111,6 @@ Module commonreport
     ''' </summary>
     Sub createspeedreport(allriders() As meetrider, classnumber As Integer, checkedring As Integer, ByRef outfilename As String, typeofmatch As String)
         Dim divisions() As String = {"1", "2", "3", "4"}
-        Dim riderlist(10) As String
         Dim drring As String = ""
         Dim sfilename As String
         Dim sdesc As String
@@ -1380,7 +1365,6 @@ Module commonreport
     ''' </summary>
     Sub createnonspeedreport(allriders() As meetrider, classnumber As Integer, checkedring As Integer, ByRef outfilename As String, typeofmatch As String)
         Dim divisions() As String = {"1", "2", "3", "4"}
-        Dim riderlist(10) As String
         Dim drring As String = ""
         Dim sfilename As String
         Dim sdesc As String

@@ -111,7 +111,6 @@ Module exportxml
     ''' </summary>
     Sub importxmldirectory(ByRef importfilename As String)
 
-        Dim importdirectory As String = ""
         Dim folderBrowserDialog1 As New FolderBrowserDialog
         Dim fileBrowserDialog2 As New OpenFileDialog
         fileBrowserDialog2.Filter = "xml files (*.xml)|*.xml"

@@ -459,7 +459,6 @@ Module schedulesqlcalls
     ''' </summary>
     Public Sub retrievenumbermeetscored(ByRef meetcount As Integer)
         Dim selstring As String
-        Dim counter As Integer
 
         selstring = "select count(*) from tblmeetpoints where meetnumber = @meetnumber"
 
@@ -469,7 +468,6 @@ Module schedulesqlcalls
             cmdgetmeetriders.Parameters.AddWithValue("@meetnumber", If(currentmeet.MeetNumber, ""))
 
             SqlConnectionmeetriders.Open()
-            counter = 0
             Dim drd As SqlCeDataReader = cmdgetmeetriders.ExecuteReader
 
             Try
@@ -1300,7 +1298,6 @@ Module schedulesqlcalls
     ''' </summary>
     Public Sub getscoringforrpts(ByRef individuals() As individualmeet, ByVal meetnumber As String, ByVal division As String)
 
-        Dim counter As Integer = 0
         Dim classcounter As Integer
         Dim selstring As String = "select ridernumber,lastname,teamname,teamdivision,teamcode,meet " & _
                                     "from  tblmeetriders where meet=@meetnumber "

@@ -90,7 +90,6 @@ Module sqlcallsadmin
             addsqlparameter(sqlcommand, "@teamcode", teamcode)
             sqlconnection.Open()
             Dim reader As SqlServerCe.SqlCeDataReader = sqlcommand.ExecuteReader
-            Dim counter As Integer = 0
             Try
                 reader.Read()
                 ' Only the first row that matches on name or code is examined. Any match sets 1,
@@ -130,7 +129,6 @@ Module sqlcallsadmin
             addsqlparameter(sqlcommand, "@teamcode", teamcode)
             sqlconnection.Open()
             Dim reader As SqlServerCe.SqlCeDataReader = sqlcommand.ExecuteReader
-            Dim counter As Integer = 0
             Try
                 reader.Read()
                 If Not IsDBNull(reader.Item(0)) Then
@@ -158,7 +156,6 @@ Module sqlcallsadmin
             addsqlparameter(sqlcommand, "@teamcode", teamcode)
             sqlconnection.Open()
             Dim reader As SqlServerCe.SqlCeDataReader = sqlcommand.ExecuteReader
-            Dim counter As Integer = 0
             Try
                 reader.Read()
                 If Not IsDBNull(reader.Item(0)) Then
@@ -464,11 +461,6 @@ Module sqlcallsadmin
     ''' The array is reset to 11 empty slots, so whatever the caller passed in is discarded.
     ''' </summary>
     Sub exportallcoaches(ByRef exportcoaches() As Districtglobals.coach)
-        Dim temp1 As String = ""
-        Dim temp2 As String = ""
-        Dim temp3 As String = ""
-        Dim temp4 As String = ""
-        Dim temp5 As String = ""
         Dim counter As Integer
         ' Primary is bracketed because it is an SQL reserved word.
         Dim sqlstr As String = "SELECT FirstName,LastName, Address,City,Zip,[Primary],Secondary,email,Position,TeamCode,District FROM Tblcoach order by lastname"
@@ -933,11 +925,7 @@ Module sqlcallsadmin
     ''' read are left as they were.
     ''' </summary>
     Sub getallriders(ByRef allriders() As Districtglobals.meetrider, ByVal TypeofMeet As String)
-        Dim temp1 As String = ""
-        Dim temp2 As String = ""
         Dim temp3 As String = ""
-        Dim temp4 As String = ""
-        Dim temp5 As String = ""
         Dim counter As Integer
         Dim sqlstr As String = ""
         If TypeofMeet = "" Or TypeofMeet = "All" Then
@@ -999,11 +987,6 @@ Module sqlcallsadmin
         End Using
     End Sub
     Sub exportallriders(ByRef exportriders() As Districtglobals.rider)
-        Dim temp1 As String = ""
-        Dim temp2 As String = ""
-        Dim temp3 As String = ""
-        Dim temp4 As String = ""
-        Dim temp5 As String = ""
         Dim counter As Integer
         Dim sqlstr As String = "SELECT FirstName,LastName, Address,City,Zip,PrimaryPhone ,SecondaryPhone,email,Grade,RiderNumber,TeamCode FROM TblPerson order by lastname"
         ReDim exportriders(10)
@@ -2292,9 +2275,7 @@ Module sqlcallsadmin
     ''' were.
     ''' </summary>
     Sub getdistinctjudgenumbers(ByRef judgenumber() As String)
-        Dim temp(50) As String
         Dim counter As Integer = 0
-        Dim count2 As Integer = 0
         Dim sqlstr As String = "select distinct judgenumber from tblmeetpoints order by judgenumber"
         Using sqlconnection As New SqlServerCe.SqlCeConnection(SqlConnectionSt)
             Dim sqlcommand As New SqlServerCe.SqlCeCommand(sqlstr, sqlconnection)

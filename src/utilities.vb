@@ -194,14 +194,13 @@ redo:
     ''' are relative to the current directory.
     ''' </summary>
     Public Sub saveoffreports(ByVal holdmeettype As String, ByVal holdmeetnumber As String, ByVal holdmeetdate As String)
-        Dim Folder, CurrentDirectory As String
+        Dim Folder As String
         Dim folderEntries() As String
         Dim fileEntries() As String
         Dim subdirectory As String, fileentry As String
         Dim filename As String
         Dim n As Integer = 0
         Dim yes As Boolean = False
-        CurrentDirectory = Directory.GetCurrentDirectory()
         Directory.CreateDirectory("ReportsArchive")
         ' "/" would be read as a folder separator in the zip name.
         holdmeetdate = Replace(holdmeetdate, "/", "-")
@@ -689,7 +688,7 @@ redo:
     Public Sub jridercellclick(ByRef ridergridview As DataGridView, ByRef teamgridview As DataGridView, ByRef partnerlst As ListBox, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Dim J As Integer, msg As String
         Dim I As Integer, x As Integer, teamrow As Integer, ridercount As Integer, currentriderteam As Integer, ridernumber As Integer
-        Dim calcriderslots As Boolean = False, calcteamslots As Boolean = False, answer As MsgBoxResult
+        Dim calcriderslots As Boolean = False, calcteamslots As Boolean = False
         'See if the current row is the column head
         If e.RowIndex = -1 Then
             Exit Sub
@@ -877,7 +876,7 @@ redo:
                 If calcriderslots = True Then
                     'Show message too many entries
                     msg = ridergridview.Rows(e.RowIndex).Cells(1).Value & " has too many entries "
-                    answer = MsgBox(msg, MsgBoxStyle.Critical, " Too Many Entries ")
+                    MsgBox(msg, MsgBoxStyle.Critical, " Too Many Entries ")
                     ' Undoes the clicked cell, and for an etrot also the n/a marks it set on the
                     ' other classes.
                     Call clearjuniornaslots(ridergridview, I, e.ColumnIndex)
@@ -889,7 +888,7 @@ redo:
                     If calcteamslots = True Then
                         'Show message too many entries
                         msg = teamgridview.Rows(teamrow).Cells(0).Value & " has too many entries in a class"
-                        answer = MsgBox(msg, MsgBoxStyle.Critical, " Too Many Entries in class")
+                        MsgBox(msg, MsgBoxStyle.Critical, " Too Many Entries in class")
                         Call clearjuniornaslots(ridergridview, I, e.ColumnIndex)
                         ' slotnumber was written including the rejected entry, so it is reduced by
                         ' one.
@@ -1320,7 +1319,7 @@ redo:
     Public Sub sridercellclick(ByRef ridergridview As DataGridView, ByRef teamgridview As DataGridView, ByRef partnerlst As ListBox, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Dim J As Integer, msg As String
         Dim I As Integer, x As Integer, teamrow As Integer, ridercount As Integer, currentriderteam As Integer, ridernumber As Integer
-        Dim calcriderslots As Boolean = False, calcteamslots As Boolean = False, answer As MsgBoxResult
+        Dim calcriderslots As Boolean = False, calcteamslots As Boolean = False
         'See if the current row is the column head
         If e.RowIndex = -1 Then
             Exit Sub
@@ -1441,7 +1440,7 @@ redo:
                 If calcriderslots = True Then
                     'Show message too many entries
                     msg = ridergridview.Rows(e.RowIndex).Cells(1).Value & " has too many entries "
-                    answer = MsgBox(msg, MsgBoxStyle.Critical, " Too Many Entries ")
+                    MsgBox(msg, MsgBoxStyle.Critical, " Too Many Entries ")
                     ' Only the clicked cell is undone, since no other cell changes with it on this
                     ' form.
                     ridergridview.Rows(I).Cells(e.ColumnIndex).Value = ""
@@ -1453,7 +1452,7 @@ redo:
                     If calcteamslots = True Then
                         'Show message too many entries
                         msg = teamgridview.Rows(teamrow).Cells(0).Value & " has too many entries in a class"
-                        answer = MsgBox(msg, MsgBoxStyle.Critical, " Too Many Entries in class")
+                        MsgBox(msg, MsgBoxStyle.Critical, " Too Many Entries in class")
                         ridergridview.Rows(I).Cells(e.ColumnIndex).Value = ""
                         ' slotnumber was written including the rejected entry, so it is reduced by
                         ' one.
